@@ -1,0 +1,5 @@
+<Serializable()> _
+Public Class DepositDesign
+    Inherits DesignObject
+
+End Class

@@ -1,0 +1,15 @@
+Public Interface IBaseTool
+    Sub MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Sub MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Sub MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Sub DoubleClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Sub KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Sub KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Sub RenderTool(ByVal g As System.Drawing.Graphics)
+    Sub BuildNewObject()
+    Sub SaveObject()
+    Sub BeginEditObject()
+    Sub EndEditObject()
+    Sub DeleteObject()
+End Interface

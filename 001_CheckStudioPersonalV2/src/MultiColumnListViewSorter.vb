@@ -1,0 +1,89 @@
+''' <summary>
+''' IComparer for ListView sorting on one subitem column, parsed according to ColumnDataType.
+''' </summary>
+Public Class MultiColumnListViewSorter
+    Implements System.Collections.IComparer
+
+
+    Private _column As Integer
+    Public Property Column() As Integer
+        Get
+            Return _column
+        End Get
+        Set(ByVal Value As Integer)
+            _column = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Expected values are "Numeric" and "DateTime". Anything else, including Nothing, sorts as
+    ''' text.
+    ''' </summary>
+    Private _cDateType As String
+    Public Property ColumnDataType() As String
+        Get
+            Return _cDateType
+        End Get
+        Set(ByVal Value As String)
+            _cDateType = Value
+        End Set
+    End Property
+
+
+    ''' <summary>
+    ''' Defaults to ascending. Any other order negates the comparison result.
+    ''' </summary>
+    Private _sortOrder As SortOrder = Windows.Forms.SortOrder.Ascending
+    Public Property SortOrder() As SortOrder
+        Get
+            Return _sortOrder
+        End Get
+        Set(ByVal Value As SortOrder)
+            _sortOrder = Value
+        End Set
+    End Property
+
+    Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements System.Collections.IComparer.Compare
+        Dim listViewX As ListViewItem = CType(x, ListViewItem)
+        Dim listViewY As ListViewItem = CType(y, ListViewItem)
+
+        Dim result As Integer = 0
+
+        Try
+            ' Two missing items compare equal.
+            If listViewX Is Nothing And listViewY Is Nothing Then
+                Return 0
+            ElseIf listViewX Is Nothing Then
+                result = -1
+            ElseIf listViewY Is Nothing Then
+                result = 1
+            End If
+
+            Select Case ColumnDataType
+                Case "Numeric"
+                    ' Parsing uses the current culture. A value that fails to parse, or a Column
+                    ' beyond the item's subitems, reaches the Catch and compares as equal (0).
+                    Dim numX As Decimal = Decimal.Parse(listViewX.SubItems(Column).Text)
+                    Dim numY As Decimal = Decimal.Parse(listViewY.SubItems(Column).Text)
+                    result = Decimal.Compare(numX, numY)
+                Case "DateTime"
+                    Dim date1 As DateTime = DateTime.Parse(listViewX.SubItems(Column).Text)
+                    Dim date2 As DateTime = DateTime.Parse(listViewY.SubItems(Column).Text)
+                    result = DateTime.Compare(date1, date2)
+                Case Else
+                    Dim xVal As String = listViewX.SubItems(Column).Text
+                    Dim yVal As String = listViewY.SubItems(Column).Text
+                    ' This comparison is culture-sensitive and case-sensitive.
+                    result = System.String.Compare(xVal, yVal)
+            End Select
+
+            If SortOrder = Windows.Forms.SortOrder.Ascending Then
+                Return result
+            Else
+                Return -result
+            End If
+        Catch ex As Exception
+            Return 0
+        End Try
+    End Function
+End Class
