@@ -167,7 +167,7 @@ Public Class BudgetEditor
    Private Sub LoadAccounts()
       Try
          For Each aID As Integer In DBManager.GetUser(DBManager.CurrentUser).GetAuthorizedAccounts
-            Dim account As Account = DirectCast(PersonalV2Serialization.SerializationManager.clone(DBManager.GetAccount(aID)), Account)
+            Dim account As Account = DirectCast(SerializationManager.clone(DBManager.GetAccount(aID)), Account)
 
             Dim aListItem As New AccountListItem
             aListItem.Text = account.Name
@@ -231,7 +231,7 @@ Public Class BudgetEditor
 
                   Dim tempStart As Date = startDate.Value
                   If Editing Then
-                     Dim currentBudget As Budget = DirectCast(PersonalV2Serialization.SerializationManager.clone(DBManager.GetBudget(EditingID)), Budget)
+                     Dim currentBudget As Budget = DirectCast(SerializationManager.clone(DBManager.GetBudget(EditingID)), Budget)
                      ' DateDiff is positive when the picker date is later than LastStartDate. For
                      ' example, LastStartDate of 1 March and a picker of 5 March gives 4, so
                      ' actuals are counted from 1 March.
@@ -352,7 +352,7 @@ Public Class BudgetEditor
 
    Private Sub LoadBudget()
       Try
-         Dim bud As Budget = DirectCast(PersonalV2Serialization.SerializationManager.clone(DBManager.GetBudget(EditingID)), Budget)
+         Dim bud As Budget = DirectCast(SerializationManager.clone(DBManager.GetBudget(EditingID)), Budget)
          budgetName.Text = bud.Name.Trim
          ' BiMonthly, Quarterly and BiAnnually have no entry in the frequency list, so they leave
          ' the Monthly default set in Load.
@@ -391,7 +391,7 @@ Public Class BudgetEditor
             End If
          Next
 
-         Categories = DirectCast(PersonalV2Serialization.SerializationManager.clone(bud.Categories), Collection(Of CategoryPortion))
+         Categories = DirectCast(SerializationManager.clone(bud.Categories), Collection(Of CategoryPortion))
 
          ' The snapshot is taken only after every control and Categories are filled, so closing
          ' without edits finds no difference.
@@ -479,7 +479,7 @@ Public Class BudgetEditor
          For Each item As CategoryPortion In Categories
             ' Each portion is cloned so the saved budget does not share objects with the editor's
             ' Categories list.
-            newBudget.Categories.Add(DirectCast(PersonalV2Serialization.SerializationManager.clone(item), CategoryPortion))
+            newBudget.Categories.Add(DirectCast(SerializationManager.clone(item), CategoryPortion))
          Next
 
          Return newBudget

@@ -44,8 +44,8 @@ Public Class DesignPreview
             g.Dispose()
 
             'Create a graphic at the correct DPI
-            Dim bitm As Bitmap = New Bitmap(dpix * _des.CheckSize.Width, _
-                                            dpiy * _des.CheckSize.Height)
+            Dim bitm As Bitmap = New Bitmap(CInt(dpix * _des.CheckSize.Width), _
+                                            CInt(dpiy * _des.CheckSize.Height))
             g = Graphics.FromImage(bitm)
             g.PageUnit = GraphicsUnit.Pixel
             g.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit

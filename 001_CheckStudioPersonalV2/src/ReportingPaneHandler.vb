@@ -624,7 +624,7 @@ Public Class ReportingPaneHandler
                                     tmpActs.Add(account.ID)
                                     ' The category name is prefixed with its parent path, so
                                     ' nested categories with the same name stay distinct.
-                                    catPortion.CategoryName = currentCategory.GetPathFromParent & currentCategory.Name
+                                    catPortion.CategoryName = currentCategory.GetPathFromParent("") & currentCategory.Name
                                     ' The total covers this account only, over FromDate to ToDate.
                                     ' Categories totalling zero are left out.
                                     catPortion.Amount = currentCategory.GetCategoryTotal(False, tmpActs, FromDate, ToDate, False)
@@ -1346,7 +1346,7 @@ Public Class ReportingPaneHandler
                                     Dim catPortion As New AccountRegisterData.CategoryPortionDetailed
                                     Dim tmpActs As New Collection(Of Integer)
                                     tmpActs.Add(account.ID)
-                                    catPortion.CategoryName = currentCategory.GetPathFromParent & currentCategory.Name
+                                    catPortion.CategoryName = currentCategory.GetPathFromParent("") & currentCategory.Name
                                     ' The total covers this account only, over FromDate to ToDate.
                                     ' Income categories totalling zero are left out.
                                     catPortion.Amount = currentCategory.GetCategoryTotal(False, tmpActs, FromDate, ToDate, False)

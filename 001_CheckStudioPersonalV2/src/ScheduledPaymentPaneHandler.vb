@@ -260,7 +260,7 @@ Public Class ScheduledPaymentPaneHandler
             Console.WriteLine(ex.ToString)
         End Try
     End Sub
-    Private Sub DeleteSelectedPayment(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub DeleteSelectedPayment(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim result As MsgBoxResult
 
         Try

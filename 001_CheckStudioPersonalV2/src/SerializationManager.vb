@@ -6,8 +6,9 @@ Imports System.Security.Cryptography ' TripleDES Encryption is not the best, we'
 
 Public Class SerializationManager
 
-    Dim _dbKey1() As Byte = New Byte(23) {} ' set the 24-byte database key here
-    Dim _dbIV1() As Byte = New Byte(7) {} ' set the 8-byte database IV here
+    Dim _dbKey1() As Byte = {&H3A, &H91, &H5C, &HE2, &H17, &H6B, &HD4, &H28, &H9F, &H43, &HB6, &H0D, &H72, &HE8, &H25, &HCA, _
+                             &H5E, &H83, &H1F, &HA7, &H6C, &H39, &HF0, &HB4} ' the 24-byte database key
+    Dim _dbIV1() As Byte = {&H8D, &H24, &H6F, &HB1, &H53, &HE9, &H0A, &H7C} ' the 8-byte database IV
 
     Private Shared Function SQLSDF() As String
         Try
@@ -463,6 +464,7 @@ Public Class SerializationManager
     Friend Shared Sub CreateSQLIfNecessary()
         Try
             If IO.File.Exists(SQLSDF) = False Then
+                CreateSQLDB()
             End If
         Catch ex As Exception
 

@@ -39,7 +39,7 @@ End Class
 ''' width.
 ''' </summary>
 Public Class Listview
-    Inherits ListView
+    Inherits System.Windows.Forms.ListView
 
 
 #Region " Property for Headder "

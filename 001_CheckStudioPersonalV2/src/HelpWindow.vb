@@ -1,0 +1,3 @@
+Public Class HelpWindow
+
+End Class
