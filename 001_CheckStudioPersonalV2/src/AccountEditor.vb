@@ -442,6 +442,8 @@ Public Class AccountEditor
                 NewAccount.ScheduledPayments = DBManager.GetAccount(NewAccount.ID).ScheduledPayments
                 NewAccount.LogoImage = DBManager.GetAccount(NewAccount.ID).LogoImage
                 NewAccount.SignatureImage = DBManager.GetAccount(NewAccount.ID).SignatureImage
+                NewAccount.LastReconciledDate = DBManager.GetAccount(NewAccount.ID).LastReconciledDate
+                NewAccount.EverReconciled = DBManager.GetAccount(NewAccount.ID).EverReconciled
 
                 If logoImageBox.Image IsNot Nothing Then
                     ' An existing image GUID is reused, so SaveImage writes under the same key. A

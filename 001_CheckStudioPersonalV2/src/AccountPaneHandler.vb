@@ -443,17 +443,12 @@ Public Class AccountPaneHandler
     End Sub
 
     ''' <summary>
-    ''' The account named in the register combo is stamped with the current time as its last
-    ''' reconciled date and marked as reconciled at least once.
+    ''' The wizard has already stamped the reconciled account's last reconciled date; the register
+    ''' is redrawn to show the Reconciled rows.
     ''' </summary>
     Private Sub RecWizardClosed()
         Try
             RefreshTransactions(Nothing)
-            Dim _act As New Account
-            _act = DBManager.GetAccount(actReg.actCmb.Text)
-            _act.LastReconciledDate = Now
-            _act.EverReconciled = True
-            Console.WriteLine(DBManager.UpdateAccount(_act))
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
         End Try

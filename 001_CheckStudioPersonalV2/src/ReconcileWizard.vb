@@ -69,6 +69,7 @@ Public Class ReconcileWizard
             ' A zero difference finishes the wizard without opening the fix form. Any other value
             ' opens it, showing a negative difference in red and in parentheses.
             If DifferenceBalance = 0 Then
+                FinishReconcile()
                 MessageBox.Show("The account has been reconciled!", "Account Reconciled", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Me.Dispose()
                 Exit Sub
@@ -365,15 +366,16 @@ Public Class ReconcileWizard
     ''' <summary>
     ''' The amount and type are read before the adjustment is added, because DifferenceBalance is
     ''' recomputed from the account's cleared balance on every read. A positive difference becomes
-    ''' Income and a negative one Expense, with the amount kept signed. For example, a statement of
-    ''' 1,250.00 against 1,300.00 cleared gives an Expense of -50.00.
+    ''' Income and a negative one Expense, each of the difference's size, so the cleared balance
+    ''' lands on the statement. For example, a statement of 1,250.00 against 1,300.00 cleared gives
+    ''' an Expense of 50.00.
     ''' </summary>
     Private Sub FixAutoAdjust(ByVal fixForm As ReconcileFixForm)
         Try
 
             Dim tNew As New Transaction
             tNew.TransactionStatus = Transaction.TransactionStatuses.Reconciled
-            tNew.Amount = DifferenceBalance
+            tNew.Amount = Math.Abs(DifferenceBalance)
 
             Dim p As New Payee
             p.Name = "Not Applicable - Account Adjustment"
@@ -405,11 +407,28 @@ Public Class ReconcileWizard
             cP.CategoryID = tc.ID
             tNew.Categories.Add(cP)
 
-            ' The adjustment is created with Reconciled status, so the loop below leaves it alone.
+            ' The adjustment is created with Reconciled status, so FinishReconcile leaves it alone.
             DBManager.GetAccount(accountList.Text).Transactions.Add(tNew)
 
             tNew.CreatedOn = Now
 
+            FinishReconcile()
+
+            fixForm.Close()
+
+            MessageBox.Show("Your account has been reconciled", "Account Reconciled", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Me.Dispose()
+        Catch ex As Exception
+            Console.WriteLine(ex.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Turns every Cleared transaction of the account Reconciled, stamps the account's last
+    ''' reconciled date and raises ReconcileDone.
+    ''' </summary>
+    Private Sub FinishReconcile()
+        Try
             Dim x As Integer
             For x = 0 To DBManager.GetAccount(accountList.Text).Transactions.Count - 1
                 If DBManager.GetAccount(accountList.Text).Transactions(x).TransactionStatus = Transaction.TransactionStatuses.Cleared Then
@@ -422,12 +441,12 @@ Public Class ReconcileWizard
                 End If
             Next
 
+            Dim act As Account = DBManager.GetAccount(accountList.Text)
+            act.LastReconciledDate = Now
+            act.EverReconciled = True
+            DBManager.UpdateAccount(act)
+
             RaiseEvent ReconcileDone()
-
-            fixForm.Close()
-
-            MessageBox.Show("Your account has been reconciled", "Account Reconciled", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Me.Dispose()
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
         End Try
