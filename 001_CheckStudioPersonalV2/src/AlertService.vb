@@ -40,6 +40,8 @@ Partial Public Class AlertService
     Public Sub New(ByVal owner As MainForm)
         Try
             _owner = owner
+            ' A click on one of the owner's alerts raises LoadScheduler.
+            AddHandler owner.DesktopAlert1.AlertActivated, AddressOf ShowAlertID
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
         End Try

@@ -117,7 +117,8 @@ Public Class ScheduledPaymentEditor
     End Sub
 
     Private Sub ScheduledPaymentEditor_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        LoadDefaults()
+        ' In edit mode the pane handler has already filled in the stored reminder.
+        If Not EditMode Then LoadDefaults()
         LoadAccounts()
         LoadPayees()
         ' Edit mode skips this step, so the category list is filled only when LoadCategories is

@@ -177,9 +177,9 @@ Public Class ScheduledPaymentPaneHandler
                     Editor.payeeBox.Text = DBManager.GetPayee(payment.Transaction.PayeeID).Name
                     Editor.amountBox.Text = payment.Transaction.Amount
                     Editor.memoBox.Text = payment.Transaction.Memo
-                    ' The first five number types are picked by position, so numberBox must keep
-                    ' NextCheck, ATM, Draft, CreditCard, Transfer at indexes 0 to 4. The rest are
-                    ' matched by item text, which must be spelled exactly as below.
+                    ' The first three number types are picked by position, so numberBox must keep
+                    ' NextCheck, ATM, Draft at indexes 0 to 2. The rest are matched by item text,
+                    ' which must be spelled exactly as below.
                     Select Case payment.Transaction.TransactionNumberType
                         Case Transaction.TransactionNumberTypes.NextCheck
                             Editor.numberBox.SelectedIndex = 0
@@ -188,9 +188,9 @@ Public Class ScheduledPaymentPaneHandler
                         Case Transaction.TransactionNumberTypes.Draft
                             Editor.numberBox.SelectedIndex = 2
                         Case Transaction.TransactionNumberTypes.CreditCard
-                            Editor.numberBox.SelectedIndex = 3
+                            Editor.numberBox.SelectedItem = "Credit Card"
                         Case Transaction.TransactionNumberTypes.Transfer
-                            Editor.numberBox.SelectedIndex = 4
+                            Editor.numberBox.SelectedItem = "Transfer"
                         Case Transaction.TransactionNumberTypes.Adjustment
                             Editor.numberBox.SelectedItem = "Adjustment"
                         Case Transaction.TransactionNumberTypes.Deposit
@@ -211,11 +211,11 @@ Public Class ScheduledPaymentPaneHandler
                     Editor.indefinateCheckbox.Checked = payment.PayIndefinately
                     Editor.alertCheckbox.Checked = payment.AlertUser
                     Editor.alertCount.Value = payment.PrecedingTime
-                    ' Same index-as-enum mapping: alertType and alertEveryType items must follow
-                    ' the order of PrecedingType and SecondaryAlertType values.
-                    Editor.alertType.SelectedIndex = payment.PrecedingType
+                    ' alertType and alertEveryType list Minute, Hour, Day, Week, Month, Year, which
+                    ' is RecurrenceTypes' order moved on by two (Daily 0 is item 2, Minute 4 item 0).
+                    Editor.alertType.SelectedIndex = (payment.PrecedingType + 2) Mod 6
                     Editor.alertEveryCount.Value = payment.SecondaryAlertCount
-                    Editor.alertEveryType.SelectedIndex = payment.SecondaryAlertType
+                    Editor.alertEveryType.SelectedIndex = (payment.SecondaryAlertType + 2) Mod 6
                     Editor.donotAlertTwiceCheckbox.Checked = payment.DoNotAlertTwice
                     TransactionCategory.FillCategoryComboBox(Editor.categoryBox, True)
 

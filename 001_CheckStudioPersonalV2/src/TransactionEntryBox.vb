@@ -309,6 +309,8 @@ Public Class TransactionEntryBox
             categoryBox.Text = ""
             ' The date resets to the current time.
             DateTimePicker1.Value = Now
+            ' A recorded reminder is done with, so later entries do not move its next date.
+            PaymentID = -1
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
         End Try
