@@ -25,20 +25,26 @@ Friend Class DialogAnswers
         If _answers.Count = 0 Then Return
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             If f.Visible AndAlso f.Text = _answers.Peek()(0) Then
-                Dim b As Button = FindButton(f, _answers.Peek()(1))
-                If b IsNot Nothing Then
+                Dim click As Action = FindButton(f, _answers.Peek()(1))
+                If click IsNot Nothing Then
                     _answers.Dequeue()
-                    b.PerformClick()
+                    click()
                     Return
                 End If
             End If
         Next
     End Sub
 
-    Private Shared Function FindButton(ByVal parent As Control, ByVal text As String) As Button
+    ''' <summary>A button or tool strip button with the text, its "&" left out.</summary>
+    Private Shared Function FindButton(ByVal parent As Control, ByVal text As String) As Action
         For Each c As Control In parent.Controls
-            If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = text Then Return CType(c, Button)
-            Dim inner As Button = FindButton(c, text)
+            If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = text Then Return AddressOf CType(c, Button).PerformClick
+            If TypeOf c Is ToolStrip Then
+                For Each item As ToolStripItem In CType(c, ToolStrip).Items
+                    If item.Text.Replace("&", "") = text Then Return AddressOf item.PerformClick
+                Next
+            End If
+            Dim inner As Action = FindButton(c, text)
             If inner IsNot Nothing Then Return inner
         Next
         Return Nothing

@@ -1,0 +1,220 @@
+Imports System.Reflection
+
+Public Class RemindersTests
+
+    Private Shared Function NewAccount(ByVal name As String) As Integer
+        DBManager.AddAccount(New Account With {.Name = name, .StartingBalance = 1000})
+        Return DBManager.GetAccount(name).ID
+    End Function
+
+    ''' <summary>A user who may see every account, logged in.</summary>
+    Private Shared Sub LogInNewUser()
+        DBManager.AddUser(New User With {.FullName = "Ann"}, True, -1)
+        DBManager.CurrentUser = DBManager.GetUser("Ann").ID
+    End Sub
+
+    Private Shared Function NewReminder(ByVal accountID As Integer, ByVal name As String, ByVal nextPayDate As Date) As ScheduledPayment
+        Dim pm As New ScheduledPayment With {.Name = name, .NextPayDate = nextPayDate, .StartDate = nextPayDate, .StopDate = nextPayDate.AddYears(1),
+            .RecurrenceType = ScheduledPayment.RecurrenceTypes.Monthly, .RecurrenceCount = 1,
+            .PrecedingType = ScheduledPayment.RecurrenceTypes.Daily, .PrecedingTime = 3,
+            .SecondaryAlertType = ScheduledPayment.RecurrenceTypes.Hour, .SecondaryAlertCount = 1,
+            .LastAlerted = Now.AddYears(-1)}
+        pm.Transaction.Amount = 500
+        Return pm
+    End Function
+
+    Private Shared Function AlertWindows() As List(Of Form)
+        Return Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "AlertWindow").ToList
+    End Function
+
+    ''' <summary>
+    ''' Runs the alert service on a main window for one pass, or until an alert pops, then clicks
+    ''' each alert window and returns the alerts the clicks raised through LoadScheduler.
+    ''' </summary>
+    Private Shared Function RunAlerts(ByVal untilAlert As Boolean) As List(Of CSAlert)
+        Dim clicked As New List(Of CSAlert)
+        Using owner As New MainForm
+            Dim handle As IntPtr = owner.Handle
+            Dim service As New AlertService(owner)
+            AddHandler service.LoadScheduler, Sub(a As CSAlert) clicked.Add(a)
+            service.StartService()
+            Dim stopAt As Date = Now.AddSeconds(If(untilAlert, 5, 1.5))
+            Do While Now < stopAt AndAlso Not (untilAlert AndAlso AlertWindows.Count > 0)
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+            service.StopService()
+            For Each w As Form In AlertWindows()
+                Assert.Equal(New Size(280, 90), w.Size)
+                GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 100, 50, 0)})
+            Next
+            ' The polling thread ends within a second of the stop, before the next test's store.
+            Dim ended As Date = Now.AddSeconds(1.5)
+            Do While Now < ended
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+        End Using
+        Return clicked
+    End Function
+
+    <Fact>
+    Public Sub DueReminderPopsAnAlertThatOpensItsPayment()
+        TestStore.Fresh()
+        Dim gym As Integer = NewAccount("Savings")
+        Dim checking As Integer = NewAccount("Checking")
+        DBManager.AddScheduledPayment(gym, NewReminder(gym, "Gym", Today.AddDays(30)), True, -1)
+        DBManager.AddScheduledPayment(checking, NewReminder(checking, "Rent", Today.AddDays(1)), True, -1)
+
+        Dim clicked As List(Of CSAlert) = RunAlerts(True)
+
+        Dim alert As CSAlert = Assert.Single(clicked)
+        Assert.Equal(checking, alert.AccountID)
+        Assert.Equal(DBManager.GetScheduledPayment(checking, "Rent").ID, alert.AlertID)
+        Assert.Contains("Rent", alert.Text)
+        Assert.True(DBManager.GetScheduledPayment(checking, "Rent").ShownInitialAlert)
+    End Sub
+
+    <Theory>
+    <InlineData(10, False, False, 0, False)>
+    <InlineData(1, True, True, 5, False)>
+    <InlineData(1, True, False, 2, True)>
+    <InlineData(1, True, False, 0, False)>
+    Public Sub ReminderAlertsOnlyInsideItsWindowAndRepeatInterval(ByVal daysAhead As Integer, ByVal shown As Boolean, ByVal doNotAlertTwice As Boolean, ByVal hoursSinceAlert As Integer, ByVal alerts As Boolean)
+        TestStore.Fresh()
+        Dim id As Integer = NewAccount("Checking")
+        Dim pm As ScheduledPayment = NewReminder(id, "Rent", Today.AddDays(daysAhead))
+        pm.ShownInitialAlert = shown
+        pm.DoNotAlertTwice = doNotAlertTwice
+        pm.LastAlerted = Now.AddHours(-hoursSinceAlert).AddMinutes(-1)
+        DBManager.AddScheduledPayment(id, pm, True, -1)
+
+        Assert.Equal(alerts, RunAlerts(alerts).Count = 1)
+    End Sub
+
+    <Fact>
+    Public Sub BudgetRollsIntoThePeriodHoldingTodayAndAlerts()
+        TestStore.Fresh()
+        Dim start As Date = Today.AddDays(-20)
+        DBManager.AddBudget(New Budget With {.Name = "Food", .Frequency = Budget.FrequencyTypes.Weekly, .StartDate = start, .LastStartDate = start, .NoEndDate = True}, True, -1)
+
+        Dim alert As CSAlert = Assert.Single(RunAlerts(True))
+
+        TestStore.Reload()
+        Dim food As Budget = DBManager.GetBudget("Food")
+        Assert.Equal(Today.AddDays(-6), food.LastStartDate)
+        Assert.Equal(food.ID, alert.AlertID)
+        Assert.Equal(-1, alert.AccountID)
+    End Sub
+
+    <Fact>
+    Public Sub BudgetTotalsSumPlannedAndActualPerCategoryType()
+        TestStore.Fresh()
+        Dim id As Integer = NewAccount("Checking")
+        LogInNewUser()
+        DBManager.AddTransactionCategory(New TransactionCategory With {.Name = "Groceries", .Type = Transaction.TransactionTypes.Expense}, True, -1)
+        DBManager.AddTransactionCategory(New TransactionCategory With {.Name = "Salary", .Type = Transaction.TransactionTypes.Income}, True, -1)
+        Dim groceries As Integer = DBManager.GetTransactionCategory("Groceries").ID
+        Dim salary As Integer = DBManager.GetTransactionCategory("Salary").ID
+        Spend(id, Transaction.TransactionTypes.Expense, 120, groceries, Now.AddDays(-2))
+        Spend(id, Transaction.TransactionTypes.Income, 20, groceries, Now.AddDays(-1))
+        Spend(id, Transaction.TransactionTypes.Income, 1500, salary, Now.AddDays(-1))
+        Spend(id, Transaction.TransactionTypes.Expense, 999, groceries, Now.AddDays(-40))
+        Dim b As New Budget With {.Name = "Monthly", .LastStartDate = Today.AddDays(-10), .NoEndDate = True}
+        b.Categories.Add(New CategoryPortion With {.CategoryID = groceries, .Amount = 300})
+        b.Categories.Add(New CategoryPortion With {.CategoryID = salary, .Amount = 2000})
+
+        Assert.Equal(300D, b.GetBudgetTotal(Transaction.TransactionTypes.Expense))
+        Assert.Equal(2000D, b.GetBudgetTotal(Transaction.TransactionTypes.Income))
+        Assert.Equal(100D, b.GetActualBudgetTotal(Transaction.TransactionTypes.Expense))
+        Assert.Equal(1500D, b.GetActualBudgetTotal(Transaction.TransactionTypes.Income))
+    End Sub
+
+    Private Shared Sub Spend(ByVal accountID As Integer, ByVal type As Transaction.TransactionTypes, ByVal amount As Double, ByVal categoryID As Integer, ByVal createdOn As Date)
+        Dim t As New Transaction With {.TransactionType = type, .Amount = amount, .CreatedOn = createdOn}
+        t.Categories.Add(New CategoryPortion With {.CategoryID = categoryID, .Amount = amount})
+        DBManager.AddTransaction(accountID, t, True, -1)
+    End Sub
+
+    ''' <summary>
+    ''' Saves an ATM withdrawal of 500 to Landlord from the entry box, as the register's Save does.
+    ''' </summary>
+    Private Shared Sub SaveEntry(ByVal box As TransactionEntryBox)
+        box.typeBox.SelectedIndex = 0
+        box.numberBox.SelectedItem = "ATM"
+        box.payeeBox.Text = "Landlord"
+        box.amountBox.Text = "500"
+        box.saveBut.PerformClick()
+    End Sub
+
+    <Theory>
+    <InlineData(ScheduledPayment.RecurrenceTypes.Daily, 3, "2026-01-04")>
+    <InlineData(ScheduledPayment.RecurrenceTypes.Weekly, 2, "2026-01-15")>
+    <InlineData(ScheduledPayment.RecurrenceTypes.Monthly, 1, "2026-02-01")>
+    <InlineData(ScheduledPayment.RecurrenceTypes.Yearly, 1, "2027-01-01")>
+    Public Sub RecordingAReminderMovesItsNextDateByOnePeriod(ByVal period As ScheduledPayment.RecurrenceTypes, ByVal count As Integer, ByVal expected As String)
+        TestStore.Fresh()
+        Dim id As Integer = NewAccount("Checking")
+        Dim pm As ScheduledPayment = NewReminder(id, "Rent", New Date(2026, 1, 1))
+        pm.RecurrenceType = period
+        pm.RecurrenceCount = count
+        DBManager.AddScheduledPayment(id, pm, True, -1)
+
+        Using host As New Form
+            Dim box As New TransactionEntryBox With {.AccountID = id}
+            host.Controls.Add(box)
+            host.Show()
+            box.PaymentID = DBManager.GetScheduledPayment(id, "Rent").ID
+            SaveEntry(box)
+            ' A later ordinary entry leaves the reminder alone.
+            SaveEntry(box)
+        End Using
+
+        TestStore.Reload()
+        Assert.Equal(2, DBManager.GetAccount(id).Transactions.Count)
+        Assert.Equal(Date.Parse(expected), DBManager.GetScheduledPayment(id, "Rent").NextPayDate)
+    End Sub
+
+    <Fact>
+    Public Sub EditingAReminderKeepsWhatWasStored()
+        TestStore.Fresh()
+        Dim id As Integer = NewAccount("Checking")
+        LogInNewUser()
+        DBManager.AddPayee(New Payee With {.Name = "Card Co"}, True, -1)
+        Dim pm As ScheduledPayment = NewReminder(id, "Card", Today.AddDays(10))
+        pm.RecurrenceType = ScheduledPayment.RecurrenceTypes.Weekly
+        pm.RecurrenceCount = 2
+        pm.AlertUser = True
+        pm.PrecedingType = ScheduledPayment.RecurrenceTypes.Hour
+        pm.PrecedingTime = 5
+        pm.SecondaryAlertType = ScheduledPayment.RecurrenceTypes.Daily
+        pm.SecondaryAlertCount = 2
+        pm.Transaction.PayeeID = DBManager.GetPayee("Card Co").ID
+        pm.Transaction.TransactionNumberType = Transaction.TransactionNumberTypes.CreditCard
+        DBManager.AddScheduledPayment(id, pm, True, -1)
+        Dim stored As ScheduledPayment = DBManager.GetScheduledPayment(id, "Card")
+
+        Dim pane As New TD.Eyefinder.HeaderControl
+        Dim handler As New ScheduledPaymentPaneHandler(pane)
+        handler.LoadPaymentPane()
+        Cards(pane).Single.Selected = True
+        Using dialogs As New DialogAnswers("Transaction Reminder Editor", "Save and Close")
+            handler.OpenSelectedForEditing()
+            Assert.True(dialogs.AllAnswered)
+        End Using
+
+        TestStore.Reload()
+        Dim edited As ScheduledPayment = DBManager.GetScheduledPayment(id, "Card")
+        Assert.Equal(stored, edited)
+        Assert.Equal(Transaction.TransactionNumberTypes.CreditCard, edited.Transaction.TransactionNumberType)
+    End Sub
+
+    Private Shared Function Cards(ByVal parent As Control) As List(Of ScheduledPaymentDisplayCard)
+        Dim found As New List(Of ScheduledPaymentDisplayCard)
+        For Each c As Control In parent.Controls
+            If TypeOf c Is ScheduledPaymentDisplayCard Then found.Add(CType(c, ScheduledPaymentDisplayCard))
+            found.AddRange(Cards(c))
+        Next
+        Return found
+    End Function
+End Class
