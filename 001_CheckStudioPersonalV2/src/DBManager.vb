@@ -1630,7 +1630,7 @@ Public Class DBManager
 #Region "Backup and Restore Functions"
     Friend Shared Sub ExecuteBackup(ByVal FName As String, Optional ByVal AutoBackup As Boolean = False)
         Try
-            FName = Replace(UCase(FName), ".VDB3", "")
+            FName = Replace(FName, ".vdb3", "", Compare:=CompareMethod.Text)
             File.Copy(SQLSDF, FName & ".vdb3")
             If AutoBackup = False Then MessageBox.Show("Backup Complete!", "Backup Successful", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception

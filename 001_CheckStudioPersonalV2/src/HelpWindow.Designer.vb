@@ -19,14 +19,16 @@ Partial Class HelpWindow
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.WebBrowser1 = New System.Windows.Forms.WebBrowser
+        Me.WebBrowser1 = New HelpPageView
         Me.SuspendLayout()
         '
         'WebBrowser1
         '
         Me.WebBrowser1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.WebBrowser1.Location = New System.Drawing.Point(0, 0)
-        Me.WebBrowser1.MinimumSize = New System.Drawing.Size(20, 20)
+        Me.WebBrowser1.Multiline = True
+        Me.WebBrowser1.ReadOnly = True
+        Me.WebBrowser1.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.WebBrowser1.Name = "WebBrowser1"
         Me.WebBrowser1.Size = New System.Drawing.Size(640, 480)
         Me.WebBrowser1.TabIndex = 0
@@ -43,5 +45,5 @@ Partial Class HelpWindow
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
+    Friend WithEvents WebBrowser1 As HelpPageView
 End Class

@@ -127,6 +127,7 @@ Public Class UserPaneHandler
                     frmEdit.userID.Text = tmpUser.UserID.Trim
                     frmEdit.userPass.Text = tmpUser.Password.Trim
                     frmEdit.userAddress.Text = tmpUser.Address.Trim
+                    frmEdit.userComments.Text = tmpUser.Comments.Trim
 
                     frmEdit.createReports.Checked = tmpUser.SecurityRights.Reports
                     frmEdit.printChecks.Checked = tmpUser.SecurityRights.Checks
