@@ -176,6 +176,31 @@ Public Class RemindersTests
     End Sub
 
     <Fact>
+    Public Sub SchedulingAReminderStoresItWithTheChosenCategory()
+        TestStore.Fresh()
+        Dim id As Integer = NewAccount("Checking")
+        DBManager.AddTransactionCategory(New TransactionCategory With {.Name = "Housing", .Type = Transaction.TransactionTypes.Expense}, True, -1)
+
+        Using editor As New ScheduledPaymentEditor
+            editor.Show()
+            editor.paymentNamebox.Text = "Rent"
+            editor.accountBox.Text = "Checking"
+            editor.typeBox.SelectedIndex = 0
+            editor.numberBox.SelectedItem = "ATM"
+            editor.payeeBox.Text = "Landlord"
+            editor.categoryBox.SelectedIndex = 0
+            editor.amountBox.Text = "750"
+            editor.SaveToolStripButton.PerformClick()
+        End Using
+
+        TestStore.Reload()
+        Dim rent As ScheduledPayment = DBManager.GetScheduledPayment(id, "Rent")
+        Assert.Equal(750, rent.Transaction.Amount)
+        Assert.Equal(ScheduledPayment.RecurrenceTypes.Monthly, rent.RecurrenceType)
+        Assert.Equal("Housing", DBManager.GetTransactionCategory(Assert.Single(rent.Transaction.Categories).CategoryID).Name)
+    End Sub
+
+    <Fact>
     Public Sub EditingAReminderKeepsWhatWasStored()
         TestStore.Fresh()
         Dim id As Integer = NewAccount("Checking")

@@ -362,9 +362,10 @@ Public Class ScheduledPaymentEditor
             ret.NextPayDate = ret.StartDate
             ret.LastAlerted = DateAdd(DateInterval.Year, -1, Now)
             ret.ShownInitialAlert = False
-            ' Index 0 takes the split portions gathered from the split dialog. Any other selection
-            ' stores one portion carrying the whole amount.
-            If categoryBox.SelectedIndex = 0 Then
+            ' Index 0 takes the split portions gathered from the split dialog, when the list has
+            ' that entry (with ShowSplitter). Any other selection stores one portion carrying the
+            ' whole amount.
+            If categoryBox.SelectedIndex = 0 And ShowSplitter Then
                 For Each catPortion As CategoryPortion In CatPortions
                     ret.Transaction.Categories.Add(catPortion)
                 Next
