@@ -268,9 +268,10 @@ Public Class Account
             Try
                 Dim curFundsInAccount As Decimal = Me.StartingBalance
                 For Each tran In Me.Transactions
-                    ' Status is not checked here, so void entries count, and every type other than
+                    ' Void entries are skipped, as in AccountBalance, and every type other than
                     ' Expense adds to the balance.
-                    If tran.TransactionType = Transaction.TransactionTypes.Expense Then
+                    If tran.TransactionStatus = Transaction.TransactionStatuses.Void Then
+                    ElseIf tran.TransactionType = Transaction.TransactionTypes.Expense Then
                         curFundsInAccount = curFundsInAccount - tran.Amount
                     Else
                         curFundsInAccount = curFundsInAccount + tran.Amount

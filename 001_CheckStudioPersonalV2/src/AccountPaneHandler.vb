@@ -224,7 +224,7 @@ Public Class AccountPaneHandler
                         _card.accountBalanceLabel.Text = "$" + FormatNumber(_accountBalance, 2, TriState.True, TriState.False, TriState.True)
                     Else
                         _card.accountBalanceLabel.ForeColor = Color.Red
-                        _card.accountBalanceLabel.Text = "($" + FormatNumber(_accountBalance, 2, TriState.True, TriState.False, TriState.True) + ")"
+                        _card.accountBalanceLabel.Text = "($" + FormatNumber(-1 * _accountBalance, 2, TriState.True, TriState.False, TriState.True) + ")"
                     End If
 
                     ' Description lines are joined with no separator, and Nothing lines are
@@ -978,7 +978,7 @@ Public Class AccountPaneHandler
                             ' When outside is True the transaction is added to the table. It stays
                             ' False when the date test rejects the transaction.
                             Dim outside As Boolean = False
-                            If actReg.dateSel.SelectedIndex <> 4 Then
+                            If actReg.dateSel.SelectedIndex <> 6 Then
                                 If DateDiff(DateInterval.Day, CDate(fromDate.ToShortDateString + " 12:00:00AM"), CDate(toDate.ToShortDateString + " 11:59:59PM")) <= -1 Then
                                     outside = True
                                 ElseIf (DateDiff(DateInterval.Day, CDate(fromDate.ToShortDateString + " 12:00:00AM"), CDate(_trans.CreatedOn.ToShortDateString + " 11:59:59PM")) >= 0) And (DateDiff(DateInterval.Day, CDate(toDate.ToShortDateString + " 12:00:00AM"), CDate(_trans.CreatedOn.ToShortDateString + " 11:59:59PM")) <= 0) Then
@@ -1011,6 +1011,8 @@ Public Class AccountPaneHandler
                                         _temp = "Interest"
                                     Case Transaction.TransactionNumberTypes.Transfer
                                         _temp = "Transfer"
+                                    Case Transaction.TransactionNumberTypes.Cash
+                                        _temp = "Cash"
                                     Case Transaction.TransactionNumberTypes.Blank
                                         _temp = ""
                                     Case Else

@@ -37,14 +37,14 @@ Public Class PayeeEditor
 
     Private Sub editPayee_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles editPayee.Click
         Try
-            If payeesList.SelectedItems.Count > 0 Then
-                If Not Editing Then
-                    BeginEditing()
-                Else
-                    If ValidatePayee() Then
-                        Save()
-                    End If
+            ' The list is disabled while a payee is being edited or a new one entered, and this
+            ' button then saves it.
+            If Editing Or Not payeesList.Enabled Then
+                If ValidatePayee() Then
+                    Save()
                 End If
+            ElseIf payeesList.SelectedItems.Count > 0 Then
+                BeginEditing()
             End If
         Catch ex As Exception
             Console.WriteLine(ex.ToString())
@@ -246,6 +246,11 @@ Public Class PayeeEditor
 
     Private Sub newPayee_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles newPayee.Click
         Try
+            payeeName.Text = ""
+            payeeAddress.Text = ""
+            emailAddress.Text = ""
+            phoneBox.Text = ""
+            commentsBox.Text = ""
             BeginEditing(True)
         Catch ex As Exception
 

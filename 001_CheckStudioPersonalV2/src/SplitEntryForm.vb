@@ -94,6 +94,7 @@ Public Class SplitEntryForm
                         Next
                         splitList.Items().Remove(splitList.SelectedItems.Item(i1))
                     Next
+                    RefreshList()
                 End If
 
             End If
