@@ -797,6 +797,7 @@ Public Class AccountPaneHandler
                     ' order of TransactionTypes and TransactionNumberTypes. A CheckNumber of zero
                     ' or more is shown as text; a negative one falls back to the number type.
                     transactionEntry.typeBox.SelectedIndex = CInt(_t.TransactionType)
+                    transactionEntry.numberBox.SelectedIndex = -1
                     If _t.CheckNumber >= 0 Then
                         transactionEntry.numberBox.Text = CStr(_t.CheckNumber)
                     Else

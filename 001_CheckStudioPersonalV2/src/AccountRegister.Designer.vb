@@ -69,11 +69,13 @@ Partial Class AccountRegister
         '
         'balanceLabel
         '
-        Me.balanceLabel.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.balanceLabel.AutoSize = True
+        Me.balanceLabel.Dock = System.Windows.Forms.DockStyle.Right
         Me.balanceLabel.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.balanceLabel.Location = New System.Drawing.Point(480, 8)
+        Me.balanceLabel.Location = New System.Drawing.Point(596, 0)
         Me.balanceLabel.Name = "balanceLabel"
-        Me.balanceLabel.Size = New System.Drawing.Size(215, 15)
+        Me.balanceLabel.Padding = New System.Windows.Forms.Padding(0, 8, 4, 0)
+        Me.balanceLabel.Size = New System.Drawing.Size(104, 30)
         Me.balanceLabel.TabIndex = 5
         Me.balanceLabel.Text = "Account Balance:"
         Me.balanceLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -81,11 +83,11 @@ Partial Class AccountRegister
         'enableGrouping
         '
         Me.enableGrouping.AutoSize = True
-        Me.enableGrouping.Location = New System.Drawing.Point(385, 7)
+        Me.enableGrouping.Location = New System.Drawing.Point(382, 7)
         Me.enableGrouping.Name = "enableGrouping"
-        Me.enableGrouping.Size = New System.Drawing.Size(95, 17)
+        Me.enableGrouping.Size = New System.Drawing.Size(55, 17)
         Me.enableGrouping.TabIndex = 4
-        Me.enableGrouping.Text = "Group Rows"
+        Me.enableGrouping.Text = "Group"
         Me.enableGrouping.UseVisualStyleBackColor = True
         '
         'dateSel

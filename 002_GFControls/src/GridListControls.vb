@@ -1,6 +1,8 @@
 Imports System.Collections.ObjectModel
 Imports System.Collections.Specialized
 Imports System.Data
+Imports System.Linq
+Imports System.Collections.Generic
 
 Namespace GridListControls
 
@@ -94,20 +96,21 @@ Namespace GridListControls
                 End Select
             Next
 
-            Dim view As DataView = _dataSource
+            Dim rows As IEnumerable(Of DataRowView) = _dataSource.Cast(Of DataRowView)()
             Dim groupCol As DataGridViewColumn = GroupColumn()
             If groupCol IsNot Nothing Then
-                ' The rows of one group must be next to each other, so the group column leads
-                ' the sort and the view's own sort orders the rows within a group.
-                If _sortColumns.Count = 0 OrElse _sortColumns.Keys(0) <> groupCol.Name Then
-                    Dim groupSort As String = groupCol.Name + " ASC"
-                    If _dataSource.Sort.Length > 0 Then groupSort += ", " + _dataSource.Sort
-                    view = New DataView(_dataSource.Table, _dataSource.RowFilter, groupSort, _dataSource.RowStateFilter)
+                ' The rows of one group must be next to each other. The stable ordering by group
+                ' keeps the view's own order within each group; dates group by day.
+                Dim key As Func(Of DataRowView, Object) = Function(r) GroupKey(r.Item(groupCol.Name))
+                If _sortColumns.Item(groupCol.Name) = "2" Then
+                    rows = rows.OrderByDescending(key)
+                Else
+                    rows = rows.OrderBy(key)
                 End If
             End If
 
             Dim lastGroup As String = Nothing
-            For Each drv As DataRowView In view
+            For Each drv As DataRowView In rows.ToList
                 If groupCol IsNot Nothing Then
                     Dim groupText As String = CellText(drv.Item(groupCol.Name))
                     If lastGroup Is Nothing OrElse groupText <> lastGroup Then
@@ -161,6 +164,12 @@ Namespace GridListControls
             Return Me.Columns(index)
         End Function
 
+        Private Function GroupKey(ByVal value As Object) As Object
+            If IsDBNull(value) Then Return Nothing
+            If TypeOf value Is Date Then Return CDate(value).Date
+            Return value
+        End Function
+
         Private Function CellText(ByVal value As Object) As String
             If value Is Nothing OrElse IsDBNull(value) Then Return ""
             If TypeOf value Is Date Then Return CDate(value).ToShortDateString
@@ -179,6 +188,17 @@ Namespace GridListControls
             _sortColumns.Clear()
             _sortColumns.Add(name, order)
             RaiseEvent RefreshDataSource(Me)
+        End Sub
+
+        ''' <summary>
+        ''' A right press on a selected row keeps the selection, so a menu acts on every selected row.
+        ''' </summary>
+        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+            If e.Button = MouseButtons.Right Then
+                Dim hit As HitTestInfo = Me.HitTest(e.X, e.Y)
+                If hit.RowIndex >= 0 AndAlso Me.Rows(hit.RowIndex).Selected Then Exit Sub
+            End If
+            MyBase.OnMouseDown(e)
         End Sub
 
         ''' <summary>
@@ -203,7 +223,6 @@ Namespace GridListControls
             Dim header As GroupRow = TryCast(Me.Rows.SharedRow(e.RowIndex), GroupRow)
             If header Is Nothing Then Exit Sub
             Dim bounds As Rectangle = e.RowBounds
-            bounds.Width = Math.Max(Me.Columns.GetColumnsWidth(DataGridViewElementStates.Visible) - Me.HorizontalScrollingOffset, 0)
             Dim back As Color = header.DefaultCellStyle.BackColor
             If header.Selected Then back = Me.DefaultCellStyle.SelectionBackColor
             Using b As New SolidBrush(back)
