@@ -658,8 +658,7 @@ Public Class ReportingPaneHandler
     End Sub
 
     ''' <summary>
-    ''' Sums category splits into one row per pair of account name and category name. Although the
-    ''' title says spending, splits of both category types get rows; CategoryType tells them apart.
+    ''' Sums splits in expense categories into one row per pair of account name and category name.
     ''' The first split seen for a pair supplies the row's date, ID, memo and payee.
     ''' </summary>
     Public Sub CreateSpendingByCategoryReport(Optional ByVal AccountID As Integer = -1)
@@ -768,6 +767,7 @@ Public Class ReportingPaneHandler
                         If hasData Then
                             ' go through all the transation detail
                             For Each trxCat In trx.Categories
+                                If DBManager.GetTransactionCategory(trxCat.CategoryID) Is Nothing OrElse DBManager.GetTransactionCategory(trxCat.CategoryID).Type <> Transaction.TransactionTypes.Expense Then Continue For
 
                                 Dim newDetail As Boolean = True
                                 ' Rows are matched by account name and category name. Two
@@ -1156,6 +1156,7 @@ Public Class ReportingPaneHandler
                         End If
 
 
+                        If DBManager.GetPayee(trx.PayeeID) IsNot Nothing Then trx.PayeeName = DBManager.GetPayee(trx.PayeeID).Name
                         ' Looked up before the date and payee checks. It only decides whether this
                         ' transaction starts a new row or adds to an existing one.
                         Dim newDetail As Boolean = True
@@ -1196,8 +1197,8 @@ Public Class ReportingPaneHandler
                                     If Not newDetail Then
                                         ' if we're editing an existing record...
                                         For Each irrrow As TransactionReportRecord In reportRows
-                                            If irrrow.PayeeName = trx.PayeeName Then
-                                                If trx.TransactionType = irrrow.CategoryType Then
+                                            If irrrow.AccountName = currentAccount.Name And irrrow.PayeeName = trx.PayeeName Then
+                                                If trx.TransactionType = DBManager.GetTransactionCategory(trxCat.CategoryID).Type Then
                                                     irrrow.CategoryAmount += trxCat.Amount
                                                 Else
                                                     irrrow.CategoryAmount -= trxCat.Amount
@@ -1206,7 +1207,7 @@ Public Class ReportingPaneHandler
                                         Next
                                         Continue For
                                     Else
-                                        trxReportRecord.CategoryAmount = trxCat.Amount
+                                        trxReportRecord.CategoryAmount += If(trx.TransactionType = DBManager.GetTransactionCategory(trxCat.CategoryID).Type, trxCat.Amount, -trxCat.Amount)
                                     End If
 
                                 End If
@@ -1381,9 +1382,8 @@ Public Class ReportingPaneHandler
     End Sub
 
     ''' <summary>
-    ''' Same row building as CreateSpendingByCategoryReport; only the report definition and title
-    ''' differ. Splits of both category types therefore get rows here too, with CategoryType telling
-    ''' them apart.
+    ''' Same row building as CreateSpendingByCategoryReport, but from splits in income categories;
+    ''' the report definition and title differ too.
     ''' </summary>
     Public Sub CreateIncomeByCategoryReport(Optional ByVal AccountID As Integer = -1)
         Try
@@ -1488,6 +1488,7 @@ Public Class ReportingPaneHandler
                         If hasData Then
                             ' go through all the transation detail
                             For Each trxCat In trx.Categories
+                                If DBManager.GetTransactionCategory(trxCat.CategoryID) Is Nothing OrElse DBManager.GetTransactionCategory(trxCat.CategoryID).Type <> Transaction.TransactionTypes.Income Then Continue For
 
                                 Dim newDetail As Boolean = True
                                 For Each irrrow As TransactionReportRecord In reportRows
@@ -1862,6 +1863,7 @@ Public Class ReportingPaneHandler
                         End If
 
 
+                        If DBManager.GetPayee(trx.PayeeID) IsNot Nothing Then trx.PayeeName = DBManager.GetPayee(trx.PayeeID).Name
                         Dim newDetail As Boolean = True
                         For Each irrrow As TransactionReportRecord In reportRows
                             If irrrow.AccountName = currentAccount.Name And irrrow.PayeeName = trx.PayeeName Then
@@ -1898,8 +1900,8 @@ Public Class ReportingPaneHandler
                                     If Not newDetail Then
                                         ' if we're editing an existing record...
                                         For Each irrrow As TransactionReportRecord In reportRows
-                                            If irrrow.PayeeName = trx.PayeeName Then
-                                                If trx.TransactionType = irrrow.CategoryType Then
+                                            If irrrow.AccountName = currentAccount.Name And irrrow.PayeeName = trx.PayeeName Then
+                                                If trx.TransactionType = DBManager.GetTransactionCategory(trxCat.CategoryID).Type Then
                                                     irrrow.CategoryAmount += trxCat.Amount
                                                 Else
                                                     irrrow.CategoryAmount -= trxCat.Amount
@@ -1908,7 +1910,7 @@ Public Class ReportingPaneHandler
                                         Next
                                         Continue For
                                     Else
-                                        trxReportRecord.CategoryAmount = trxCat.Amount
+                                        trxReportRecord.CategoryAmount += If(trx.TransactionType = DBManager.GetTransactionCategory(trxCat.CategoryID).Type, trxCat.Amount, -trxCat.Amount)
                                     End If
 
                                 End If
