@@ -168,6 +168,7 @@ Partial Public Class MainForm
     Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If _alerts Is Nothing Then Return
         _alerts.StopService()
+        _alerts = Nothing
         If My.Settings.AutoBackup Then DBManager.AutomaticBackup()
     End Sub
 #End Region
