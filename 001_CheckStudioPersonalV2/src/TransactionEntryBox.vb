@@ -307,7 +307,6 @@ Public Class TransactionEntryBox
             memoBox.Text = ""
             categoryBox.SelectedItem = Nothing
             categoryBox.Text = ""
-            CatPortions.Clear()
             ' The date resets to the current time.
             DateTimePicker1.Value = Now
         Catch ex As Exception

@@ -1,0 +1,400 @@
+Imports System.Data
+Imports GFControls.GridListControls
+
+''' <summary>
+''' Accounts, the register and its transactions, categories, payees and banks, driven through the
+''' AccountPaneHandler on a shown form as the main window uses it, and through DBManager.
+''' </summary>
+Public Class AccountsTests
+    Implements IDisposable
+    Private _form As Form
+    Private _header As TD.Eyefinder.HeaderControl
+    Private _handler As AccountPaneHandler
+    Private _food As Integer
+    Private _home As Integer
+    Private _grocer As Integer
+
+    Private Function Add(ByVal account As String, ByVal day As Date, ByVal type As Transaction.TransactionTypes, ByVal amount As Double, Optional ByVal status As Transaction.TransactionStatuses = Transaction.TransactionStatuses.Unreconciled) As Transaction
+        Dim trx As New Transaction With {.TransactionType = type, .Amount = amount, .CreatedOn = day, .PayeeID = _grocer, .TransactionStatus = status}
+        trx.Categories.Add(New CategoryPortion With {.CategoryID = _food, .Amount = amount})
+        DBManager.AddTransaction(DBManager.GetAccount(account).ID, trx, True)
+        Return trx
+    End Function
+
+    ''' <summary>
+    ''' Fresh store with Checking (start 100) and Savings (start 0), a user who may see both, a
+    ''' payee, two categories and the account pane on a shown form.
+    ''' </summary>
+    Private Sub Setup()
+        TestStore.Fresh()
+        DBManager.AddAccount(New Account With {.Name = "Checking", .StartingBalance = 100})
+        DBManager.AddAccount(New Account With {.Name = "Savings"})
+        DBManager.AddTransactionCategory(New TransactionCategory With {.Name = "Food", .Type = Transaction.TransactionTypes.Expense}, True)
+        DBManager.AddTransactionCategory(New TransactionCategory With {.Name = "Home", .Type = Transaction.TransactionTypes.Expense}, True)
+        DBManager.AddPayee(New Payee With {.Name = "Grocer"}, True)
+        _food = CInt(DBManager.GetTransactionCategory("Food").ID)
+        _home = CInt(DBManager.GetTransactionCategory("Home").ID)
+        _grocer = DBManager.GetPayee("Grocer").ID
+        DBManager.AddUser(New User With {.UserID = "pat", .FullName = "Pat"}, True)
+        DBManager.CurrentUser = DBManager.Users(0).ID
+
+        _header = New TD.Eyefinder.HeaderControl With {.Dock = DockStyle.Fill}
+        _form = New Form With {.Size = New Size(900, 600)}
+        _form.Controls.Add(_header)
+        _form.Show()
+        _handler = New AccountPaneHandler(_header)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If _form IsNot Nothing Then _form.Dispose()
+    End Sub
+
+    Private Function Register(Optional ByVal account As String = "Checking") As AccountRegister
+        _handler.LoadAccountRegisterScreen(account)
+        Return DirectCast(_header.Controls(0), AccountRegister)
+    End Function
+
+    Private Function EntryBox(ByVal reg As AccountRegister) As TransactionEntryBox
+        _handler.ShowTransactionEntryBox(False)
+        Return reg.TableLayoutPanel1.Controls.OfType(Of TransactionEntryBox)().Single()
+    End Function
+
+    ''' <summary>
+    ''' The payee column of every transaction row, group rows left out.
+    ''' </summary>
+    Private Function Payees(ByVal reg As AccountRegister) As List(Of String)
+        Return reg.transactionList.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsGroupRow).Select(Function(r) CStr(r.Cells("PayeeCol").Value)).ToList
+    End Function
+
+    Private Sub SelectOnly(ByVal reg As AccountRegister, ByVal id As Guid)
+        For Each r As DataGridViewRow In reg.transactionList.Rows
+            r.Selected = (TypeOf r.Tag Is Guid AndAlso CType(r.Tag, Guid) = id)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub AccountListShowsACardPerAccountWithBankAndBalance()
+        Setup()
+        DBManager.AddBank(New Bank With {.Name = "First Bank"}, True)
+        Dim checking As Account = DBManager.GetAccount("Checking")
+        checking.BankID = DBManager.GetBank("First Bank").ID
+        DBManager.UpdateAccount(checking)
+        Add("Savings", Now, Transaction.TransactionTypes.Expense, 30)
+
+        _handler.LoadAccountList()
+
+        Dim cards = DirectCast(_header.Controls(0), CardViewer).CardTable.Controls.OfType(Of AccountDisplayCard)().ToDictionary(Function(c) c.HeaderContainer.Text)
+        Assert.Equal(2, cards.Count)
+        Assert.Equal("First Bank", cards("Checking").bankNameLabel.Text)
+        Assert.Equal("$100.00", cards("Checking").accountBalanceLabel.Text)
+        Assert.Equal("Bank not yet chosen", cards("Savings").bankNameLabel.Text)
+        Assert.Equal("($30.00)", cards("Savings").accountBalanceLabel.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AccountsAndBanksAreAddedUpdatedAndDeleted()
+        Setup()
+        Assert.True(DBManager.AddBank(New Bank With {.Name = "First Bank"}, True))
+        Assert.False(DBManager.AddBank(New Bank With {.Name = "first bank "}, True))
+        Dim bank As Bank = DBManager.GetBank("First Bank")
+        bank.Name = "Second Bank"
+        Assert.True(DBManager.UpdateBank(bank))
+
+        Assert.False(DBManager.AddAccount(New Account With {.Name = "CHECKING"}))
+        Dim checking As Account = DBManager.GetAccount("Checking")
+        checking.Name = "Household"
+        checking.BankID = bank.ID
+        Assert.True(DBManager.UpdateAccount(checking))
+        Add("Household", Now, Transaction.TransactionTypes.Expense, 10)
+        TestStore.Reload()
+
+        Assert.Equal("Second Bank", DBManager.GetBank(DBManager.GetAccount("Household").BankID).Name)
+        Assert.Equal(90D, DBManager.GetAccount("Household").AccountBalance)
+        Assert.Equal(0, DBManager.DeleteAccount(DBManager.GetAccount("Household")))
+        Assert.Equal(0, DBManager.DeleteBank(bank))
+        TestStore.Reload()
+        Assert.Equal({"Savings"}, DBManager.Accounts.Select(Function(a) a.Name))
+        Assert.Empty(DBManager.Banks)
+    End Sub
+
+    <Fact>
+    Public Sub RegisterShowsOnlyTheChosenDateRange()
+        Setup()
+        Add("Checking", Now, Transaction.TransactionTypes.Expense, 10)
+        DBManager.AddPayee(New Payee With {.Name = "Landlord"}, True)
+        Dim old As Transaction = Add("Checking", Now.AddMonths(-8), Transaction.TransactionTypes.Expense, 20)
+        old.PayeeID = DBManager.GetPayee("Landlord").ID
+        DBManager.UpdateTransaction(DBManager.GetAccount("Checking").ID, old)
+        Add("Savings", Now, Transaction.TransactionTypes.Income, 5)
+
+        Dim reg As AccountRegister = Register()
+        Assert.Equal({"Checking", "Savings"}, reg.actCmb.Items.Cast(Of String))
+        reg.dateSel.SelectedIndex = 4
+        Assert.Equal({"Grocer"}, Payees(reg))
+        reg.dateSel.SelectedIndex = 5
+        Assert.Equal(2, Payees(reg).Count)
+        reg.dateSel.SelectedIndex = 0
+        Assert.Equal({"Grocer"}, Payees(reg))
+        Assert.Equal("Account Balance: $70.00", reg.balanceLabel.Text)
+
+        reg.actCmb.SelectedItem = "Savings"
+        reg.dateSel.SelectedIndex = 6
+        Assert.Single(Payees(reg))
+        Assert.Equal("Account Balance: $5.00", reg.balanceLabel.Text)
+    End Sub
+
+    <Fact>
+    Public Sub RegisterGroupsRowsByTheSortedColumn()
+        Setup()
+        DBManager.AddPayee(New Payee With {.Name = "Acme"}, True)
+        Dim acme As Transaction = Add("Checking", Now, Transaction.TransactionTypes.Income, 50)
+        acme.PayeeID = DBManager.GetPayee("Acme").ID
+        DBManager.UpdateTransaction(DBManager.GetAccount("Checking").ID, acme)
+        Add("Checking", Now, Transaction.TransactionTypes.Expense, 10)
+        Add("Checking", Now, Transaction.TransactionTypes.Expense, 20)
+        Dim reg As AccountRegister = Register()
+
+        reg.transactionList.SortColumns.Add("PayeeCol", "2")
+        reg.enableGrouping.Checked = True
+        Dim rows = reg.transactionList.Rows.Cast(Of DataGridViewRow)().ToList
+        Assert.Equal({True, False, False, True, False}, rows.Select(Function(r) r.IsGroupRow))
+        Assert.Equal({"Grocer", "Grocer", "Acme"}, Payees(reg))
+        Assert.Equal(acme.ID, CType(rows(4).Tag, Guid))
+        Assert.Null(rows(0).Tag)
+
+        reg.enableGrouping.Checked = False
+        Assert.DoesNotContain(reg.transactionList.Rows.Cast(Of DataGridViewRow)(), Function(r) r.IsGroupRow)
+    End Sub
+
+    <Fact>
+    Public Sub GroupingByDateKeepsTheViewOrderWithinEachDay()
+        Dim table As New DataTable
+        table.Columns.Add("Tag", GetType(String))
+        table.Columns.Add("DateCol", GetType(Date))
+        table.Columns.Add("AmountCol", GetType(Decimal))
+        table.Rows.Add(Guid.NewGuid, #12/15/2026 9:00:00 AM#, -50D)
+        table.Rows.Add(Guid.NewGuid, #4/15/2026#, 1200D)
+        table.Rows.Add(Guid.NewGuid, #12/15/2026 10:00:00 AM#, -45D)
+        table.DefaultView.Sort = "AmountCol DESC"
+        Using grid As New GridList
+            grid.ExcludeColumnsFromGrouping.Add(1)
+            grid.SortColumns.Add("AmountCol", "2")
+            grid.UseGrouping = True
+            grid.GFDataSource = table.DefaultView
+            grid.FillGrid()
+
+            Assert.Equal({"DateCol", "AmountCol"}, grid.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name))
+            Assert.Equal(New Object() {Nothing, 1200D, Nothing, -45D, -50D}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewDepositAndWithdrawalChangeTheBalance()
+        Setup()
+        Dim reg As AccountRegister = Register()
+        Dim box As TransactionEntryBox = EntryBox(reg)
+        box.typeBox.SelectedIndex = 0
+        box.numberBox.Text = "100"
+        box.payeeBox.Text = "Grocer"
+        box.categoryBox.Text = "Food"
+        box.memoBox.Text = "weekly shop"
+        box.DateTimePicker1.Value = Now.Date
+        box.amountBox.Text = "45.20"
+        box.saveBut.PerformClick()
+
+        box.typeBox.SelectedIndex = 1
+        box.numberBox.SelectedIndex = 4
+        box.payeeBox.Text = "Acme"
+        box.categoryBox.Text = "Salary"
+        box.amountBox.Text = "300"
+        box.saveBut.PerformClick()
+
+        Dim checking As Account = DBManager.GetAccount("Checking")
+        Assert.Equal(354.8D, checking.AccountBalance)
+        Dim cheque As Transaction = checking.Transactions(0)
+        Assert.Equal(100, cheque.CheckNumber)
+        Assert.Equal("weekly shop", cheque.Memo)
+        Assert.Equal(_food, cheque.Categories.Single.CategoryID)
+        Assert.Equal(Transaction.TransactionNumberTypes.DirectDeposit, checking.Transactions(1).TransactionNumberType)
+        Assert.Equal(Transaction.TransactionTypes.Income, DBManager.GetTransactionCategory("Salary").Type)
+        Assert.NotNull(DBManager.GetPayee("Acme"))
+        Assert.Equal(101, CLng(DBManager.NextCheckNumber(checking.ID)))
+        Assert.Equal({"Grocer", "Acme"}, Payees(reg))
+        Assert.Equal("Account Balance: $354.80", reg.balanceLabel.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AnEmptyAmountIsRefused()
+        Setup()
+        Dim box As TransactionEntryBox = EntryBox(Register())
+        box.typeBox.SelectedIndex = 0
+        box.numberBox.SelectedIndex = 2
+        box.payeeBox.Text = "Grocer"
+        box.amountBox.Text = ""
+        Using New DialogCloser
+            box.saveBut.PerformClick()
+        End Using
+        Assert.Empty(DBManager.GetAccount("Checking").Transactions)
+    End Sub
+
+    <Fact>
+    Public Sub SplitTransactionStoresEachPartAndTheBoxForgetsThem()
+        Setup()
+        Dim reg As AccountRegister = Register()
+        Dim box As TransactionEntryBox = EntryBox(reg)
+        box.typeBox.SelectedIndex = 0
+        box.numberBox.SelectedIndex = 8
+        box.payeeBox.Text = "Grocer"
+        box.ShowSplitter = False
+        box.categoryBox.SelectedIndex = 0
+        box.CatPortions.Add(New CategoryPortion With {.CategoryID = _food, .Amount = 30})
+        box.CatPortions.Add(New CategoryPortion With {.CategoryID = _home, .Amount = 20})
+        box.amountBox.Text = "50"
+        box.saveBut.PerformClick()
+
+        Dim split As Transaction = DBManager.GetAccount("Checking").Transactions.Single
+        Assert.Equal(50.0, split.Amount)
+        Assert.Equal({30.0, 20.0}, split.Categories.Select(Function(c) c.Amount))
+        Assert.Equal({_food, _home}, split.Categories.Select(Function(c) c.CategoryID))
+        Assert.Equal("Multiple Categories", CStr(reg.transactionList.Rows(0).Cells("CategoryCol").Value))
+        Assert.Equal("Cash", CStr(reg.transactionList.Rows(0).Cells("NumberCol").Value))
+        Assert.Empty(box.CatPortions)
+    End Sub
+
+    <Fact>
+    Public Sub MarkingRowsChangesTheirStatusAndAVoidLeavesTheBalance()
+        Setup()
+        Dim first As Transaction = Add("Checking", Now, Transaction.TransactionTypes.Expense, 30)
+        Dim second As Transaction = Add("Checking", Now, Transaction.TransactionTypes.Expense, 20)
+        Dim reg As AccountRegister = Register()
+
+        SelectOnly(reg, first.ID)
+        reg.clearedItem.PerformClick()
+        Assert.Equal(Transaction.TransactionStatuses.Cleared, DBManager.GetTransaction(DBManager.GetAccount("Checking").ID, first.ID).TransactionStatus)
+        SelectOnly(reg, first.ID)
+        reg.reconciledItem.PerformClick()
+        SelectOnly(reg, second.ID)
+        reg.voidItem.PerformClick()
+        SelectOnly(reg, second.ID)
+        reg.unreconciledItem.PerformClick()
+        Assert.Equal(Transaction.TransactionStatuses.Unreconciled, DBManager.GetTransaction(DBManager.GetAccount("Checking").ID, second.ID).TransactionStatus)
+        SelectOnly(reg, second.ID)
+        reg.voidItem.PerformClick()
+
+        Dim checking As Account = DBManager.GetAccount("Checking")
+        Assert.Equal(Transaction.TransactionStatuses.Reconciled, checking.Transactions(0).TransactionStatus)
+        Assert.Equal(Transaction.TransactionStatuses.Void, checking.Transactions(1).TransactionStatus)
+        Assert.Equal(70D, checking.AccountBalance)
+        Assert.Equal("Account Balance: $70.00", reg.balanceLabel.Text)
+        Assert.Equal({"R", "V"}, reg.transactionList.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("ClearedCol").Value)))
+        Assert.Equal({70D, 70D}, reg.transactionList.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDec(r.Cells("BalanceAfter").Value)))
+    End Sub
+
+    <Fact>
+    Public Sub AReconciledRowKeepsItsStatusUnlessTheChangeIsConfirmed()
+        Setup()
+        Dim first As Transaction = Add("Checking", Now, Transaction.TransactionTypes.Expense, 30, Transaction.TransactionStatuses.Reconciled)
+        Dim reg As AccountRegister = Register()
+        SelectOnly(reg, first.ID)
+        Using New DialogCloser
+            reg.voidItem.PerformClick()
+        End Using
+        Assert.Equal(Transaction.TransactionStatuses.Reconciled, DBManager.GetAccount("Checking").Transactions(0).TransactionStatus)
+    End Sub
+
+    <Fact>
+    Public Sub EditingARowSavesTheChangedTransaction()
+        Setup()
+        DBManager.AddPayee(New Payee With {.Name = "Bank"}, True)
+        Dim cheque As Transaction = Add("Checking", Now, Transaction.TransactionTypes.Expense, 30)
+        cheque.CheckNumber = 1001
+        cheque.TransactionNumberType = Transaction.TransactionNumberTypes.NextCheck
+        DBManager.UpdateTransaction(DBManager.GetAccount("Checking").ID, cheque)
+        Dim atm As Transaction = Add("Checking", Now, Transaction.TransactionTypes.Expense, 60)
+        atm.TransactionNumberType = Transaction.TransactionNumberTypes.ATM
+        atm.CheckNumber = -1
+        atm.PayeeID = DBManager.GetPayee("Bank").ID
+        DBManager.UpdateTransaction(DBManager.GetAccount("Checking").ID, atm)
+        Dim reg As AccountRegister = Register()
+        Dim box As TransactionEntryBox = EntryBox(reg)
+
+        SelectOnly(reg, atm.ID)
+        SelectOnly(reg, cheque.ID)
+        Assert.Equal("1001", box.numberBox.Text)
+        SelectOnly(reg, atm.ID)
+        reg.editItem.PerformClick()
+        Assert.Equal("ATM", box.numberBox.Text)
+        Assert.Equal("Bank", box.payeeBox.Text)
+        box.amountBox.Text = "65"
+        box.saveBut.PerformClick()
+
+        Dim saved As Transaction = DBManager.GetTransaction(DBManager.GetAccount("Checking").ID, atm.ID)
+        Assert.Equal(65.0, saved.Amount)
+        Assert.Equal(Transaction.TransactionNumberTypes.ATM, saved.TransactionNumberType)
+        Assert.Equal(2, DBManager.GetAccount("Checking").Transactions.Count)
+        Assert.Equal(5D, DBManager.GetAccount("Checking").AccountBalance)
+
+        Assert.Equal(1, DBManager.DeleteTransaction(DBManager.GetAccount("Checking").ID, saved))
+        Assert.Equal(70D, DBManager.GetAccount("Checking").AccountBalance)
+    End Sub
+
+    <Fact>
+    Public Sub GroupRowsLeaveASelectionOfSeveralRows()
+        Setup()
+        Add("Checking", Now, Transaction.TransactionTypes.Expense, 30)
+        Add("Checking", Now.AddDays(-1), Transaction.TransactionTypes.Expense, 20)
+        Dim reg As AccountRegister = Register()
+        reg.dateSel.SelectedIndex = 6
+        reg.enableGrouping.Checked = True
+
+        reg.transactionList.SelectAll()
+        Assert.Equal(2, reg.transactionList.SelectedRows.Count)
+        reg.clearedItem.PerformClick()
+        Assert.All(DBManager.GetAccount("Checking").Transactions, Sub(t) Assert.Equal(Transaction.TransactionStatuses.Cleared, t.TransactionStatus))
+    End Sub
+
+    <Fact>
+    Public Sub CategoriesAreAddedRenamedNestedAndDeleted()
+        Setup()
+        Dim cleaning As New TransactionCategory With {.Name = "Cleaning", .Type = Transaction.TransactionTypes.Expense}
+        Assert.True(DBManager.AddTransactionCategory(cleaning, True))
+        Assert.False(DBManager.AddTransactionCategory(New TransactionCategory With {.Name = " food"}, True))
+        cleaning = DBManager.GetTransactionCategory("Cleaning")
+        cleaning.Name = "Cleaning Supplies"
+        cleaning.Parent = _home
+        Assert.True(DBManager.UpdateTransactionCategory(cleaning))
+        TestStore.Reload()
+
+        Dim nested As TransactionCategory = DBManager.GetTransactionCategory("Cleaning Supplies")
+        Assert.Equal(_home, nested.Parent)
+        Assert.Null(DBManager.GetTransactionCategory("Cleaning"))
+        Assert.True(DBManager.DeleteTransactionCategory(nested) >= 0)
+        TestStore.Reload()
+        Assert.Equal({"Food", "Home"}, DBManager.TransactionCategories.Select(Function(c) c.Name))
+    End Sub
+
+    <Fact>
+    Public Sub PayeeEditorAddsANewPayeeAndRenamesTheSelectedOne()
+        Setup()
+        Using editor As New PayeeEditor
+            editor.Show()
+            editor.payeesList.SelectedItem = "Grocer"
+            editor.newPayee.PerformClick()
+            Assert.Equal("", editor.payeeName.Text)
+            editor.payeeName.Text = "Acme"
+            editor.phoneBox.Text = "555-0100"
+            editor.editPayee.PerformClick()
+            Assert.Equal({"Acme", "Grocer"}, editor.payeesList.Items.Cast(Of String))
+            Assert.Equal("555-0100", DBManager.GetPayee("Acme").PhoneNumber)
+
+            editor.payeesList.SelectedItem = "Grocer"
+            editor.editPayee.PerformClick()
+            editor.payeeName.Text = "Corner Grocer"
+            editor.editPayee.PerformClick()
+        End Using
+        Assert.Equal({"Corner Grocer", "Acme"}, DBManager.Payees.Select(Function(p) p.Name))
+        Assert.Equal(_grocer, DBManager.GetPayee("Corner Grocer").ID)
+        Assert.True(DBManager.DeletePayee(DBManager.GetPayee("Acme")) >= 0)
+        Assert.Single(DBManager.Payees)
+    End Sub
+End Class
