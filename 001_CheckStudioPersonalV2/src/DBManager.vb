@@ -1382,7 +1382,8 @@ Public Class DBManager
 
     Friend Shared Function UpdateCheckDesign(ByVal Act As CheckDesign) As Boolean
         Try
-            If CheckDesignExists(Act) Then
+            ' Found by ID as well, so a design renamed in the designer can be updated.
+            If CheckDesignExists(Act) OrElse GetCheckDesign(Act.ID) IsNot Nothing Then
                 Dim Index As Integer
 
                 For Each MyAct As CheckDesign In CheckDesigns

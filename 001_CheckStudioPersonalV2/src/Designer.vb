@@ -290,9 +290,6 @@ Public Class Designer
         Try
 
 
-            ' A snapshot is taken first so the pre-import objects can be stepped back to.
-            AddActionStep(SerializationManager.clone(DesignerPanel1.DesignObjects))
-
             'Get our current ID and name
             Dim curID As Integer = DesignerPanel1.Design.ID
             Dim curName As String = paperInfo.designNameBox.Text
@@ -317,6 +314,9 @@ Public Class Designer
 
 
             DesignerPanel1.SetDesignObjects()
+            ' Snapshots hold the state after each step, so the imported objects are recorded
+            ' here and one step back returns to the objects from before the import.
+            AddActionStep(SerializationManager.clone(DesignerPanel1.DesignObjects))
 
             'Restore our old name and id
             paperInfo.designNameBox.Text = curName
@@ -524,6 +524,7 @@ Public Class Designer
                 tempDesign.Portrait = Me.paperInfo.portraitRadio.Checked
                 tempDesign.ScreenDpiX = Me.DesignerPanel1.CreateGraphics.DpiX
                 tempDesign.ScreenDpiY = Me.DesignerPanel1.CreateGraphics.DpiY
+                tempDesign.ShowMicrLine = DesignerPanel1.Design.ShowMicrLine
             End If
 
             Return tempDesign
@@ -658,7 +659,10 @@ Public Class Designer
     Private Sub AddActionStep(ByVal Dobjs As Collection(Of DesignObject))
         Try
 
-            'Shift process steps
+            'Shift process steps; steps undone before this new one can no longer be redone
+            While Me.ActionSteps.Count > Me.CurrentStep + 1
+                Me.ActionSteps.RemoveAt(Me.ActionSteps.Count - 1)
+            End While
             Me.ActionSteps.Add(SerializationManager.clone(Dobjs))
             Me.CurrentStep += 1
             Me.UndoIsNext = True

@@ -154,7 +154,8 @@ Public Class DesignerPaneHandler
             For Each oCard As DesignerDisplayCard In _cards
                 If oCard.Selected Then
                     Dim cd As New CheckDesign
-                    cd = DBManager.GetCheckDesign(oCard.DesignID)
+                    ' A copy, so paper changes closed without saving stay off the stored design.
+                    cd = SerializationManager.clone(DBManager.GetCheckDesign(oCard.DesignID))
                     dForm = New Designer
                     dForm.EditMode = True
                     dForm.DesignerPanel1.Design = cd
