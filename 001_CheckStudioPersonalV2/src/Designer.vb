@@ -143,6 +143,7 @@ Public Class Designer
         Try
             AddHandler Me.DesignerPanel1.MousePositionMoved, AddressOf Me.UpdatePositionLabel
             InitialSetup()
+            Me.BeginInvoke(New MethodInvoker(AddressOf EnableToolWindows))
             ' Attached after InitialSetup, so the setup work records no history steps.
             AddHandler DesignerPanel1.NewActionStep, AddressOf Me.AddActionStep
             ' AddActionStep raises CurrentStep from 0 to 1. Stepping back to 0 makes this first
@@ -166,6 +167,18 @@ Public Class Designer
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Mono starts the modal loop of ShowDialog after Load and then disables every other window
+    ''' already open, the two tool windows shown in Load among them. Switching them off and on once
+    ''' the loop runs leaves them usable, as they are on Windows.
+    ''' </summary>
+    Private Sub EnableToolWindows()
+        For Each toolWin As Form In New Form() {fieldWin, paperInfo}
+            toolWin.Enabled = False
+            toolWin.Enabled = True
+        Next
     End Sub
 
     ''' <summary>

@@ -1,5 +1,6 @@
 Imports System.Collections.ObjectModel
 Imports System.Collections.Specialized
+Imports System.Collections.Generic
 
 ''' <summary>
 ''' The check canvas of the Designer. Object positions are panel pixels and the check's top left
