@@ -93,7 +93,8 @@ Public Class DesignerPaneHandler
                     AddHandler currentCard.DoubleClicked, AddressOf EditSelectedDesign
 
                     'if the user is restricted from using designs then disable the edit and delete buttons
-                    If DBManager.CurrentUser > -1 Then
+                    ' A store with no users yet has no user to look up, and the list shows in full.
+                    If DBManager.CurrentUser > -1 AndAlso DBManager.GetUser(DBManager.CurrentUser) IsNot Nothing Then
                         currentUser = DBManager.GetUser(DBManager.CurrentUser)
                         If currentUser.SecurityRights.Designs Then
                             currentCard.editLink.Enabled = True

@@ -619,8 +619,6 @@ Public Class DesignerPanel
         If ActiveTool <> DesignerTools.Arrow Then Return
         Dim dObj As DesignObject = ObjectAt(e.Location)
         If TypeOf dObj Is TextObject Then
-            MouseIsDown = False
-            _moving = False
             OpenTextEditor(CType(dObj, TextObject), False)
         End If
     End Sub
@@ -798,7 +796,9 @@ Public Class DesignerPanel
             Dim img As Image
             Try
                 Using fs As New IO.FileStream(dlg.FileName, IO.FileMode.Open, IO.FileAccess.Read)
-                    img = New Bitmap(Image.FromStream(fs))
+                    Dim fileImage As Image = Image.FromStream(fs)
+                    img = New Bitmap(fileImage)
+                    If fileImage.HorizontalResolution > 0 Then CType(img, Bitmap).SetResolution(fileImage.HorizontalResolution, fileImage.VerticalResolution)
                 End Using
             Catch ex As Exception
                 MessageBox.Show("The selected file could not be opened as a picture.", "Picture Tool", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -824,8 +824,12 @@ Public Class DesignerPanel
     ''' </summary>
     Private Function PrintedSize(ByVal img As Image) As SizeF
         Using g As Graphics = CreateGraphics()
-            Dim w As Single = img.Width / img.HorizontalResolution * g.DpiX
-            Dim h As Single = img.Height / img.VerticalResolution * g.DpiY
+            Dim w As Single = img.Width
+            Dim h As Single = img.Height
+            If img.HorizontalResolution > 0 And img.VerticalResolution > 0 Then
+                w = w / img.HorizontalResolution * g.DpiX
+                h = h / img.VerticalResolution * g.DpiY
+            End If
             If Design IsNot Nothing AndAlso Design.CheckSize.Width > 0 Then
                 Dim fit As Single = Math.Min(1, Math.Min(Design.CheckSize.Width * g.DpiX / w, Design.CheckSize.Height * g.DpiY / h))
                 w *= fit
