@@ -206,4 +206,86 @@ Public Class DesignerTests
             Assert.False(IsDark(bmp, 250, 160))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub SavedDesignReloadsWithItsObjectsAndEditsStayOffIt()
+        TestStore.Fresh()
+        Dim design As New CheckDesign
+        design.Name = "Round Trip"
+        design.CheckSize = New SizeF(8.5, 3.5)
+        design.CheckLocation = New PointF(1.5, 0)
+        design.ChecksPerPage = 3
+        design.ShowMicrLine = False
+        Dim payee As New TextObject
+        payee.Text = "Payee Name"
+        payee.IsData = True
+        payee.ObjCode = DragDropObjects.IDCodes.PayeeName
+        payee.Location = New PointF(60, 60)
+        payee.Size = New SizeF(80, 18)
+        design.DesignObjects.Add(payee)
+        design.DesignObjects.Add(NewLine(40, 100, 300, 100))
+        design.DesignObjects.Add(NewRectangle(400, 40, 120, 40))
+        Assert.True(DBManager.AddCheckDesign(design, True))
+
+        TestStore.Reload()
+        Dim stored As CheckDesign = DBManager.GetCheckDesign("Round Trip")
+        Assert.True(stored.Equals(design))
+        Dim storedPayee As TextObject = CType(stored.DesignObjects(0), TextObject)
+        Assert.True(storedPayee.IsData)
+        Assert.Equal(DragDropObjects.IDCodes.PayeeName, storedPayee.ObjCode)
+
+        'The designer works on copies, so a move there leaves the stored design as it was
+        Using panel As New TestPanel
+            panel.Design = stored
+            panel.SetDesignObjects()
+            panel.ClickAt(70, 65)
+            panel.Drag(70, 65, 120, 85)
+            Assert.Equal(New PointF(110, 80), panel.DesignObjects(0).Location)
+        End Using
+        Assert.Equal(New PointF(60, 60), stored.DesignObjects(0).Location)
+    End Sub
+
+    <Fact>
+    Public Sub DesignRenamedInTheDesignerIsUpdatedByItsID()
+        TestStore.Fresh()
+        Dim design As New CheckDesign
+        design.Name = "Personal"
+        Assert.True(DBManager.AddCheckDesign(design, True))
+        Dim edited As CheckDesign = CType(SerializationManager.clone(DBManager.GetCheckDesign("Personal")), CheckDesign)
+        edited.Name = "Personal Blue"
+
+        Assert.True(DBManager.UpdateCheckDesign(edited))
+
+        Assert.Null(DBManager.GetCheckDesign("Personal"))
+        Assert.Equal(edited.ID, DBManager.GetCheckDesign("Personal Blue").ID)
+        Assert.Equal(1, DBManager.CheckDesigns.Count)
+    End Sub
+
+    <Fact>
+    Public Sub UndoStepsBackAndANewStepDropsTheUndoneOnes()
+        TestStore.Fresh()
+        Using form As New Designer
+            form.Show()
+            Dim panel As DesignerPanel = form.DesignerPanel1
+            Dim box As RectangleObject = NewRectangle(40, 40, 50, 50)
+            panel.DesignObjects.Add(box)
+            box.Selected = True
+            panel.CopySelectedObjects()
+            panel.PasteClipboardObjects()
+            panel.PasteClipboardObjects()
+            Assert.Equal(3, panel.DesignObjects.Count)
+
+            form.stepBack.PerformClick()
+            Assert.Equal(2, panel.DesignObjects.Count)
+            Assert.True(form.stepForward.Enabled)
+
+            panel.PasteClipboardObjects()
+            Assert.False(form.stepForward.Enabled)
+            form.stepBack.PerformClick()
+            Assert.Equal(2, panel.DesignObjects.Count)
+            form.stepForward.PerformClick()
+            Assert.Equal(3, panel.DesignObjects.Count)
+            Assert.Equal(New PointF(70, 70), panel.DesignObjects(2).Location)
+        End Using
+    End Sub
 End Class
