@@ -28,6 +28,12 @@ Public Class DesignerTests
         Public Sub ClickAt(ByVal x As Integer, ByVal y As Integer)
             Drag(x, y, x, y)
         End Sub
+
+        'Drops a Printable Data Items entry at a point of the panel
+        Public Sub DropAt(ByVal item As DragDropObjects, ByVal x As Integer, ByVal y As Integer)
+            Dim screen As Point = PointToScreen(New Point(x, y))
+            OnDragDrop(New DragEventArgs(New DataObject(item), 0, screen.X, screen.Y, DragDropEffects.Copy, DragDropEffects.Copy))
+        End Sub
     End Class
 
     Private Shared Function NewRectangle(ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single) As RectangleObject
@@ -286,6 +292,37 @@ Public Class DesignerTests
             form.stepForward.PerformClick()
             Assert.Equal(3, panel.DesignObjects.Count)
             Assert.Equal(New PointF(70, 70), panel.DesignObjects(2).Location)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DroppedDataFieldsAreMarkedForPrinting()
+        TestStore.Fresh()
+        Dim logoID As Guid = Guid.NewGuid
+        Using logo As New Bitmap(192, 96)
+            DBManager.SaveImage(logo, SavedImage.ImageTypes.Design, logoID)
+        End Using
+        Assert.True(DBManager.AddAccount(New Account With {.Name = "Checking", .LogoImage = logoID}))
+
+        Using panel As New TestPanel
+            panel.DropAt(New DragDropObjects With {.ID = DragDropObjects.IDCodes.PayeeName, .DisplayString = "Payee Name"}, 50, 60)
+            panel.DropAt(New DragDropObjects With {.ID = DragDropObjects.IDCodes.LogoImage, .DisplayString = "Checking"}, 300, 40)
+
+            Dim payee As TextObject = Assert.IsType(Of TextObject)(panel.DesignObjects(0))
+            Assert.Equal("Payee Name", payee.Text)
+            Assert.True(payee.IsData)
+            Assert.Equal(DragDropObjects.IDCodes.PayeeName, payee.ObjCode)
+            Assert.Equal(New PointF(50, 60), payee.Location)
+            Dim logoObj As ImageObject = Assert.IsType(Of ImageObject)(panel.DesignObjects(1))
+            Assert.Equal(logoID, logoObj.ImageID)
+            Assert.True(logoObj.IsData)
+            Assert.Equal(DragDropObjects.IDCodes.LogoImage, logoObj.ObjCode)
+            'Two inches by one at the picture's 96 dpi, in screen pixels
+            Using g As Graphics = panel.CreateGraphics()
+                Assert.Equal(2 * g.DpiX, logoObj.Size.Width, 1)
+                Assert.Equal(g.DpiY, logoObj.Size.Height, 1)
+            End Using
+            Assert.Equal(2, panel.Steps)
         End Using
     End Sub
 End Class
