@@ -200,7 +200,12 @@ Public Class Designer
                 Me.paperInfo.offsetTopBox.Value = CDec(DesignerPanel1.Design.CheckLocation.Y)
                 Me.paperInfo.portraitRadio.Checked = DesignerPanel1.Design.Portrait
                 Me.paperInfo.landscapeRadio.Checked = Not Me.paperInfo.portraitRadio.Checked
-
+                ' The menu names what its next click does, as suppressCode_Click words it.
+                If DesignerPanel1.Design.ShowMicrLine Then
+                    Me.suppressCode.Text = "Do Not Show/Print Coded Line"
+                Else
+                    Me.suppressCode.Text = "Show/Print Coded Line"
+                End If
 
             End If
             ShowDataFieldWindow()
