@@ -93,8 +93,7 @@ Public Class DesignerPaneHandler
                     AddHandler currentCard.DoubleClicked, AddressOf EditSelectedDesign
 
                     'if the user is restricted from using designs then disable the edit and delete buttons
-                    ' A store with no users yet has no user to look up, and the list shows in full.
-                    If DBManager.CurrentUser > -1 AndAlso DBManager.GetUser(DBManager.CurrentUser) IsNot Nothing Then
+                    If DBManager.CurrentUser > -1 Then
                         currentUser = DBManager.GetUser(DBManager.CurrentUser)
                         If currentUser.SecurityRights.Designs Then
                             currentCard.editLink.Enabled = True

@@ -139,10 +139,14 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' A store with no users yet has no one to log in, so it opens as it is.
+    ''' A store with no users yet has no one to log in, so it opens with no user (-1), which the
+    ''' panes read as "show everything".
     ''' </summary>
     Private Function LogIn(ByVal autoLogin As Boolean) As Boolean
-        If DBManager.Users.Count = 0 Then Return True
+        If DBManager.Users.Count = 0 Then
+            DBManager.CurrentUser = -1
+            Return True
+        End If
         Using loginForm As New PrimaryLogin
             loginForm.EnableAutoLogin = autoLogin
             Return loginForm.ShowDialog() = Windows.Forms.DialogResult.OK
