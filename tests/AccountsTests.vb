@@ -144,6 +144,22 @@ Public Class AccountsTests
     End Sub
 
     <Fact>
+    Public Sub WithNoUserTheRegisterAndCategoryTotalsCoverEveryAccount()
+        Setup()
+        Add("Checking", Now, Transaction.TransactionTypes.Expense, 10)
+        Add("Savings", Now, Transaction.TransactionTypes.Expense, 5)
+        DBManager.DeleteUser(DBManager.Users(0))
+        DBManager.CurrentUser = -1
+
+        Assert.Equal({"Checking", "Savings"}, Register("Savings").actCmb.Items.Cast(Of String))
+        Using editor As New CategoriesEditor
+            editor.Show()
+            Dim food As ListViewItem = editor.TreeListView1.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Food")
+            Assert.Equal(String.Format("{0:c}", 15D), food.SubItems(2).Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RegisterGroupsRowsByTheSortedColumn()
         Setup()
         DBManager.AddPayee(New Payee With {.Name = "Acme"}, True)

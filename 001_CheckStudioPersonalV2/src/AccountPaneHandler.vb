@@ -204,6 +204,9 @@ Public Class AccountPaneHandler
                     ' off.
                     flag = True
                     _card = New AccountDisplayCard
+                    ' Font scaling grows a card but not its designed minimum, and the list narrows
+                    ' cards anchored left and right to that minimum, cutting off their links.
+                    _card.MinimumSize = _card.Size
                     _card.Selected = False
                     _card.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
                     ' The trimmed name is the only key a card holds. Edit, delete, sort by balance
@@ -505,9 +508,13 @@ Public Class AccountPaneHandler
 
             actReg.Dock = DockStyle.Fill
             If DBManager.Accounts IsNot Nothing Then
-                ' Only accounts the current user is authorized for go into the combo. The names
-                ' added here are what every later account lookup in the register uses.
-                For Each _accountID As Integer In DBManager.GetUser(DBManager.CurrentUser).GetAuthorizedAccounts
+                ' Only accounts the current user is authorized for go into the combo; with no user
+                ' (-1, a store without users) a new user's default rights apply, which allow every
+                ' account. The names added here are what every later account lookup in the
+                ' register uses.
+                Dim _user As User = DBManager.GetUser(DBManager.CurrentUser)
+                If _user Is Nothing Then _user = New User
+                For Each _accountID As Integer In _user.GetAuthorizedAccounts
 
                     Dim _account As Account = CType(SerializationManager.clone(DBManager.GetAccount(_accountID)), Account)
                     actReg.actCmb.Items.Add(_account.Name)

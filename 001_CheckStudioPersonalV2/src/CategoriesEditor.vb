@@ -99,6 +99,10 @@ Public Class CategoriesEditor
             Dim cats As Collections.ObjectModel.Collection(Of TreeListViewItem) = TreeListView1.TreeItems
             Dim i As TreeListViewItem
             Dim l As Boolean = False
+            ' Totals cover the current user's accounts; with no user (-1) a new user's default
+            ' rights apply, which allow every account.
+            Dim _user As User = DBManager.GetUser(DBManager.CurrentUser)
+            If _user Is Nothing Then _user = New User
 
             ' Repeats full passes over the categories until one pass ends with no category left
             ' waiting. A child whose parent item is not in the tree yet sets l back to False, so
@@ -122,8 +126,8 @@ Public Class CategoriesEditor
                                     ' Balance (False) and total (True) both cover the current
                                     ' user's authorized accounts, from DateTime.MinValue up to
                                     ' Now.
-                                    i.SubItems.Add(String.Format("{0:c}", c.GetCategoryTotal(False, DBManager.GetUser(DBManager.CurrentUser).GetAuthorizedAccounts(), DateTime.MinValue, Now, False)))
-                                    i.SubItems.Add(String.Format("{0:c}", c.GetCategoryTotal(True, DBManager.GetUser(DBManager.CurrentUser).GetAuthorizedAccounts(), DateTime.MinValue, Now, False)))
+                                    i.SubItems.Add(String.Format("{0:c}", c.GetCategoryTotal(False, _user.GetAuthorizedAccounts(), DateTime.MinValue, Now, False)))
+                                    i.SubItems.Add(String.Format("{0:c}", c.GetCategoryTotal(True, _user.GetAuthorizedAccounts(), DateTime.MinValue, Now, False)))
                                     cats.Add(i)
                                 Else
                                     If TreeListView1.GetParentItem(DBManager.GetTransactionCategory(c.Parent).Name, Nothing) IsNot Nothing Then
@@ -132,7 +136,7 @@ Public Class CategoriesEditor
                                         ' so i is cleared right after its sub-items are filled.
                                         i = New TreeListViewItem(TreeListView1.GetParentItem(DBManager.GetTransactionCategory(c.Parent).Name, Nothing), c.Name)
                                         i.SubItems.Add("Expense")
-                                        i.SubItems.Add(String.Format("{0:c}", c.GetCategoryTotal(False, DBManager.GetUser(DBManager.CurrentUser).GetAuthorizedAccounts(), DateTime.MinValue, Now, False)))
+                                        i.SubItems.Add(String.Format("{0:c}", c.GetCategoryTotal(False, _user.GetAuthorizedAccounts(), DateTime.MinValue, Now, False)))
                                         ' Child rows show only the balance; the Total column stays
                                         ' blank and is filled for root rows alone.
                                         i.SubItems.Add("")
@@ -160,14 +164,14 @@ Public Class CategoriesEditor
                                 If c.Parent < 0 Then
                                     i = New TreeListViewItem(Nothing, c.Name)
                                     i.SubItems.Add("Income")
-                                    i.SubItems.Add(String.Format("{0:c}", c.GetCategoryTotal(False, DBManager.GetUser(DBManager.CurrentUser).GetAuthorizedAccounts(), DateTime.MinValue, Now, False)))
-                                    i.SubItems.Add(String.Format("{0:c}", c.GetCategoryTotal(True, DBManager.GetUser(DBManager.CurrentUser).GetAuthorizedAccounts(), DateTime.MinValue, Now, False)))
+                                    i.SubItems.Add(String.Format("{0:c}", c.GetCategoryTotal(False, _user.GetAuthorizedAccounts(), DateTime.MinValue, Now, False)))
+                                    i.SubItems.Add(String.Format("{0:c}", c.GetCategoryTotal(True, _user.GetAuthorizedAccounts(), DateTime.MinValue, Now, False)))
                                     cats.Add(i)
                                 Else
                                     If TreeListView1.GetParentItem(DBManager.GetTransactionCategory(c.Parent).Name, Nothing) IsNot Nothing Then
                                         i = New TreeListViewItem(TreeListView1.GetParentItem(DBManager.GetTransactionCategory(c.Parent).Name, Nothing), c.Name)
                                         i.SubItems.Add("Income")
-                                        i.SubItems.Add(String.Format("{0:c}", c.GetCategoryTotal(False, DBManager.GetUser(DBManager.CurrentUser).GetAuthorizedAccounts(), DateTime.MinValue, Now, False)))
+                                        i.SubItems.Add(String.Format("{0:c}", c.GetCategoryTotal(False, _user.GetAuthorizedAccounts(), DateTime.MinValue, Now, False)))
                                         i.SubItems.Add("")
 
                                         i = Nothing
