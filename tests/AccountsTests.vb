@@ -92,6 +92,36 @@ Public Class AccountsTests
     End Sub
 
     <Fact>
+    Public Sub AccountEditorCreatesAnAccountAndEditsItKeepingItsReconcileHistory()
+        Setup()
+        DBManager.AddBank(New Bank With {.Name = "First Bank"}, True)
+        Using editor As New AccountEditor
+            editor.Show()
+            editor.accountNameBox.Text = "Travel"
+            editor.currentAccountBalance.Text = "75"
+            editor.bankBox.SelectedItem = "First Bank"
+            editor.ToolStripButton2.PerformClick()
+        End Using
+        Dim travel As Account = DBManager.GetAccount("Travel")
+        Assert.Equal(75D, travel.AccountBalance)
+        Assert.Equal("First Bank", DBManager.GetBank(travel.BankID).Name)
+        Assert.Equal("Pat", DBManager.GetUser(travel.AccountHolder).FullName)
+
+        travel.EverReconciled = True
+        travel.LastReconciledDate = #11/30/2026#
+        DBManager.UpdateAccount(travel)
+        Using closer As New DialogCloser, editor As New AccountEditor With {.Editing = True, .EditingAccountID = travel.ID}
+            editor.Show()
+            editor.accountNameBox.Text = "Holiday"
+            editor.ToolStripButton2.PerformClick()
+        End Using
+        Dim holiday As Account = DBManager.GetAccount("Holiday")
+        Assert.True(holiday.EverReconciled)
+        Assert.Equal(#11/30/2026#, holiday.LastReconciledDate)
+        Assert.Null(DBManager.GetAccount("Travel"))
+    End Sub
+
+    <Fact>
     Public Sub AccountsAndBanksAreAddedUpdatedAndDeleted()
         Setup()
         Assert.True(DBManager.AddBank(New Bank With {.Name = "First Bank"}, True))

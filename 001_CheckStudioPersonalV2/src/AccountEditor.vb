@@ -436,12 +436,14 @@ Public Class AccountEditor
             If Editing = True Then
                 NewAccount.ID = EditingAccountID
                 NewAccount.Transactions = New Collections.ObjectModel.Collection(Of Transaction)
-                ' Transactions, scheduled payments and image IDs are not edited in this window, so
-                ' they are carried over from the stored account.
+                ' Transactions, scheduled payments, image IDs and the reconcile history are not
+                ' edited in this window, so they are carried over from the stored account.
                 NewAccount.Transactions = DBManager.GetAccount(NewAccount.ID).Transactions
                 NewAccount.ScheduledPayments = DBManager.GetAccount(NewAccount.ID).ScheduledPayments
                 NewAccount.LogoImage = DBManager.GetAccount(NewAccount.ID).LogoImage
                 NewAccount.SignatureImage = DBManager.GetAccount(NewAccount.ID).SignatureImage
+                NewAccount.LastReconciledDate = DBManager.GetAccount(NewAccount.ID).LastReconciledDate
+                NewAccount.EverReconciled = DBManager.GetAccount(NewAccount.ID).EverReconciled
 
                 If logoImageBox.Image IsNot Nothing Then
                     ' An existing image GUID is reused, so SaveImage writes under the same key. A
