@@ -24,6 +24,7 @@ Namespace GridListControls
         Private _useGrouping As Boolean = False
         Private _excludeColumns As New Collection(Of Integer)
         Private _sortColumns As New NameValueCollection
+        Private _filling As Boolean = False
 
         Public Property GFDataSource() As DataView
             Get
@@ -69,9 +70,20 @@ Namespace GridListControls
 
         ''' <summary>
         ''' Rebuilds every row from GFDataSource, in the view's order, with group rows when
-        ''' grouping is on.
+        ''' grouping is on. No row is left selected.
         ''' </summary>
         Public Sub FillGrid()
+            ' Rows the grid selects by itself while filling raise no selection change.
+            _filling = True
+            Try
+                FillRows()
+            Finally
+                _filling = False
+            End Try
+            Me.ClearSelection()
+        End Sub
+
+        Private Sub FillRows()
             Me.Rows.Clear()
             If _dataSource Is Nothing Then Exit Sub
 
@@ -205,6 +217,7 @@ Namespace GridListControls
         ''' A group row stands for no record, so it is dropped from a selection of several rows.
         ''' </summary>
         Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)
+            If _filling Then Exit Sub
             If Me.SelectedRows.Count > 1 Then
                 Dim rows(Me.SelectedRows.Count - 1) As DataGridViewRow
                 Me.SelectedRows.CopyTo(rows, 0)
