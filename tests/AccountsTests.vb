@@ -72,6 +72,34 @@ Public Class AccountsTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' Answers each message box shown meanwhile by pressing its button with the given text.
+    ''' </summary>
+    Private Class DialogAnswer
+        Implements IDisposable
+        Private WithEvents _timer As New Timer With {.Interval = 100}
+        Private ReadOnly _before As New List(Of Form)
+        Private ReadOnly _button As String
+
+        Friend Sub New(ByVal button As String)
+            _button = button
+            _before.AddRange(Application.OpenForms.Cast(Of Form))
+            _timer.Start()
+        End Sub
+
+        Private Sub _timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles _timer.Tick
+            For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) Not _before.Contains(o)).ToList
+                For Each b As Button In f.Controls.OfType(Of Button)().Where(Function(c) c.Text.Replace("&", "") = _button)
+                    b.PerformClick()
+                Next
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            _timer.Stop()
+        End Sub
+    End Class
+
     <Fact>
     Public Sub AccountListShowsACardPerAccountWithBankAndBalance()
         Setup()
@@ -305,6 +333,48 @@ Public Class AccountsTests
         Assert.Equal("Multiple Categories", CStr(reg.transactionList.Rows(0).Cells("CategoryCol").Value))
         Assert.Equal("Cash", CStr(reg.transactionList.Rows(0).Cells("NumberCol").Value))
         Assert.Empty(box.CatPortions)
+    End Sub
+
+    <Fact>
+    Public Sub DeletingSplitPartsUpdatesTheTotal()
+        Setup()
+        Using split As New SplitEntryForm
+            split.Cats.Add(New CategoryPortion With {.CategoryID = _food, .Amount = 30})
+            split.Cats.Add(New CategoryPortion With {.CategoryID = _home, .Amount = 20})
+            split.Show()
+            Assert.Equal("Total Amount: $50.00", split.Label3.Text)
+            split.splitList.Items(1).Selected = True
+            Using New DialogAnswer("Yes")
+                split.delBut.PerformClick()
+            End Using
+            Assert.Equal("Total Amount: $30.00", split.Label3.Text)
+            Assert.Equal({_food}, split.Cats.Select(Function(c) c.CategoryID))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeletingSeveralRowsKeepsTheOthersAndLeavesABlankEntry()
+        Setup()
+        Dim first As Transaction = Add("Checking", Now, Transaction.TransactionTypes.Expense, 10)
+        Dim second As Transaction = Add("Checking", Now, Transaction.TransactionTypes.Expense, 20)
+        Add("Checking", Now, Transaction.TransactionTypes.Expense, 30)
+        Dim reg As AccountRegister = Register()
+        Dim box As TransactionEntryBox = EntryBox(reg)
+        SelectOnly(reg, first.ID)
+        Assert.True(box.Editing)
+        reg.transactionList.Rows.Cast(Of DataGridViewRow).Single(Function(r) CType(r.Tag, Guid) = second.ID).Selected = True
+        Using New DialogAnswer("Yes")
+            reg.deleteItem.PerformClick()
+        End Using
+        Assert.Equal({30.0}, DBManager.GetAccount("Checking").Transactions.Select(Function(t) t.Amount))
+
+        box.typeBox.SelectedIndex = 0
+        box.numberBox.SelectedIndex = 2
+        box.payeeBox.Text = "Grocer"
+        box.amountBox.Text = "5"
+        box.saveBut.PerformClick()
+        Assert.Equal(65D, DBManager.GetAccount("Checking").AccountBalance)
+        Assert.Equal(2, reg.transactionList.Rows.Count)
     End Sub
 
     <Fact>

@@ -1176,6 +1176,9 @@ Public Class AccountPaneHandler
                 ' The database is saved once, after all the deletions, not once per row.
                 DBManager.AllowDBSave()
                 DBManager.SaveDB()
+                ' The transaction open in the entry box may be one of those deleted, so an open
+                ' box goes back to a blank new entry.
+                If actReg.TableLayoutPanel1.Controls.Contains(transactionEntry) Then transactionEntry.Editing = False
                 RefreshTransactions(Me)
                 Me._containerControl.Cursor = Cursors.Arrow
             End If
