@@ -143,6 +143,7 @@ Public Class Designer
         Try
             AddHandler Me.DesignerPanel1.MousePositionMoved, AddressOf Me.UpdatePositionLabel
             InitialSetup()
+            Me.BeginInvoke(New MethodInvoker(AddressOf EnableToolWindows))
             ' Attached after InitialSetup, so the setup work records no history steps.
             AddHandler DesignerPanel1.NewActionStep, AddressOf Me.AddActionStep
             ' AddActionStep raises CurrentStep from 0 to 1. Stepping back to 0 makes this first
@@ -169,6 +170,18 @@ Public Class Designer
     End Sub
 
     ''' <summary>
+    ''' Mono starts the modal loop of ShowDialog after Load and then disables every other window
+    ''' already open, the two tool windows shown in Load among them. Switching them off and on once
+    ''' the loop runs leaves them usable, as they are on Windows.
+    ''' </summary>
+    Private Sub EnableToolWindows()
+        For Each toolWin As Form In New Form() {fieldWin, paperInfo}
+            toolWin.Enabled = False
+            toolWin.Enabled = True
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Importing fills the paper settings from DesignerPanel1.Design even outside edit mode.
     ''' Without edit mode, the block after the windows are shown then resets name, paper choice and
     ''' offsets to new-design defaults. ImportCheckDesign applies the imported values again for that
@@ -187,7 +200,12 @@ Public Class Designer
                 Me.paperInfo.offsetTopBox.Value = CDec(DesignerPanel1.Design.CheckLocation.Y)
                 Me.paperInfo.portraitRadio.Checked = DesignerPanel1.Design.Portrait
                 Me.paperInfo.landscapeRadio.Checked = Not Me.paperInfo.portraitRadio.Checked
-
+                ' The menu names what its next click does, as suppressCode_Click words it.
+                If DesignerPanel1.Design.ShowMicrLine Then
+                    Me.suppressCode.Text = "Do Not Show/Print Coded Line"
+                Else
+                    Me.suppressCode.Text = "Show/Print Coded Line"
+                End If
 
             End If
             ShowDataFieldWindow()
@@ -290,9 +308,6 @@ Public Class Designer
         Try
 
 
-            ' A snapshot is taken first so the pre-import objects can be stepped back to.
-            AddActionStep(SerializationManager.clone(DesignerPanel1.DesignObjects))
-
             'Get our current ID and name
             Dim curID As Integer = DesignerPanel1.Design.ID
             Dim curName As String = paperInfo.designNameBox.Text
@@ -317,6 +332,9 @@ Public Class Designer
 
 
             DesignerPanel1.SetDesignObjects()
+            ' Snapshots hold the state after each step, so the imported objects are recorded
+            ' here and one step back returns to the objects from before the import.
+            AddActionStep(SerializationManager.clone(DesignerPanel1.DesignObjects))
 
             'Restore our old name and id
             paperInfo.designNameBox.Text = curName
@@ -524,6 +542,7 @@ Public Class Designer
                 tempDesign.Portrait = Me.paperInfo.portraitRadio.Checked
                 tempDesign.ScreenDpiX = Me.DesignerPanel1.CreateGraphics.DpiX
                 tempDesign.ScreenDpiY = Me.DesignerPanel1.CreateGraphics.DpiY
+                tempDesign.ShowMicrLine = DesignerPanel1.Design.ShowMicrLine
             End If
 
             Return tempDesign
@@ -658,7 +677,10 @@ Public Class Designer
     Private Sub AddActionStep(ByVal Dobjs As Collection(Of DesignObject))
         Try
 
-            'Shift process steps
+            'Shift process steps; steps undone before this new one can no longer be redone
+            While Me.ActionSteps.Count > Me.CurrentStep + 1
+                Me.ActionSteps.RemoveAt(Me.ActionSteps.Count - 1)
+            End While
             Me.ActionSteps.Add(SerializationManager.clone(Dobjs))
             Me.CurrentStep += 1
             Me.UndoIsNext = True

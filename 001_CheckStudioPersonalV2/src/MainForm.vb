@@ -139,10 +139,14 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' A store with no users yet has no one to log in, so it opens as it is.
+    ''' A store with no users yet has no one to log in, so it opens with no user (-1), which the
+    ''' panes read as "show everything".
     ''' </summary>
     Private Function LogIn(ByVal autoLogin As Boolean) As Boolean
-        If DBManager.Users.Count = 0 Then Return True
+        If DBManager.Users.Count = 0 Then
+            DBManager.CurrentUser = -1
+            Return True
+        End If
         Using loginForm As New PrimaryLogin
             loginForm.EnableAutoLogin = autoLogin
             Return loginForm.ShowDialog() = Windows.Forms.DialogResult.OK
@@ -168,6 +172,7 @@ Partial Public Class MainForm
     Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If _alerts Is Nothing Then Return
         _alerts.StopService()
+        _alerts = Nothing
         If My.Settings.AutoBackup Then DBManager.AutomaticBackup()
     End Sub
 #End Region
