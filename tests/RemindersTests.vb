@@ -137,40 +137,49 @@ Public Class RemindersTests
     End Sub
 
     ''' <summary>
-    ''' Saves an ATM withdrawal of 500 to Landlord from the entry box, as the register's Save does.
+    ''' Records the reminder as the main window does for its card's "Record This Transaction":
+    ''' the account's register, a new entry box, the box filled from the reminder, then Save. A
+    ''' later ordinary entry from the same box leaves the reminder alone.
     ''' </summary>
-    Private Shared Sub SaveEntry(ByVal box As TransactionEntryBox)
-        box.typeBox.SelectedIndex = 0
-        box.numberBox.SelectedItem = "ATM"
-        box.payeeBox.Text = "Landlord"
-        box.amountBox.Text = "500"
-        box.saveBut.PerformClick()
-    End Sub
-
     <Theory>
     <InlineData(ScheduledPayment.RecurrenceTypes.Daily, 3, "2026-01-04")>
     <InlineData(ScheduledPayment.RecurrenceTypes.Weekly, 2, "2026-01-15")>
     <InlineData(ScheduledPayment.RecurrenceTypes.Monthly, 1, "2026-02-01")>
     <InlineData(ScheduledPayment.RecurrenceTypes.Yearly, 1, "2027-01-01")>
-    Public Sub RecordingAReminderMovesItsNextDateByOnePeriod(ByVal period As ScheduledPayment.RecurrenceTypes, ByVal count As Integer, ByVal expected As String)
+    Public Sub RecordingAReminderAddsItAndMovesItsNextDateByOnePeriod(ByVal period As ScheduledPayment.RecurrenceTypes, ByVal count As Integer, ByVal expected As String)
         TestStore.Fresh()
+        DBManager.CurrentUser = -1
         Dim id As Integer = NewAccount("Checking")
+        DBManager.AddPayee(New Payee With {.Name = "Landlord"}, True, -1)
         Dim pm As ScheduledPayment = NewReminder(id, "Rent", New Date(2026, 1, 1))
         pm.RecurrenceType = period
         pm.RecurrenceCount = count
+        pm.Transaction.PayeeID = DBManager.GetPayee("Landlord").ID
+        pm.Transaction.TransactionNumberType = Transaction.TransactionNumberTypes.Draft
         DBManager.AddScheduledPayment(id, pm, True, -1)
 
-        Using host As New Form
-            Dim box As New TransactionEntryBox With {.AccountID = id}
-            host.Controls.Add(box)
+        Using host As New Form With {.Size = New Size(900, 600)}
+            Dim header As New TD.Eyefinder.HeaderControl With {.Dock = DockStyle.Fill}
+            host.Controls.Add(header)
             host.Show()
-            box.PaymentID = DBManager.GetScheduledPayment(id, "Rent").ID
-            SaveEntry(box)
-            ' A later ordinary entry leaves the reminder alone.
-            SaveEntry(box)
+            Dim accounts As New AccountPaneHandler(header)
+            accounts.LoadAccountRegisterScreen("Checking")
+            accounts.ShowTransactionEntryBox(False)
+            accounts.StartPaymentTransaction(DBManager.GetScheduledPayment(id, "Rent").ID)
+            Dim box As TransactionEntryBox = DirectCast(header.Controls(0), AccountRegister).TableLayoutPanel1.Controls.OfType(Of TransactionEntryBox).Single
+            box.saveBut.PerformClick()
+            box.typeBox.SelectedIndex = 0
+            box.numberBox.SelectedItem = "ATM"
+            box.payeeBox.Text = "Grocer"
+            box.amountBox.Text = "20"
+            box.saveBut.PerformClick()
         End Using
 
         TestStore.Reload()
+        Dim recorded As Transaction = DBManager.GetAccount(id).Transactions(0)
+        Assert.Equal(500, recorded.Amount)
+        Assert.Equal(Transaction.TransactionNumberTypes.Draft, recorded.TransactionNumberType)
+        Assert.Equal(DBManager.GetPayee("Landlord").ID, recorded.PayeeID)
         Assert.Equal(2, DBManager.GetAccount(id).Transactions.Count)
         Assert.Equal(Date.Parse(expected), DBManager.GetScheduledPayment(id, "Rent").NextPayDate)
     End Sub
