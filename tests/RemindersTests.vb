@@ -156,6 +156,8 @@ Public Class RemindersTests
         pm.RecurrenceCount = count
         pm.Transaction.PayeeID = DBManager.GetPayee("Landlord").ID
         pm.Transaction.TransactionNumberType = Transaction.TransactionNumberTypes.Draft
+        DBManager.AddTransactionCategory(New TransactionCategory With {.Name = "Housing", .Type = Transaction.TransactionTypes.Expense}, True, -1)
+        pm.Transaction.Categories.Add(New CategoryPortion With {.CategoryID = DBManager.GetTransactionCategory("Housing").ID, .Amount = 500})
         DBManager.AddScheduledPayment(id, pm, True, -1)
 
         Using host As New Form With {.Size = New Size(900, 600)}
