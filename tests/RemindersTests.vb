@@ -13,7 +13,7 @@ Public Class RemindersTests
         DBManager.CurrentUser = DBManager.GetUser("Ann").ID
     End Sub
 
-    Private Shared Function NewReminder(ByVal accountID As Integer, ByVal name As String, ByVal nextPayDate As Date) As ScheduledPayment
+    Private Shared Function NewReminder(ByVal name As String, ByVal nextPayDate As Date) As ScheduledPayment
         Dim pm As New ScheduledPayment With {.Name = name, .NextPayDate = nextPayDate, .StartDate = nextPayDate, .StopDate = nextPayDate.AddYears(1),
             .RecurrenceType = ScheduledPayment.RecurrenceTypes.Monthly, .RecurrenceCount = 1,
             .PrecedingType = ScheduledPayment.RecurrenceTypes.Daily, .PrecedingTime = 3,
@@ -34,6 +34,7 @@ Public Class RemindersTests
     Private Shared Function RunAlerts(ByVal untilAlert As Boolean) As List(Of CSAlert)
         Dim clicked As New List(Of CSAlert)
         Using owner As New MainForm
+            ' The alerts are handed to the owner's thread, which needs its window handle.
             Dim handle As IntPtr = owner.Handle
             Dim service As New AlertService(owner)
             AddHandler service.LoadScheduler, Sub(a As CSAlert) clicked.Add(a)
@@ -63,8 +64,8 @@ Public Class RemindersTests
         TestStore.Fresh()
         Dim gym As Integer = NewAccount("Savings")
         Dim checking As Integer = NewAccount("Checking")
-        DBManager.AddScheduledPayment(gym, NewReminder(gym, "Gym", Today.AddDays(30)), True, -1)
-        DBManager.AddScheduledPayment(checking, NewReminder(checking, "Rent", Today.AddDays(1)), True, -1)
+        DBManager.AddScheduledPayment(gym, NewReminder("Gym", Today.AddDays(30)), True, -1)
+        DBManager.AddScheduledPayment(checking, NewReminder("Rent", Today.AddDays(1)), True, -1)
 
         Dim clicked As List(Of CSAlert) = RunAlerts(True)
 
@@ -83,7 +84,7 @@ Public Class RemindersTests
     Public Sub ReminderAlertsOnlyInsideItsWindowAndRepeatInterval(ByVal daysAhead As Integer, ByVal shown As Boolean, ByVal doNotAlertTwice As Boolean, ByVal hoursSinceAlert As Integer, ByVal alerts As Boolean)
         TestStore.Fresh()
         Dim id As Integer = NewAccount("Checking")
-        Dim pm As ScheduledPayment = NewReminder(id, "Rent", Today.AddDays(daysAhead))
+        Dim pm As ScheduledPayment = NewReminder("Rent", Today.AddDays(daysAhead))
         pm.ShownInitialAlert = shown
         pm.DoNotAlertTwice = doNotAlertTwice
         pm.LastAlerted = Now.AddHours(-hoursSinceAlert).AddMinutes(-1)
@@ -151,7 +152,7 @@ Public Class RemindersTests
         DBManager.CurrentUser = -1
         Dim id As Integer = NewAccount("Checking")
         DBManager.AddPayee(New Payee With {.Name = "Landlord"}, True, -1)
-        Dim pm As ScheduledPayment = NewReminder(id, "Rent", New Date(2026, 1, 1))
+        Dim pm As ScheduledPayment = NewReminder("Rent", New Date(2026, 1, 1))
         pm.RecurrenceType = period
         pm.RecurrenceCount = count
         pm.Transaction.PayeeID = DBManager.GetPayee("Landlord").ID
@@ -217,7 +218,7 @@ Public Class RemindersTests
         Dim id As Integer = NewAccount("Checking")
         LogInNewUser()
         DBManager.AddPayee(New Payee With {.Name = "Card Co"}, True, -1)
-        Dim pm As ScheduledPayment = NewReminder(id, "Card", Today.AddDays(10))
+        Dim pm As ScheduledPayment = NewReminder("Card", Today.AddDays(10))
         pm.RecurrenceType = ScheduledPayment.RecurrenceTypes.Weekly
         pm.RecurrenceCount = 2
         pm.AlertUser = True
