@@ -1,16 +1,17 @@
 ''' <summary>
 ''' Answers the modal dialogs a routine opens, in order: whenever the UI is idle, the open form with
-''' the next expected caption gets the button with the expected text clicked.
+''' the next expected caption gets the answer, either the text of the button to click or an action
+''' run on the form.
 ''' </summary>
 Friend Class DialogAnswers
     Implements IDisposable
 
-    Private ReadOnly _answers As New Queue(Of String())
+    Private ReadOnly _answers As New Queue(Of Object())
 
-    ''' <param name="answers">Pairs of form caption and button text.</param>
-    Public Sub New(ParamArray answers() As String)
+    ''' <param name="answers">Pairs of form caption and answer (button text or Action(Of Form)).</param>
+    Public Sub New(ParamArray answers() As Object)
         For i As Integer = 0 To answers.Length - 1 Step 2
-            _answers.Enqueue(New String() {answers(i), answers(i + 1)})
+            _answers.Enqueue(New Object() {answers(i), answers(i + 1)})
         Next
         AddHandler Application.Idle, AddressOf Answer
     End Sub
@@ -24,13 +25,16 @@ Friend Class DialogAnswers
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
         If _answers.Count = 0 Then Return
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-            If f.Visible AndAlso f.Text = _answers.Peek()(0) Then
-                Dim click As Action = FindButton(f, _answers.Peek()(1))
-                If click IsNot Nothing Then
-                    _answers.Dequeue()
-                    click()
-                    Return
+            If f.Visible AndAlso f.Text = CStr(_answers.Peek()(0)) Then
+                Dim action As Action(Of Form) = TryCast(_answers.Peek()(1), Action(Of Form))
+                If action Is Nothing Then
+                    Dim click As Action = FindButton(f, CStr(_answers.Peek()(1)))
+                    If click Is Nothing Then Continue For
+                    action = Sub(form) click()
                 End If
+                _answers.Dequeue()
+                action(f)
+                Return
             End If
         Next
     End Sub

@@ -108,6 +108,48 @@ Public Class RemindersTests
         Assert.Equal(-1, alert.AccountID)
     End Sub
 
+    ''' <summary>
+    ''' The toolbar's Create a New Budget: a name and two categories, each added through the
+    ''' category dialog, then Save and Close, which closes without asking to save again.
+    ''' </summary>
+    <Fact>
+    Public Sub NewBudgetIsStoredWithItsTwoCategories()
+        TestStore.Fresh()
+        DBManager.CurrentUser = -1
+        DBManager.AddTransactionCategory(New TransactionCategory With {.Name = "Groceries", .Type = Transaction.TransactionTypes.Expense}, True, -1)
+        DBManager.AddTransactionCategory(New TransactionCategory With {.Name = "Salary", .Type = Transaction.TransactionTypes.Income}, True, -1)
+        Dim addCategory = Function(name As String, amount As String) New Action(Of Form)(
+            Sub(f)
+                Dim dialog As budgetCategoryEditor = DirectCast(f, budgetCategoryEditor)
+                dialog.categoryBox.SelectedItem = dialog.categoryBox.Items.Cast(Of Object).First(Function(i) i.ToString = name)
+                dialog.amountBox.Text = amount
+                dialog.okBut.PerformClick()
+            End Sub)
+        Dim fillIn As New Action(Of Form)(
+            Sub(f)
+                Dim editor As BudgetEditor = DirectCast(f, BudgetEditor)
+                editor.budgetName.Text = "Household"
+                editor.addCategory.PerformClick()
+                editor.addCategory.PerformClick()
+                editor.saveAndCloseButton.PerformClick()
+            End Sub)
+
+        Using dialogs As New DialogAnswers("Budget Editor", fillIn,
+                                           "Add Category to Budget", addCategory("Groceries", "300"),
+                                           "Add Category to Budget", addCategory("Salary", "2000"),
+                                           "Save Budget?", "No")
+            Dim budgets As New BudgetPaneHandler(New TD.Eyefinder.HeaderControl)
+            budgets.CreateNewBudget()
+            Assert.Equal(1, DBManager.Budgets.Count)
+            Assert.False(dialogs.AllAnswered)
+        End Using
+
+        TestStore.Reload()
+        Dim household As Budget = DBManager.GetBudget("Household")
+        Assert.Equal(300D, household.GetBudgetTotal(Transaction.TransactionTypes.Expense))
+        Assert.Equal(2000D, household.GetBudgetTotal(Transaction.TransactionTypes.Income))
+    End Sub
+
     <Fact>
     Public Sub BudgetTotalsSumPlannedAndActualPerCategoryType()
         TestStore.Fresh()

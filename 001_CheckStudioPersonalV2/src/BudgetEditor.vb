@@ -418,6 +418,9 @@ Public Class BudgetEditor
             DBManager.UpdateBudget(CreateBudget())
          Else
             DBManager.AddBudget(CreateBudget, True, -1)
+            ' The form now edits the stored budget, found by its name, so closing compares with it.
+            Editing = True
+            EditingID = DBManager.GetBudget(budgetName.Text.Trim).ID
          End If
          ' Refreshing the snapshot here stops the closing prompt from appearing for changes
          ' already saved.
