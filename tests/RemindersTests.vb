@@ -116,6 +116,7 @@ Public Class RemindersTests
     Public Sub NewBudgetIsStoredWithItsTwoCategories()
         TestStore.Fresh()
         DBManager.CurrentUser = -1
+        Dim id As Integer = NewAccount("Checking")
         DBManager.AddTransactionCategory(New TransactionCategory With {.Name = "Groceries", .Type = Transaction.TransactionTypes.Expense}, True, -1)
         DBManager.AddTransactionCategory(New TransactionCategory With {.Name = "Salary", .Type = Transaction.TransactionTypes.Income}, True, -1)
         Dim addCategory = Function(name As String, amount As String) New Action(Of Form)(
@@ -148,6 +149,7 @@ Public Class RemindersTests
         Dim household As Budget = DBManager.GetBudget("Household")
         Assert.Equal(300D, household.GetBudgetTotal(Transaction.TransactionTypes.Expense))
         Assert.Equal(2000D, household.GetBudgetTotal(Transaction.TransactionTypes.Income))
+        Assert.Equal(id, Assert.Single(household.Accounts))
     End Sub
 
     <Fact>

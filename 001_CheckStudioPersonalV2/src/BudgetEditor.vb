@@ -166,7 +166,11 @@ Public Class BudgetEditor
 
    Private Sub LoadAccounts()
       Try
-         For Each aID As Integer In DBManager.GetUser(DBManager.CurrentUser).GetAuthorizedAccounts
+         ' With no user (-1, a store without users) a new user's default rights apply, which allow
+         ' every account.
+         Dim _user As User = DBManager.GetUser(DBManager.CurrentUser)
+         If _user Is Nothing Then _user = New User
+         For Each aID As Integer In _user.GetAuthorizedAccounts
             Dim account As Account = DirectCast(SerializationManager.clone(DBManager.GetAccount(aID)), Account)
 
             Dim aListItem As New AccountListItem
