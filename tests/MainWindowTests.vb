@@ -23,6 +23,14 @@ Public Class MainWindowTests
             login.PasswordTextBox.Text = "secret1"
             login.OK.PerformClick()
             Assert.Equal(ann.ID, DBManager.CurrentUser)
+
+            ' The login closes once its update check, which finds no update host here, has ended.
+            Dim giveUp As Date = Now.AddSeconds(30)
+            Do Until login.DialogResult = DialogResult.OK OrElse Now > giveUp
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+            Assert.Equal(DialogResult.OK, login.DialogResult)
         End Using
     End Sub
 

@@ -178,12 +178,11 @@ Partial Public Class MainForm
 #End Region
 
 #Region "Panes"
+    ''' <summary>
+    ''' Selects the pane, which loads it; the pane already shown is left as it is.
+    ''' </summary>
     Private Sub ShowPane(ByVal pane As TD.Eyefinder.NavigationPane)
-        If MainNavBar.SelectedPane Is pane Then
-            LoadSelectedPane()
-        Else
-            MainNavBar.SelectedPane = pane
-        End If
+        If MainNavBar.SelectedPane IsNot pane Then MainNavBar.SelectedPane = pane
     End Sub
 
     Private Sub MainNavBar_SelectedPaneChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MainNavBar.SelectedPaneChanged
