@@ -2,8 +2,8 @@ Imports System.Drawing.Printing
 
 Public Class PrintBlankChecksForm
     ''' <summary>
-    ''' nextCheckNumber at zero or below means "not loaded yet". Once it is loaded it is kept, so
-    ''' later runs of this form continue from the value in memory.
+    ''' nextCheckNumber at zero or below means "not loaded yet". It goes back to zero after each
+    ''' print or preview, so every run starts from the account's next check number.
     ''' </summary>
     Private des As New CheckDesign, pDoc As New PrintDocument, perPage As Integer, checkOnPage As Integer, curCheck As Integer = 0, oSet As PointF, printingPreview As Boolean = False, nextCheckNumber As Long
     Private printerSets As New PrinterSettings, pageSets As New PageSettings, firstRun As Boolean = True, pageSetsPicked As Boolean = False
@@ -86,14 +86,14 @@ Public Class PrintBlankChecksForm
                     Case DragDropObjects.IDCodes.FractionalCode
                         CType(dObj, TextObject).Text = DBManager.GetAccount(accountBox.Text).FractionalCode
                     Case DragDropObjects.IDCodes.PayerName
-                        If DBManager.GetUser(DBManager.GetAccount(accountBox.Text).ID) IsNot Nothing Then CType(dObj, TextObject).Text = DBManager.GetUser(DBManager.GetAccount(accountBox.Text).ID).FullName
+                        If DBManager.GetUser(DBManager.GetAccount(accountBox.Text).AccountHolder) IsNot Nothing Then CType(dObj, TextObject).Text = DBManager.GetUser(DBManager.GetAccount(accountBox.Text).AccountHolder).FullName
 
                     Case DragDropObjects.IDCodes.PayerAddress
                         ' Address elements are joined with no separator, unlike the bank address.
                         CType(dObj, TextObject).Text = ""
 
-                        If DBManager.GetUser(DBManager.GetAccount(accountBox.Text).ID) IsNot Nothing Then
-                            For Each addressCh In DBManager.GetUser(DBManager.GetAccount(accountBox.Text).ID).Address
+                        If DBManager.GetUser(DBManager.GetAccount(accountBox.Text).AccountHolder) IsNot Nothing Then
+                            For Each addressCh In DBManager.GetUser(DBManager.GetAccount(accountBox.Text).AccountHolder).Address
                                 CType(dObj, TextObject).Text &= addressCh
                             Next
                         End If
@@ -104,26 +104,29 @@ Public Class PrintBlankChecksForm
                         If nextCheckNumber <= 0 Then
                             nextCheckNumber = DBManager.GetAccount(accountBox.Text).NextCheckNumber
                         End If
-                        ' The number is not advanced here. DrawMICRInformation advances it, so
-                        ' text objects must be filled before the bank line of the same check is
-                        ' drawn, or the two numbers differ.
+                        ' The number is not advanced here. PrintHandler advances it after the
+                        ' whole check is drawn, so the text and the bank line show the same number.
                         CType(dObj, TextObject).Text = nextCheckNumber
 
+                    Case DragDropObjects.IDCodes.PayeeName, DragDropObjects.IDCodes.CheckAmount, DragDropObjects.IDCodes.WrittenAmount, DragDropObjects.IDCodes.CheckDate, DragDropObjects.IDCodes.Memo
+                        ' Left blank for the writer to fill in, instead of the design's sample text.
+                        CType(dObj, TextObject).Text = ""
+
                     Case DragDropObjects.IDCodes.PayerEmail
-                        If DBManager.GetUser(DBManager.GetAccount(accountBox.Text).ID) IsNot Nothing Then
-                            CType(dObj, TextObject).Text = DBManager.GetUser(DBManager.GetAccount(accountBox.Text).ID).EmailAddress
+                        If DBManager.GetUser(DBManager.GetAccount(accountBox.Text).AccountHolder) IsNot Nothing Then
+                            CType(dObj, TextObject).Text = DBManager.GetUser(DBManager.GetAccount(accountBox.Text).AccountHolder).EmailAddress
                         End If
                     Case DragDropObjects.IDCodes.PayerLicense
-                        If DBManager.GetUser(DBManager.GetAccount(accountBox.Text).ID) IsNot Nothing Then
-                            CType(dObj, TextObject).Text = DBManager.GetUser(DBManager.GetAccount(accountBox.Text).ID).License
+                        If DBManager.GetUser(DBManager.GetAccount(accountBox.Text).AccountHolder) IsNot Nothing Then
+                            CType(dObj, TextObject).Text = DBManager.GetUser(DBManager.GetAccount(accountBox.Text).AccountHolder).License
                         End If
                     Case DragDropObjects.IDCodes.PayerPhone
-                        If DBManager.GetUser(DBManager.GetAccount(accountBox.Text).ID) IsNot Nothing Then
-                            CType(dObj, TextObject).Text = DBManager.GetUser(DBManager.GetAccount(accountBox.Text).ID).PhoneNumber
+                        If DBManager.GetUser(DBManager.GetAccount(accountBox.Text).AccountHolder) IsNot Nothing Then
+                            CType(dObj, TextObject).Text = DBManager.GetUser(DBManager.GetAccount(accountBox.Text).AccountHolder).PhoneNumber
                         End If
                     Case DragDropObjects.IDCodes.PayerSSN
-                        If DBManager.GetUser(DBManager.GetAccount(accountBox.Text).ID) IsNot Nothing Then
-                            CType(dObj, TextObject).Text = DBManager.GetUser(DBManager.GetAccount(accountBox.Text).ID).SSN
+                        If DBManager.GetUser(DBManager.GetAccount(accountBox.Text).AccountHolder) IsNot Nothing Then
+                            CType(dObj, TextObject).Text = DBManager.GetUser(DBManager.GetAccount(accountBox.Text).AccountHolder).SSN
                         End If
                 End Select
             End If
@@ -133,8 +136,7 @@ Public Class PrintBlankChecksForm
 
     End Sub
     ''' <summary>
-    ''' Draws the bank line for one check, 0.375 inch above the check's bottom edge, then advances
-    ''' the check number.
+    ''' Draws the bank line for one check, 0.375 inch above the check's bottom edge.
     ''' </summary>
     Private Sub DrawMICRInformation(ByVal PageSet As PageSettings, ByVal g As Graphics, ByVal curOffsetVals As PointF)
         Dim leftOfMICR As Double, aboveMICR As Double
@@ -195,16 +197,6 @@ Public Class PrintBlankChecksForm
                 g.DrawString(curMICRText.Text, curMICRText.Font, Brushes.Black, curMICRText.Location.X / g.DpiX + curOffsetVals.X - textWidth, curMICRText.Location.Y / g.DpiY + curOffsetVals.Y)
             End If
 
-            ' The counter advances during preview as well. Only a real print writes it back to the
-            ' account.
-            nextCheckNumber += 1
-            If Not printingPreview Then
-                ' Saved after every check, so numbers already printed stay used if the run stops
-                ' partway.
-                DBManager.GetAccount(accountBox.SelectedItem).NextCheckNumber = nextCheckNumber
-                DBManager.UpdateAccount(DBManager.GetAccount(accountBox.SelectedItem))
-            End If
-
         Catch ex As Exception
 
         End Try
@@ -224,6 +216,59 @@ Public Class PrintBlankChecksForm
         Return test
 
     End Function
+    ''' <summary>
+    ''' PrintPage handler: draws the next perPage of the checkCount blank checks, each one check
+    ''' height below the one before, with consecutive check numbers. After the last page the
+    ''' counters are back at 0, so a preview drawn again starts at the first check and number.
+    ''' </summary>
+    Private Sub PrintHandler(ByVal sender As Object, ByVal e As PrintPageEventArgs)
+        Dim g As Graphics = e.Graphics
+        Try
+            g.PageUnit = GraphicsUnit.Inch
+            checkOnPage = 0
+            Do While checkOnPage < perPage AndAlso curCheck < CInt(checkCount.Value)
+                If nextCheckNumber <= 0 Then
+                    nextCheckNumber = DBManager.GetAccount(accountBox.Text).NextCheckNumber
+                End If
+                oSet = New PointF(des.CheckLocation.X, des.CheckLocation.Y + checkOnPage * des.CheckSize.Height)
+                ' Pictures first, so texts and lines are drawn over them.
+                For Each images As Boolean In New Boolean() {True, False}
+                    For Each o As DesignObject In des.DesignObjects
+                        If (TypeOf o Is ImageObject) = images Then
+                            o.DisplayDestination = DesignObject.DisplayDestinations.Printer
+                            o.SDpiX = des.ScreenDpiX : o.SDpiY = des.ScreenDpiY
+                            o.PDpiX = g.DpiX : o.PDpiY = g.DpiY
+                            o.OffsetX = oSet.X : o.OffsetY = oSet.Y
+                            o.Selected = False : o.MouseOver = False
+                            If o.IsData Then AssignTextValue(o)
+                            o.RenderObject(g)
+                        End If
+                    Next
+                Next
+                g.PageUnit = GraphicsUnit.Inch
+                If des.ShowMicrLine Then DrawMICRInformation(e.PageSettings, g, oSet)
+
+                ' The counter advances during preview as well. Only a real print writes it back to
+                ' the account.
+                nextCheckNumber += 1
+                If Not printingPreview Then
+                    ' Saved after every check, so numbers already printed stay used if the run
+                    ' stops partway.
+                    DBManager.GetAccount(accountBox.SelectedItem).NextCheckNumber = nextCheckNumber
+                    DBManager.UpdateAccount(DBManager.GetAccount(accountBox.SelectedItem))
+                End If
+                curCheck += 1
+                checkOnPage += 1
+            Loop
+            e.HasMorePages = curCheck < CInt(checkCount.Value)
+        Catch ex As Exception
+            Console.WriteLine(ex.ToString)
+        End Try
+        If Not e.HasMorePages Then
+            curCheck = 0
+            nextCheckNumber = 0
+        End If
+    End Sub
     Private Sub PrintBlankChecksForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' Added once here. Adding it again would run PrintHandler twice per page.

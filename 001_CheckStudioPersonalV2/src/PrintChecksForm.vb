@@ -158,6 +158,7 @@ Public Class PrintChecksForm
                     ' reset only after that, so the reset never affects the current job.
                     pDoc.Print()
                     curCheck = 0
+                    LoadChecks()
                 End If
             End If 'end transactions.count
         Catch ex As Exception
@@ -278,6 +279,51 @@ Public Class PrintChecksForm
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' PrintPage handler: draws the next perPage checks of PrintableTransactions, each one check
+    ''' height below the one before, with its data fields filled. A real print marks each drawn
+    ''' check as printed. After the last page curCheck is back at 0, so a preview drawn again
+    ''' starts at the first check.
+    ''' </summary>
+    Private Sub PrintHandler(ByVal sender As Object, ByVal e As PrintPageEventArgs)
+        Dim g As Graphics = e.Graphics
+        Try
+            g.PageUnit = GraphicsUnit.Inch
+            checkOnPage = 0
+            Do While checkOnPage < perPage AndAlso curCheck < PrintableTransactions.Count
+                oSet = New PointF(des.CheckLocation.X, des.CheckLocation.Y + checkOnPage * des.CheckSize.Height)
+                ' Pictures first, so texts and lines are drawn over them.
+                For Each images As Boolean In New Boolean() {True, False}
+                    For Each o As DesignObject In des.DesignObjects
+                        If (TypeOf o Is ImageObject) = images Then
+                            o.DisplayDestination = DesignObject.DisplayDestinations.Printer
+                            o.SDpiX = des.ScreenDpiX : o.SDpiY = des.ScreenDpiY
+                            o.PDpiX = g.DpiX : o.PDpiY = g.DpiY
+                            o.OffsetX = oSet.X : o.OffsetY = oSet.Y
+                            o.Selected = False : o.MouseOver = False
+                            If o.IsData Then AssignTextValue(o)
+                            o.RenderObject(g)
+                        End If
+                    Next
+                Next
+                g.PageUnit = GraphicsUnit.Inch
+                If des.ShowMicrLine Then DrawMICRInformation(e.PageSettings, g, oSet)
+                If Not printingPreview Then
+                    PrintableTransactions(curCheck).Printed = True
+                    PrintableTransactions(curCheck).PrintedOn = Now
+                    PrintableTransactions(curCheck).PrintedBy = DBManager.CurrentUser
+                    DBManager.UpdateTransaction(DBManager.GetAccount(accountBox.Text).ID, PrintableTransactions(curCheck))
+                End If
+                curCheck += 1
+                checkOnPage += 1
+            Loop
+            e.HasMorePages = curCheck < PrintableTransactions.Count
+        Catch ex As Exception
+            Console.WriteLine(ex.ToString)
+        End Try
+        If Not e.HasMorePages Then curCheck = 0
     End Sub
 
     Private Sub canBut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles canBut.Click
