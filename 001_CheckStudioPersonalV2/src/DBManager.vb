@@ -145,7 +145,7 @@ Public Class DBManager
         End Try
     End Function
 
-    Friend Shared Function GetAccount(ByVal ID As Integer) As Account
+    Public Shared Function GetAccount(ByVal ID As Integer) As Account
         Try
             For Each MyAct As Account In Accounts
                 If MyAct.ID = ID Then
@@ -161,7 +161,7 @@ Public Class DBManager
         End Try
     End Function
 
-    Friend Shared Function GetAccount(ByVal ActName As String) As Account
+    Public Shared Function GetAccount(ByVal ActName As String) As Account
         Try
             For Each MyAct As Account In Accounts
                 If MyAct.Name.Trim = ActName.Trim Then
