@@ -148,6 +148,9 @@ Public Class PrintBlankChecksForm
         Dim curMICRText As New TextObject
 
         Try
+            ' Text is measured and placed in device pixels (inches times the DPI): Mono's libgdiplus
+            ' ignores the inch page unit for text.
+            g.PageUnit = GraphicsUnit.Pixel
 
             ' Start of the line in device pixels, e.g. a 8.5 inch check at 100 dpi: (8.5 - 5 -
             ' 0.6875) * 100 = 281.25.
@@ -176,7 +179,7 @@ Public Class PrintBlankChecksForm
 
                 ' Pixels are divided back by the DPI, so this position and curOffsetVals are in
                 ' inches.
-                g.DrawString(curMICRText.Text, curMICRText.Font, Brushes.Black, curMICRText.Location.X / g.DpiX + curOffsetVals.X, curMICRText.Location.Y / g.DpiY + curOffsetVals.Y)
+                g.DrawString(curMICRText.Text, curMICRText.Font, Brushes.Black, (curMICRText.Location.X / g.DpiX + curOffsetVals.X) * g.DpiX, (curMICRText.Location.Y / g.DpiY + curOffsetVals.Y) * g.DpiY)
 
             Else
                 micrText = ""
@@ -192,9 +195,9 @@ Public Class PrintBlankChecksForm
 
                 ' Width of the check-number part alone, used to move the line left so that part
                 ' sits before the routing number.
-                textWidth = g.MeasureString(micrText, New System.Drawing.Font("CS MICR E13B", 12 * 1.0!, System.Drawing.FontStyle.Regular)).Width
+                textWidth = g.MeasureString(micrText, New System.Drawing.Font("CS MICR E13B", 12 * 1.0!, System.Drawing.FontStyle.Regular)).Width / g.DpiX
                 curMICRText.Location = New Point(CInt(leftOfMICR - textWidth), CInt(des.CheckSize.Height * (g.DpiY) - aboveMICR))
-                g.DrawString(curMICRText.Text, curMICRText.Font, Brushes.Black, curMICRText.Location.X / g.DpiX + curOffsetVals.X - textWidth, curMICRText.Location.Y / g.DpiY + curOffsetVals.Y)
+                g.DrawString(curMICRText.Text, curMICRText.Font, Brushes.Black, (curMICRText.Location.X / g.DpiX + curOffsetVals.X - textWidth) * g.DpiX, (curMICRText.Location.Y / g.DpiY + curOffsetVals.Y) * g.DpiY)
             End If
 
         Catch ex As Exception

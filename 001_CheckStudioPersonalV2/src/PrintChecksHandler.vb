@@ -70,6 +70,9 @@ Partial Public Class PrintChecksHandler
         Dim textToPrint As New TextObject
         ' Any error in here is caught and ignored, so the caller never sees it.
         Try
+            ' Text is measured and placed in device pixels (inches times the DPI): Mono's libgdiplus
+            ' ignores the inch page unit for text.
+            g.PageUnit = GraphicsUnit.Pixel
             ' Start x is (width - 5.6875) inches in device units. For an 8.5-inch check at 100 dpi
             ' this gives 281.25, which is divided by DpiX back to 2.8125 before drawing.
             Dim MICRWidthOnScreen As Double = ((des.CheckSize.Width - 5.0F - 0.6875) * g.DpiX)
@@ -87,7 +90,7 @@ Partial Public Class PrintChecksHandler
                 textToPrint.Size = g.MeasureString(textToPrint.Text, textToPrint.Font)
 
                 textToPrint.Location = New PointF(MICRWidthOnScreen, CInt(des.CheckSize.Height * g.DpiY - MICRDistanceFromBottomOfCheck))
-                g.DrawString(textToPrint.Text, textToPrint.Font, Brushes.Black, textToPrint.Location.X / g.DpiX + curOffSetVals.X, textToPrint.Location.Y / g.DpiY + curOffSetVals.Y)
+                g.DrawString(textToPrint.Text, textToPrint.Font, Brushes.Black, (textToPrint.Location.X / g.DpiX + curOffSetVals.X) * g.DpiX, (textToPrint.Location.Y / g.DpiY + curOffSetVals.Y) * g.DpiY)
             Else
                 checkText = ""
                 textToPrint.Text = "C"
@@ -100,11 +103,11 @@ Partial Public Class PrintChecksHandler
 
                 textToPrint.Font = New Font("CS MICR E13B", 12, FontStyle.Regular)
                 textToPrint.Size = g.MeasureString(textToPrint.Text, textToPrint.Font)
-                MICRWidth = g.MeasureString(checkText, New Font("CS MICR E13B", 12, FontStyle.Regular)).Width
+                MICRWidth = g.MeasureString(checkText, New Font("CS MICR E13B", 12, FontStyle.Regular)).Width / g.DpiX
                 ' Point takes integers, so both coordinates are rounded here.
                 textToPrint.Location = New Point(MICRWidthOnScreen, des.CheckSize.Height * g.DpiY - MICRDistanceFromBottomOfCheck)
                 ' Shifts the line left by the measured width of the leading number group.
-                g.DrawString(textToPrint.Text, textToPrint.Font, Brushes.Black, textToPrint.Location.X / g.DpiX + curOffSetVals.X - MICRWidth, textToPrint.Location.Y / g.DpiY + curOffSetVals.Y)
+                g.DrawString(textToPrint.Text, textToPrint.Font, Brushes.Black, (textToPrint.Location.X / g.DpiX + curOffSetVals.X - MICRWidth) * g.DpiX, (textToPrint.Location.Y / g.DpiY + curOffSetVals.Y) * g.DpiY)
 
             End If
 

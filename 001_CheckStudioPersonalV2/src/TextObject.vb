@@ -156,7 +156,11 @@ Public Class TextObject
                 ' Pixels become inches, e.g. X 116, SDpiX 96 and OffsetX 0.25 give (116 - 20) / 96
                 ' + 0.25 = 1.25 in. A 192-pixel width gives 2 in.
                 printRect = New RectangleF(CSng((Me.BoundingRectangle.X - 20) / SDpiX + OffsetX), CSng((Me.BoundingRectangle.Y - 20) / SDpiY + OffsetY), Me.BoundingRectangle.Width / SDpiX, Me.BoundingRectangle.Height / SDpiY)
-                g.DrawString(Text, Font, New SolidBrush(Color), printRect, StringFormat)
+                ' The text itself is placed in device pixels (inches times the DPI): Mono's
+                ' libgdiplus ignores the inch page unit for text.
+                g.PageUnit = GraphicsUnit.Pixel
+                g.DrawString(Text, Font, New SolidBrush(Color), New RectangleF(printRect.X * g.DpiX, printRect.Y * g.DpiY, printRect.Width * g.DpiX, printRect.Height * g.DpiY), StringFormat)
+                g.PageUnit = GraphicsUnit.Inch
             End If
         Catch ex As Exception
 
