@@ -333,7 +333,11 @@ Public Class PrintBlankChecksForm
             printingPreview = True
 
             PrintPreviewDialog1.Document = pDoc
+            ' Mono's preview leaves its own controller on the document, so the print that
+            ' follows would only draw another preview: the printer's controller is put back.
+            Dim printerController As PrintController = pDoc.PrintController
             PrintPreviewDialog1.ShowDialog()
+            pDoc.PrintController = printerController
 
         Catch ex As Exception
 

@@ -429,7 +429,11 @@ Public Class PrintChecksForm
                 perPage = des.ChecksPerPage
                 checkOnPage = 0
                 PrintPreviewDialog1.Document = pDoc
+                ' Mono's preview leaves its own controller on the document, so the print that
+                ' follows would only draw another preview: the printer's controller is put back.
+                Dim printerController As PrintController = pDoc.PrintController
                 PrintPreviewDialog1.ShowDialog()
+                pDoc.PrintController = printerController
                 printingPreview = False
                 curCheck = 0
             Else : Windows.Forms.MessageBox.Show("You must select at least one check to see the the print preview.", "No Checks Selected", MessageBoxButtons.OK, MessageBoxIcon.Information)
