@@ -204,6 +204,9 @@ Public Class AccountPaneHandler
                     ' off.
                     flag = True
                     _card = New AccountDisplayCard
+                    ' Font scaling grows a card but not its designed minimum, and the list narrows
+                    ' cards anchored left and right to that minimum, cutting off their links.
+                    _card.MinimumSize = _card.Size
                     _card.Selected = False
                     _card.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
                     ' The trimmed name is the only key a card holds. Edit, delete, sort by balance
@@ -224,7 +227,7 @@ Public Class AccountPaneHandler
                         _card.accountBalanceLabel.Text = "$" + FormatNumber(_accountBalance, 2, TriState.True, TriState.False, TriState.True)
                     Else
                         _card.accountBalanceLabel.ForeColor = Color.Red
-                        _card.accountBalanceLabel.Text = "($" + FormatNumber(_accountBalance, 2, TriState.True, TriState.False, TriState.True) + ")"
+                        _card.accountBalanceLabel.Text = "($" + FormatNumber(-1 * _accountBalance, 2, TriState.True, TriState.False, TriState.True) + ")"
                     End If
 
                     ' Description lines are joined with no separator, and Nothing lines are
@@ -505,9 +508,13 @@ Public Class AccountPaneHandler
 
             actReg.Dock = DockStyle.Fill
             If DBManager.Accounts IsNot Nothing Then
-                ' Only accounts the current user is authorized for go into the combo. The names
-                ' added here are what every later account lookup in the register uses.
-                For Each _accountID As Integer In DBManager.GetUser(DBManager.CurrentUser).GetAuthorizedAccounts
+                ' Only accounts the current user is authorized for go into the combo; with no user
+                ' (-1, a store without users) a new user's default rights apply, which allow every
+                ' account. The names added here are what every later account lookup in the
+                ' register uses.
+                Dim _user As User = DBManager.GetUser(DBManager.CurrentUser)
+                If _user Is Nothing Then _user = New User
+                For Each _accountID As Integer In _user.GetAuthorizedAccounts
 
                     Dim _account As Account = CType(SerializationManager.clone(DBManager.GetAccount(_accountID)), Account)
                     actReg.actCmb.Items.Add(_account.Name)
@@ -797,6 +804,7 @@ Public Class AccountPaneHandler
                     ' order of TransactionTypes and TransactionNumberTypes. A CheckNumber of zero
                     ' or more is shown as text; a negative one falls back to the number type.
                     transactionEntry.typeBox.SelectedIndex = CInt(_t.TransactionType)
+                    transactionEntry.numberBox.SelectedIndex = -1
                     If _t.CheckNumber >= 0 Then
                         transactionEntry.numberBox.Text = CStr(_t.CheckNumber)
                     Else
@@ -978,7 +986,7 @@ Public Class AccountPaneHandler
                             ' When outside is True the transaction is added to the table. It stays
                             ' False when the date test rejects the transaction.
                             Dim outside As Boolean = False
-                            If actReg.dateSel.SelectedIndex <> 4 Then
+                            If actReg.dateSel.SelectedIndex <> 6 Then
                                 If DateDiff(DateInterval.Day, CDate(fromDate.ToShortDateString + " 12:00:00AM"), CDate(toDate.ToShortDateString + " 11:59:59PM")) <= -1 Then
                                     outside = True
                                 ElseIf (DateDiff(DateInterval.Day, CDate(fromDate.ToShortDateString + " 12:00:00AM"), CDate(_trans.CreatedOn.ToShortDateString + " 11:59:59PM")) >= 0) And (DateDiff(DateInterval.Day, CDate(toDate.ToShortDateString + " 12:00:00AM"), CDate(_trans.CreatedOn.ToShortDateString + " 11:59:59PM")) <= 0) Then
@@ -1011,6 +1019,8 @@ Public Class AccountPaneHandler
                                         _temp = "Interest"
                                     Case Transaction.TransactionNumberTypes.Transfer
                                         _temp = "Transfer"
+                                    Case Transaction.TransactionNumberTypes.Cash
+                                        _temp = "Cash"
                                     Case Transaction.TransactionNumberTypes.Blank
                                         _temp = ""
                                     Case Else
@@ -1166,6 +1176,9 @@ Public Class AccountPaneHandler
                 ' The database is saved once, after all the deletions, not once per row.
                 DBManager.AllowDBSave()
                 DBManager.SaveDB()
+                ' The transaction open in the entry box may be one of those deleted, so an open
+                ' box goes back to a blank new entry.
+                If actReg.TableLayoutPanel1.Controls.Contains(transactionEntry) Then transactionEntry.Editing = False
                 RefreshTransactions(Me)
                 Me._containerControl.Cursor = Cursors.Arrow
             End If
