@@ -142,6 +142,25 @@ Public Class PrintingTests
     End Sub
 
     <Fact>
+    Public Sub TwoChecksWithTheSameDateAndNumberPrintOnceEach()
+        Dim act As Account = SeedStore()
+        For i As Integer = 0 To 1
+            DBManager.AddTransaction(act.ID, New Transaction With {.TransactionNumberType = Transaction.TransactionNumberTypes.NextCheck, .TransactionType = Transaction.TransactionTypes.Expense, .CheckNumber = -1, .Amount = 5, .PayeeID = 20, .CreatedOn = New Date(2026, 4, 1)}, True)
+        Next
+        Using f As New PrintChecksForm
+            f.Show()
+            f.checkList.Items(3).Selected = True
+            f.checkList.Items(4).Selected = True
+            Dim preview As New CapturePreview
+            f.PrintPreviewDialog1 = preview
+            f.printPreview.PerformClick()
+
+            ' Two checks fill one page of this two-up design.
+            Assert.Single(preview.Pages)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PrintingChecksMarksThemPrintedAndTheFilterThenHidesThem()
         SeedStore()
         Using f As New PrintChecksForm

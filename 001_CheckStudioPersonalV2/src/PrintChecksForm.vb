@@ -114,12 +114,9 @@ Public Class PrintChecksForm
             End If
             PrintableTransactions.Clear()
             For k As Integer = 0 To checkList.SelectedItems.Count - 1
-                For Each trans As Transaction In transactions
-                    'if the transactions date and check number equal these
-                    If trans.CreatedOn.ToShortDateString = checkList.SelectedItems(k).Text And trans.CheckNumber = checkList.SelectedItems(k).SubItems(1).Text Then
-                        PrintableTransactions.Add(CType(SerializationManager.clone(trans), Transaction))
-                    End If
-                Next
+                ' LoadChecks lists the rows in the order of transactions, so a row's index is its
+                ' transaction's: two checks with the same date and number stay two checks.
+                PrintableTransactions.Add(CType(SerializationManager.clone(transactions(checkList.SelectedItems(k).Index)), Transaction))
             Next
             If PrintableTransactions.Count > 0 Then
                 If SerializationManager.clone(DBManager.GetCheckDesign(designList.Text)) IsNot Nothing Then
@@ -408,12 +405,9 @@ Public Class PrintChecksForm
             End If
             PrintableTransactions.Clear()
             For k As Integer = 0 To checkList.SelectedItems.Count - 1
-                For Each trans As Transaction In transactions
-                    'if the transactions date and check number equal these
-                    If trans.CreatedOn.ToShortDateString = checkList.SelectedItems(k).Text And trans.CheckNumber = checkList.SelectedItems(k).SubItems(1).Text Then
-                        PrintableTransactions.Add(CType(SerializationManager.clone(trans), Transaction))
-                    End If
-                Next
+                ' LoadChecks lists the rows in the order of transactions, so a row's index is its
+                ' transaction's: two checks with the same date and number stay two checks.
+                PrintableTransactions.Add(CType(SerializationManager.clone(transactions(checkList.SelectedItems(k).Index)), Transaction))
             Next
             If PrintableTransactions.Count > 0 Then
                 ' printingPreview is True only while the preview dialog is open and set back to
