@@ -114,12 +114,9 @@ Public Class PrintChecksForm
             End If
             PrintableTransactions.Clear()
             For k As Integer = 0 To checkList.SelectedItems.Count - 1
-                For Each trans As Transaction In transactions
-                    'if the transactions date and check number equal these
-                    If trans.CreatedOn.ToShortDateString = checkList.SelectedItems(k).Text And trans.CheckNumber = checkList.SelectedItems(k).SubItems(1).Text Then
-                        PrintableTransactions.Add(CType(SerializationManager.clone(trans), Transaction))
-                    End If
-                Next
+                ' LoadChecks lists the rows in the order of transactions, so a row's index is its
+                ' transaction's: two checks with the same date and number stay two checks.
+                PrintableTransactions.Add(CType(SerializationManager.clone(transactions(checkList.SelectedItems(k).Index)), Transaction))
             Next
             If PrintableTransactions.Count > 0 Then
                 If SerializationManager.clone(DBManager.GetCheckDesign(designList.Text)) IsNot Nothing Then
@@ -158,6 +155,7 @@ Public Class PrintChecksForm
                     ' reset only after that, so the reset never affects the current job.
                     pDoc.Print()
                     curCheck = 0
+                    LoadChecks()
                 End If
             End If 'end transactions.count
         Catch ex As Exception
@@ -280,6 +278,51 @@ Public Class PrintChecksForm
         End Try
     End Sub
 
+    ''' <summary>
+    ''' PrintPage handler: draws the next perPage checks of PrintableTransactions, each one check
+    ''' height below the one before, with its data fields filled. A real print marks each drawn
+    ''' check as printed. After the last page curCheck is back at 0, so a preview drawn again
+    ''' starts at the first check.
+    ''' </summary>
+    Private Sub PrintHandler(ByVal sender As Object, ByVal e As PrintPageEventArgs)
+        Dim g As Graphics = e.Graphics
+        Try
+            g.PageUnit = GraphicsUnit.Inch
+            checkOnPage = 0
+            Do While checkOnPage < perPage AndAlso curCheck < PrintableTransactions.Count
+                oSet = New PointF(des.CheckLocation.X, des.CheckLocation.Y + checkOnPage * des.CheckSize.Height)
+                ' Pictures first, so texts and lines are drawn over them.
+                For Each images As Boolean In New Boolean() {True, False}
+                    For Each o As DesignObject In des.DesignObjects
+                        If (TypeOf o Is ImageObject) = images Then
+                            o.DisplayDestination = DesignObject.DisplayDestinations.Printer
+                            o.SDpiX = des.ScreenDpiX : o.SDpiY = des.ScreenDpiY
+                            o.PDpiX = g.DpiX : o.PDpiY = g.DpiY
+                            o.OffsetX = oSet.X : o.OffsetY = oSet.Y
+                            o.Selected = False : o.MouseOver = False
+                            If o.IsData Then AssignTextValue(o)
+                            o.RenderObject(g)
+                        End If
+                    Next
+                Next
+                g.PageUnit = GraphicsUnit.Inch
+                If des.ShowMicrLine Then DrawMICRInformation(e.PageSettings, g, oSet)
+                If Not printingPreview Then
+                    PrintableTransactions(curCheck).Printed = True
+                    PrintableTransactions(curCheck).PrintedOn = Now
+                    PrintableTransactions(curCheck).PrintedBy = DBManager.CurrentUser
+                    DBManager.UpdateTransaction(DBManager.GetAccount(accountBox.Text).ID, PrintableTransactions(curCheck))
+                End If
+                curCheck += 1
+                checkOnPage += 1
+            Loop
+            e.HasMorePages = curCheck < PrintableTransactions.Count
+        Catch ex As Exception
+            Console.WriteLine(ex.ToString)
+        End Try
+        If Not e.HasMorePages Then curCheck = 0
+    End Sub
+
     Private Sub canBut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles canBut.Click
         Me.Close()
     End Sub
@@ -299,6 +342,9 @@ Public Class PrintChecksForm
         Dim MICRInfo As New TextObject()
         Dim MICRLength As Double
         Try
+            ' Text is measured and placed in device pixels (inches times the DPI): Mono's libgdiplus
+            ' ignores the inch page unit for text.
+            g.PageUnit = GraphicsUnit.Pixel
             ' gap is how far the MICR start sits from the check's left edge, which is the width
             ' minus 5.6875 in. An 8.5 in check at 100 dpi gives (8.5 - 5.6875) * 100 = 281.25.
             gap = (Me.des.CheckSize.Width - 5 - 0.6875) * g.DpiX
@@ -314,7 +360,7 @@ Public Class PrintChecksForm
                 MICRInfo.Size = g.MeasureString(MICRInfo.Text, MICRInfo.Font)
                 ' CInt rounds only the Y position; the X position keeps its fraction.
                 MICRInfo.Location = New PointF(gap, CInt((Me.des.CheckSize.Height * g.DpiY) - MICRHeight))
-                g.DrawString(MICRInfo.Text, MICRInfo.Font, Brushes.Black, ((MICRInfo.Location.X / g.DpiX) + curOffsetVals.X), ((MICRInfo.Location.Y / g.DpiY) + curOffsetVals.Y))
+                g.DrawString(MICRInfo.Text, MICRInfo.Font, Brushes.Black, ((MICRInfo.Location.X / g.DpiX) + curOffsetVals.X) * g.DpiX, ((MICRInfo.Location.Y / g.DpiY) + curOffsetVals.Y) * g.DpiY)
             Else
                 Dim micText As String = ""
                 MICRInfo.Text = DBManager.GetAccount(accountBox.SelectedItem).CheckNumberPrefix
@@ -327,9 +373,9 @@ Public Class PrintChecksForm
                 MICRInfo.Size = g.MeasureString(MICRInfo.Text, MICRInfo.Font)
                 ' MICRLength is the width of the number part alone. The whole line is drawn that
                 ' far left of gap, so the routing number still begins at gap.
-                MICRLength = g.MeasureString(micText, New Font("CS MICR E13B", 12, FontStyle.Regular)).Width
+                MICRLength = g.MeasureString(micText, New Font("CS MICR E13B", 12, FontStyle.Regular)).Width / g.DpiX
                 MICRInfo.Location = New Point(CInt(gap), CInt((Me.des.CheckSize.Height * g.DpiY) - MICRHeight)) 'the micr info starts at this location
-                g.DrawString(MICRInfo.Text, MICRInfo.Font, Brushes.Black, CSng(CSng(((MICRInfo.Location.X / g.DpiX) + curOffsetVals.X)) - MICRLength), CSng(((MICRInfo.Location.Y / g.DpiY) + curOffsetVals.Y)))
+                g.DrawString(MICRInfo.Text, MICRInfo.Font, Brushes.Black, CSng(CSng(((MICRInfo.Location.X / g.DpiX) + curOffsetVals.X)) - MICRLength) * g.DpiX, CSng(((MICRInfo.Location.Y / g.DpiY) + curOffsetVals.Y)) * g.DpiY)
             End If
         Catch ex As Exception
 
@@ -359,12 +405,9 @@ Public Class PrintChecksForm
             End If
             PrintableTransactions.Clear()
             For k As Integer = 0 To checkList.SelectedItems.Count - 1
-                For Each trans As Transaction In transactions
-                    'if the transactions date and check number equal these
-                    If trans.CreatedOn.ToShortDateString = checkList.SelectedItems(k).Text And trans.CheckNumber = checkList.SelectedItems(k).SubItems(1).Text Then
-                        PrintableTransactions.Add(CType(SerializationManager.clone(trans), Transaction))
-                    End If
-                Next
+                ' LoadChecks lists the rows in the order of transactions, so a row's index is its
+                ' transaction's: two checks with the same date and number stay two checks.
+                PrintableTransactions.Add(CType(SerializationManager.clone(transactions(checkList.SelectedItems(k).Index)), Transaction))
             Next
             If PrintableTransactions.Count > 0 Then
                 ' printingPreview is True only while the preview dialog is open and set back to
@@ -380,7 +423,11 @@ Public Class PrintChecksForm
                 perPage = des.ChecksPerPage
                 checkOnPage = 0
                 PrintPreviewDialog1.Document = pDoc
+                ' Mono's preview leaves its own controller on the document, so the print that
+                ' follows would only draw another preview: the printer's controller is put back.
+                Dim printerController As PrintController = pDoc.PrintController
                 PrintPreviewDialog1.ShowDialog()
+                pDoc.PrintController = printerController
                 printingPreview = False
                 curCheck = 0
             Else : Windows.Forms.MessageBox.Show("You must select at least one check to see the the print preview.", "No Checks Selected", MessageBoxButtons.OK, MessageBoxIcon.Information)
