@@ -72,34 +72,6 @@ Public Class AccountsTests
         Next
     End Sub
 
-    ''' <summary>
-    ''' Answers each message box shown meanwhile by pressing its button with the given text.
-    ''' </summary>
-    Private Class DialogAnswer
-        Implements IDisposable
-        Private WithEvents _timer As New Timer With {.Interval = 100}
-        Private ReadOnly _before As New List(Of Form)
-        Private ReadOnly _button As String
-
-        Friend Sub New(ByVal button As String)
-            _button = button
-            _before.AddRange(Application.OpenForms.Cast(Of Form))
-            _timer.Start()
-        End Sub
-
-        Private Sub _timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles _timer.Tick
-            For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) Not _before.Contains(o)).ToList
-                For Each b As Button In f.Controls.OfType(Of Button)().Where(Function(c) c.Text.Replace("&", "") = _button)
-                    b.PerformClick()
-                Next
-            Next
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            _timer.Stop()
-        End Sub
-    End Class
-
     <Fact>
     Public Sub AccountListShowsACardPerAccountWithBankAndBalance()
         Setup()
@@ -344,7 +316,7 @@ Public Class AccountsTests
             split.Show()
             Assert.Equal("Total Amount: $50.00", split.Label3.Text)
             split.splitList.Items(1).Selected = True
-            Using New DialogAnswer("Yes")
+            Using New DialogAnswers("Delete Entries?", "Yes")
                 split.delBut.PerformClick()
             End Using
             Assert.Equal("Total Amount: $30.00", split.Label3.Text)
@@ -363,7 +335,7 @@ Public Class AccountsTests
         SelectOnly(reg, first.ID)
         Assert.True(box.Editing)
         reg.transactionList.Rows.Cast(Of DataGridViewRow).Single(Function(r) CType(r.Tag, Guid) = second.ID).Selected = True
-        Using New DialogAnswer("Yes")
+        Using New DialogAnswers("Delete Transactions", "Yes")
             reg.deleteItem.PerformClick()
         End Using
         Assert.Equal({30.0}, DBManager.GetAccount("Checking").Transactions.Select(Function(t) t.Amount))
