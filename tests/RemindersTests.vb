@@ -256,6 +256,33 @@ Public Class RemindersTests
         Assert.Equal("Housing", DBManager.GetTransactionCategory(Assert.Single(rent.Transaction.Categories).CategoryID).Name)
     End Sub
 
+    ''' <summary>
+    ''' Save and Close on a new reminder for the second account: the first account's reminder with
+    ''' the same ID stays.
+    ''' </summary>
+    <Fact>
+    Public Sub SchedulingAReminderOnASecondAccountKeepsTheFirstAccountsReminder()
+        TestStore.Fresh()
+        Dim checking As Integer = NewAccount("Checking")
+        Dim savings As Integer = NewAccount("Savings")
+        DBManager.AddScheduledPayment(checking, NewReminder("Rent", Today.AddDays(10)), True, -1)
+
+        Using editor As New ScheduledPaymentEditor
+            editor.Show()
+            editor.paymentNamebox.Text = "Interest"
+            editor.accountBox.Text = "Savings"
+            editor.typeBox.SelectedIndex = 1
+            editor.numberBox.SelectedItem = "Interest"
+            editor.payeeBox.Text = "Bank"
+            editor.amountBox.Text = "12.50"
+            editor.SaveToolStripButton.PerformClick()
+        End Using
+
+        TestStore.Reload()
+        Assert.Equal("Rent", Assert.Single(DBManager.GetAccount(checking).ScheduledPayments).Name)
+        Assert.Equal("Interest", Assert.Single(DBManager.GetAccount(savings).ScheduledPayments).Name)
+    End Sub
+
     <Fact>
     Public Sub EditingAReminderKeepsWhatWasStored()
         TestStore.Fresh()

@@ -411,6 +411,7 @@ Public Class ScheduledPaymentEditor
                             Return False
                         End If
                         EditMode = True
+                        OldAccountID = AccountID
                         ' The new ID is found again by payment name, so this relies on names being
                         ' unique within the account.
                         EditingPaymentID = DBManager.GetScheduledPayment(AccountID, paymentNamebox.Text).ID
