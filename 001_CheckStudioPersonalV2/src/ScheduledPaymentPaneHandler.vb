@@ -69,6 +69,10 @@ Public Class ScheduledPaymentPaneHandler
 
 
                             p = New ScheduledPaymentDisplayCard()
+                            ' Font scaling grows a card but not its designed minimum, and the list
+                            ' narrows cards anchored left and right to that minimum, cutting off
+                            ' their links.
+                            p.MinimumSize = p.Size
                             p.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
                             p.HeaderContainer.Text = Payment.Name
                             p.AccountID = Acct.ID
