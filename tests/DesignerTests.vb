@@ -52,6 +52,24 @@ Public Class DesignerTests
         Return l
     End Function
 
+    ''' <summary>
+    ''' A click in a tool window takes the activation from the designer, and the designer's in turn
+    ''' from the tool windows: each window gets the inactive WM_ACTIVATE and WM_NCACTIVATE without
+    ''' an error, which would end the program.
+    ''' </summary>
+    <Theory>
+    <InlineData(GetType(Designer))>
+    <InlineData(GetType(DataFieldWindow))>
+    <InlineData(GetType(PaperInfo))>
+    Public Sub WindowsLoseActivationWithoutAnError(ByVal formType As Type)
+        Using f As Form = CType(Activator.CreateInstance(formType), Form)
+            Dim wndProc As Reflection.MethodInfo = formType.GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            For Each msg As Integer In New Integer() {&H6, &H86}
+                wndProc.Invoke(f, New Object() {Message.Create(f.Handle, msg, IntPtr.Zero, IntPtr.Zero)})
+            Next
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ClickSelectsWhatIsDrawnThere()
         Using panel As New TestPanel

@@ -178,6 +178,12 @@ Public Class DataFieldWindow
 
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
 
+        ' The title bar calls below go to Windows' user32, which Mono has not got: there they throw,
+        ' and an error here ends the program.
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then
+            MyBase.WndProc(m)
+            Return
+        End If
         ' A wParam of 0 means the title bar is about to be drawn inactive. Sending 1 first keeps
         ' this tool window looking active while another window has focus.
         If m.Msg = WM_NCACTIVATE Then

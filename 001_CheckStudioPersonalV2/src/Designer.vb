@@ -857,6 +857,12 @@ Public Class Designer
     ''' its tool windows have focus. The original message still reaches MyBase afterwards.
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef m As Message)
+        ' The title bar calls below go to Windows' user32, which Mono has not got: there they throw,
+        ' and an error here ends the program.
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then
+            MyBase.WndProc(m)
+            Return
+        End If
         If m.Msg = WM_NCACTIVATE Then
             If m.WParam = IntPtr.Zero Then
                 'When your form is inactive also pretend it's focused just for painting

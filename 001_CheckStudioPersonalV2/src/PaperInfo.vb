@@ -18,6 +18,12 @@ Public Class PaperInfo
     ''' answered with an activate.
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
+        ' The title bar calls below go to Windows' user32, which Mono has not got: there they throw,
+        ' and an error here ends the program.
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then
+            MyBase.WndProc(m)
+            Return
+        End If
         If m.Msg = WM_NCACTIVATE Then
             If m.WParam = 0 Then
                 SendMessage(CType(Me.Handle, Integer), WM_NCACTIVATE, 1, IntPtr.Zero)
