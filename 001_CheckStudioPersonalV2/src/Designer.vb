@@ -105,9 +105,10 @@ Public Class Designer
             'If we should not cancel then close child forms
             If e.Cancel = False Then
                 ' The tool windows close only when the close goes ahead. A canceled close leaves
-                ' them open with the form.
-                Me.fieldWin.Close()
-                Me.paperInfo.Close()
+                ' them open with the form. Closing them only hides them (their FormClosing), and
+                ' Mono ignores Close on them here, so they are hidden directly.
+                Me.fieldWin.Hide()
+                Me.paperInfo.Hide()
             End If
 
 
