@@ -105,9 +105,10 @@ Public Class Designer
             'If we should not cancel then close child forms
             If e.Cancel = False Then
                 ' The tool windows close only when the close goes ahead. A canceled close leaves
-                ' them open with the form.
-                Me.fieldWin.Close()
-                Me.paperInfo.Close()
+                ' them open with the form. Closing them only hides them (their FormClosing), and
+                ' Mono ignores Close on them here, so they are hidden directly.
+                Me.fieldWin.Hide()
+                Me.paperInfo.Hide()
             End If
 
 
@@ -857,6 +858,12 @@ Public Class Designer
     ''' its tool windows have focus. The original message still reaches MyBase afterwards.
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef m As Message)
+        ' The title bar calls below go to Windows' user32, which Mono has not got: there they throw,
+        ' and an error here ends the program.
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then
+            MyBase.WndProc(m)
+            Return
+        End If
         If m.Msg = WM_NCACTIVATE Then
             If m.WParam = IntPtr.Zero Then
                 'When your form is inactive also pretend it's focused just for painting
