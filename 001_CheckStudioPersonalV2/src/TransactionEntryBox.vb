@@ -356,6 +356,9 @@ Public Class TransactionEntryBox
             Dim PtNew As Point = PointToScreen(New Point(numberBox.Location.X + 15, numberBox.Location.Y + 15))
             _ptOld = Cursor.Position
             Cursor.Position = PtNew
+            ' Mono raises no MouseMove for a moved cursor, so the same fill also runs once the
+            ' selection has settled; whichever comes first clears the flag.
+            BeginInvoke(New MethodInvoker(Sub() numberBox_MouseMove(numberBox, Nothing)))
         End If
     End Sub
 
