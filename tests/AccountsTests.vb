@@ -92,6 +92,19 @@ Public Class AccountsTests
     End Sub
 
     <Fact>
+    Public Sub CardsThatWrapIntoAnotherColumnStayInSight()
+        Setup()
+        For Each name As String In {"Travel", "Business", "Spare"}
+            DBManager.AddAccount(New Account With {.Name = name})
+        Next
+        _handler.LoadAccountList()
+
+        Dim cards As List(Of Rectangle) = DirectCast(_header.Controls(0), CardViewer).CardTable.Controls.Cast(Of Control).Select(Function(c) c.Bounds).ToList
+        Assert.Equal(5, cards.Count)
+        Assert.Equal(5, cards.Select(Function(b) b.Location).Distinct.Count)
+    End Sub
+
+    <Fact>
     Public Sub AccountEditorCreatesAnAccountAndEditsItKeepingItsReconcileHistory()
         Setup()
         DBManager.AddBank(New Bank With {.Name = "First Bank"}, True)
