@@ -18,7 +18,7 @@ Public Class RemindersTests
             .RecurrenceType = ScheduledPayment.RecurrenceTypes.Monthly, .RecurrenceCount = 1,
             .PrecedingType = ScheduledPayment.RecurrenceTypes.Daily, .PrecedingTime = 3,
             .SecondaryAlertType = ScheduledPayment.RecurrenceTypes.Hour, .SecondaryAlertCount = 1,
-            .LastAlerted = Now.AddYears(-1)}
+            .LastAlerted = Now.AddYears(-1), .AlertUser = True}
         pm.Transaction.Amount = 500
         Return pm
     End Function
@@ -65,6 +65,9 @@ Public Class RemindersTests
         Dim gym As Integer = NewAccount("Savings")
         Dim checking As Integer = NewAccount("Checking")
         DBManager.AddScheduledPayment(gym, NewReminder("Gym", Today.AddDays(30)), True, -1)
+        Dim silent As ScheduledPayment = NewReminder("Dues", Today.AddDays(1))
+        silent.AlertUser = False
+        DBManager.AddScheduledPayment(gym, silent, True, -1)
         DBManager.AddScheduledPayment(checking, NewReminder("Rent", Today.AddDays(1)), True, -1)
 
         Dim clicked As List(Of CSAlert) = RunAlerts(True)

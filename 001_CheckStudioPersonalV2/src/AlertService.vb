@@ -95,9 +95,9 @@ Partial Public Class AlertService
                             If j >= 0 And j <= Accounts(i).ScheduledPayments.Count - 1 Then
                                 shouldAlert = False
                                 pm = Accounts(i).ScheduledPayments(j)
-                                ' Only payments whose NextPayDate is not yet behind today by day
-                                ' count are considered.
-                                If DateDiff(DateInterval.Day, Now, pm.NextPayDate) >= 0 Then
+                                ' Only payments the user asked to be alerted of, whose NextPayDate
+                                ' is not yet behind today by day count, are considered.
+                                If pm.AlertUser AndAlso DateDiff(DateInterval.Day, Now, pm.NextPayDate) >= 0 Then
                                     Select Case pm.PrecedingType
                                         Case ScheduledPayment.RecurrenceTypes.Minute
                                             ' PrecedingType is the unit for PrecedingTime. The
