@@ -291,20 +291,7 @@ Public Class PrintChecksForm
             checkOnPage = 0
             Do While checkOnPage < perPage AndAlso curCheck < PrintableTransactions.Count
                 oSet = New PointF(des.CheckLocation.X, des.CheckLocation.Y + checkOnPage * des.CheckSize.Height)
-                ' Pictures first, so texts and lines are drawn over them.
-                For Each images As Boolean In New Boolean() {True, False}
-                    For Each o As DesignObject In des.DesignObjects
-                        If (TypeOf o Is ImageObject) = images Then
-                            o.DisplayDestination = DesignObject.DisplayDestinations.Printer
-                            o.SDpiX = des.ScreenDpiX : o.SDpiY = des.ScreenDpiY
-                            o.PDpiX = g.DpiX : o.PDpiY = g.DpiY
-                            o.OffsetX = oSet.X : o.OffsetY = oSet.Y
-                            o.Selected = False : o.MouseOver = False
-                            If o.IsData Then AssignTextValue(o)
-                            o.RenderObject(g)
-                        End If
-                    Next
-                Next
+                PrintChecksHandler.DrawCheck(des, g, oSet, Sub(o) AssignTextValue(o))
                 g.PageUnit = GraphicsUnit.Inch
                 If des.ShowMicrLine Then DrawMICRInformation(e.PageSettings, g, oSet)
                 If Not printingPreview Then
