@@ -123,7 +123,7 @@ Public Class AccountsTests
         travel.EverReconciled = True
         travel.LastReconciledDate = #11/30/2026#
         DBManager.UpdateAccount(travel)
-        Using closer As New DialogCloser, editor As New AccountEditor With {.Editing = True, .EditingAccountID = travel.ID}
+        Using editor As New AccountEditor With {.Editing = True, .EditingAccountID = travel.ID}
             editor.Show()
             editor.accountNameBox.Text = "Holiday"
             editor.ToolStripButton2.PerformClick()
@@ -290,7 +290,7 @@ Public Class AccountsTests
         box.numberBox.SelectedIndex = 2
         box.payeeBox.Text = "Grocer"
         box.amountBox.Text = ""
-        Using New DialogCloser
+        Using New DialogAnswers("Blank or Invalid Amount", "OK")
             box.saveBut.PerformClick()
         End Using
         Assert.Empty(DBManager.GetAccount("Checking").Transactions)
@@ -397,7 +397,7 @@ Public Class AccountsTests
         Dim first As Transaction = Add("Checking", Now, Transaction.TransactionTypes.Expense, 30, Transaction.TransactionStatuses.Reconciled)
         Dim reg As AccountRegister = Register()
         SelectOnly(reg, first.ID)
-        Using New DialogCloser
+        Using New DialogAnswers("Change Reconciled Transaction", "No")
             reg.voidItem.PerformClick()
         End Using
         Assert.Equal(Transaction.TransactionStatuses.Reconciled, DBManager.GetAccount("Checking").Transactions(0).TransactionStatus)

@@ -59,7 +59,7 @@ Public Class MainWindowTests
         Assert.True(IO.File.Exists(backup & ".vdb3"))
 
         DBManager.AddAccount(New Account With {.Name = "Savings"})
-        Using New DialogCloser
+        Using New DialogAnswers("Restore Successful", "OK")
             DBManager.ExecuteRestore(backup & ".vdb3")
         End Using
         TestStore.Reload()

@@ -17,27 +17,3 @@ Friend Module TestStore
         DBManager.RefreshDB()
     End Sub
 End Module
-
-''' <summary>
-''' Closes the message boxes the program's own routines show while they run.
-''' </summary>
-Friend Class DialogCloser
-    Implements IDisposable
-    Private WithEvents _timer As New Timer With {.Interval = 100}
-    Private ReadOnly _before As New List(Of Form)
-
-    Friend Sub New()
-        _before.AddRange(Application.OpenForms.Cast(Of Form))
-        _timer.Start()
-    End Sub
-
-    Private Sub _timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles _timer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-            If Not _before.Contains(f) Then f.Close()
-        Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        _timer.Stop()
-    End Sub
-End Class
