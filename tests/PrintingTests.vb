@@ -74,6 +74,51 @@ Public Class PrintingTests
         Return False
     End Function
 
+    ''' <summary>A print dialog set, as its Print to file box would, to write the print to this file.</summary>
+    Private Shared Sub PrintToFile(ByVal dialog As PrintDialog, ByVal ps As String)
+        dialog.PrinterSettings.PrintToFile = True
+        dialog.PrinterSettings.PrintFileName = IO.Path.GetFullPath(ps)
+    End Sub
+
+    ''' <summary>
+    ''' The first page of the print in the file, rendered by Ghostscript at the preview's 96 dpi, has
+    ''' its dark pixels where the preview page has them, give or take two pixels, and the other way
+    ''' round.
+    ''' </summary>
+    Private Shared Sub AssertPrintedAsPreviewed(ByVal ps As String, ByVal preview As PreviewPageInfo)
+        Process.Start("gs", "-q -dNOPAUSE -dBATCH -dLastPage=1 -sDEVICE=pnggray -r96 -sOutputFile=" & ps & ".png " & ps).WaitForExit()
+        Dim printed As New Bitmap(ps & ".png"), previewed As New Bitmap(preview.Image)
+        For Each pair As Bitmap() In {New Bitmap() {printed, previewed}, New Bitmap() {previewed, printed}}
+            Dim dark As Integer = 0, unmatched As Integer = 0
+            For y As Integer = 2 To Math.Min(printed.Height, previewed.Height) - 3
+                For x As Integer = 2 To Math.Min(printed.Width, previewed.Width) - 3
+                    If pair(0).GetPixel(x, y).GetBrightness < 0.5 Then
+                        dark += 1
+                        Dim near As Boolean = False
+                        For dy As Integer = -2 To 2
+                            For dx As Integer = -2 To 2
+                                near = near OrElse pair(1).GetPixel(x + dx, y + dy).GetBrightness < 0.5
+                            Next
+                        Next
+                        If Not near Then unmatched += 1
+                    End If
+                Next
+            Next
+            Assert.True(dark > 0 AndAlso unmatched < dark * 0.05, ps & ": " & unmatched & " of " & dark & " dark pixels out of place")
+        Next
+    End Sub
+
+    ''' <summary>Previews the form's checks, then prints them to the file from the same window.</summary>
+    Private Shared Sub PreviewThenPrint(ByVal usePreview As Action(Of PrintPreviewDialog), ByVal previewBut As Button, ByVal dialog As PrintDialog, ByVal printBut As Button, ByVal ps As String)
+        Dim preview As New CapturePreview
+        usePreview(preview)
+        previewBut.PerformClick()
+        PrintToFile(dialog, ps)
+        AcceptNextDialog()
+        printBut.PerformClick()
+        AssertPrintedAsPreviewed(ps, preview.Pages(0))
+    End Sub
+
     ''' <summary>Renders the form's own preview twice, as a preview dialog drawn again would, then closes.</summary>
     Private Class CapturePreview
         Inherits PrintPreviewDialog
@@ -232,5 +277,32 @@ Public Class PrintingTests
         Assert.True(Ink(pages(0), 1.2, 1.65))
         Assert.True(Ink(pages(0), 4.2, 4.65))
         Assert.Equal("sample 0", FieldText(handler, DragDropObjects.IDCodes.PayeeName))
+    End Sub
+
+    <Fact>
+    Public Sub ARealPrintPutsItsTextsWhereThePreviewShowsThem()
+        SeedStore()
+        Using f As New PrintChecksForm
+            f.Show()
+            f.checkList.Items(0).Selected = True
+            f.checkList.Items(1).Selected = True
+            PreviewThenPrint(Sub(p) f.PrintPreviewDialog1 = p, f.printPreview, f.PrintDialog1, f.okBut, "checks.ps")
+        End Using
+        Using f As New PrintBlankChecksForm
+            f.Show()
+            f.accountBox.SelectedIndex = 0
+            f.designBox.SelectedIndex = 0
+            PreviewThenPrint(Sub(p) f.PrintPreviewDialog1 = p, f.printPreview, f.PrintDialog1, f.continueBut, "blank.ps")
+        End Using
+        ' The test check has no preview of its own: one made through its document stands for it.
+        Dim handler As New PrintChecksHandler
+        Dim pc As PreviewPrintController = PreviewController(handler)
+        AcceptNextDialog()
+        handler.LoadPrintForm(Nothing, DBManager.GetCheckDesign("Two Up"))
+        Dim dialog As New PrintDialog
+        PrintToFile(dialog, "test.ps")
+        AcceptNextDialog()
+        Call New PrintChecksHandler().LoadPrintForm(dialog, DBManager.GetCheckDesign("Two Up"))
+        AssertPrintedAsPreviewed("test.ps", pc.GetPreviewPageInfo()(0))
     End Sub
 End Class

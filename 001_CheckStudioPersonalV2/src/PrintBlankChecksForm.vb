@@ -148,9 +148,9 @@ Public Class PrintBlankChecksForm
         Dim curMICRText As New TextObject
 
         Try
-            ' Text is measured and placed in device pixels (inches times the DPI): Mono's libgdiplus
-            ' ignores the inch page unit for text.
-            g.PageUnit = GraphicsUnit.Pixel
+            ' Text is measured and placed at dpi units an inch, in the page unit and scale that
+            ' TextDpi sets on g for it.
+            Dim dpi As SizeF = PrintChecksHandler.TextDpi(g, pDoc.PrintController.IsPreview)
 
             ' Start of the line in device pixels, e.g. a 8.5 inch check at 100 dpi: (8.5 - 5 -
             ' 0.6875) * 100 = 281.25.
@@ -179,7 +179,7 @@ Public Class PrintBlankChecksForm
 
                 ' Pixels are divided back by the DPI, so this position and curOffsetVals are in
                 ' inches.
-                g.DrawString(curMICRText.Text, curMICRText.Font, Brushes.Black, (curMICRText.Location.X / g.DpiX + curOffsetVals.X) * g.DpiX, (curMICRText.Location.Y / g.DpiY + curOffsetVals.Y) * g.DpiY)
+                g.DrawString(curMICRText.Text, curMICRText.Font, Brushes.Black, (curMICRText.Location.X / g.DpiX + curOffsetVals.X) * dpi.Width, (curMICRText.Location.Y / g.DpiY + curOffsetVals.Y) * dpi.Height)
 
             Else
                 micrText = ""
@@ -195,14 +195,15 @@ Public Class PrintBlankChecksForm
 
                 ' Width of the check-number part alone, used to move the line left so that part
                 ' sits before the routing number.
-                textWidth = g.MeasureString(micrText, New System.Drawing.Font("CS MICR E13B", 12 * 1.0!, System.Drawing.FontStyle.Regular)).Width / g.DpiX
+                textWidth = g.MeasureString(micrText, New System.Drawing.Font("CS MICR E13B", 12 * 1.0!, System.Drawing.FontStyle.Regular)).Width / dpi.Width
                 curMICRText.Location = New Point(CInt(leftOfMICR - textWidth), CInt(des.CheckSize.Height * (g.DpiY) - aboveMICR))
-                g.DrawString(curMICRText.Text, curMICRText.Font, Brushes.Black, (curMICRText.Location.X / g.DpiX + curOffsetVals.X - textWidth) * g.DpiX, (curMICRText.Location.Y / g.DpiY + curOffsetVals.Y) * g.DpiY)
+                g.DrawString(curMICRText.Text, curMICRText.Font, Brushes.Black, (curMICRText.Location.X / g.DpiX + curOffsetVals.X - textWidth) * dpi.Width, (curMICRText.Location.Y / g.DpiY + curOffsetVals.Y) * dpi.Height)
             End If
 
         Catch ex As Exception
 
         End Try
+        g.ResetTransform()
 
     End Sub
     ''' <summary>
@@ -234,7 +235,7 @@ Public Class PrintBlankChecksForm
                     nextCheckNumber = DBManager.GetAccount(accountBox.Text).NextCheckNumber
                 End If
                 oSet = New PointF(des.CheckLocation.X, des.CheckLocation.Y + checkOnPage * des.CheckSize.Height)
-                PrintChecksHandler.DrawCheck(des, g, oSet, Sub(o) AssignTextValue(o))
+                PrintChecksHandler.DrawCheck(des, g, oSet, Sub(o) AssignTextValue(o), pDoc.PrintController.IsPreview)
                 g.PageUnit = GraphicsUnit.Inch
                 If des.ShowMicrLine Then DrawMICRInformation(e.PageSettings, g, oSet)
 

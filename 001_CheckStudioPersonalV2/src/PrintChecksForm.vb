@@ -291,7 +291,7 @@ Public Class PrintChecksForm
             checkOnPage = 0
             Do While checkOnPage < perPage AndAlso curCheck < PrintableTransactions.Count
                 oSet = New PointF(des.CheckLocation.X, des.CheckLocation.Y + checkOnPage * des.CheckSize.Height)
-                PrintChecksHandler.DrawCheck(des, g, oSet, Sub(o) AssignTextValue(o))
+                PrintChecksHandler.DrawCheck(des, g, oSet, Sub(o) AssignTextValue(o), pDoc.PrintController.IsPreview)
                 g.PageUnit = GraphicsUnit.Inch
                 If des.ShowMicrLine Then DrawMICRInformation(e.PageSettings, g, oSet)
                 If Not printingPreview Then
@@ -329,9 +329,9 @@ Public Class PrintChecksForm
         Dim MICRInfo As New TextObject()
         Dim MICRLength As Double
         Try
-            ' Text is measured and placed in device pixels (inches times the DPI): Mono's libgdiplus
-            ' ignores the inch page unit for text.
-            g.PageUnit = GraphicsUnit.Pixel
+            ' Text is measured and placed at dpi units an inch, in the page unit and scale that
+            ' TextDpi sets on g for it.
+            Dim dpi As SizeF = PrintChecksHandler.TextDpi(g, pDoc.PrintController.IsPreview)
             ' gap is how far the MICR start sits from the check's left edge, which is the width
             ' minus 5.6875 in. An 8.5 in check at 100 dpi gives (8.5 - 5.6875) * 100 = 281.25.
             gap = (Me.des.CheckSize.Width - 5 - 0.6875) * g.DpiX
@@ -347,7 +347,7 @@ Public Class PrintChecksForm
                 MICRInfo.Size = g.MeasureString(MICRInfo.Text, MICRInfo.Font)
                 ' CInt rounds only the Y position; the X position keeps its fraction.
                 MICRInfo.Location = New PointF(gap, CInt((Me.des.CheckSize.Height * g.DpiY) - MICRHeight))
-                g.DrawString(MICRInfo.Text, MICRInfo.Font, Brushes.Black, ((MICRInfo.Location.X / g.DpiX) + curOffsetVals.X) * g.DpiX, ((MICRInfo.Location.Y / g.DpiY) + curOffsetVals.Y) * g.DpiY)
+                g.DrawString(MICRInfo.Text, MICRInfo.Font, Brushes.Black, ((MICRInfo.Location.X / g.DpiX) + curOffsetVals.X) * dpi.Width, ((MICRInfo.Location.Y / g.DpiY) + curOffsetVals.Y) * dpi.Height)
             Else
                 Dim micText As String = ""
                 MICRInfo.Text = DBManager.GetAccount(accountBox.SelectedItem).CheckNumberPrefix
@@ -360,13 +360,14 @@ Public Class PrintChecksForm
                 MICRInfo.Size = g.MeasureString(MICRInfo.Text, MICRInfo.Font)
                 ' MICRLength is the width of the number part alone. The whole line is drawn that
                 ' far left of gap, so the routing number still begins at gap.
-                MICRLength = g.MeasureString(micText, New Font("CS MICR E13B", 12, FontStyle.Regular)).Width / g.DpiX
+                MICRLength = g.MeasureString(micText, New Font("CS MICR E13B", 12, FontStyle.Regular)).Width / dpi.Width
                 MICRInfo.Location = New Point(CInt(gap), CInt((Me.des.CheckSize.Height * g.DpiY) - MICRHeight)) 'the micr info starts at this location
-                g.DrawString(MICRInfo.Text, MICRInfo.Font, Brushes.Black, CSng(CSng(((MICRInfo.Location.X / g.DpiX) + curOffsetVals.X)) - MICRLength) * g.DpiX, CSng(((MICRInfo.Location.Y / g.DpiY) + curOffsetVals.Y)) * g.DpiY)
+                g.DrawString(MICRInfo.Text, MICRInfo.Font, Brushes.Black, CSng(CSng(((MICRInfo.Location.X / g.DpiX) + curOffsetVals.X)) - MICRLength) * dpi.Width, CSng(((MICRInfo.Location.Y / g.DpiY) + curOffsetVals.Y)) * dpi.Height)
             End If
         Catch ex As Exception
 
         End Try
+        g.ResetTransform()
     End Sub
 
     Private Sub checkList_ColumnWidthChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ColumnWidthChangedEventArgs) Handles checkList.ColumnWidthChanged

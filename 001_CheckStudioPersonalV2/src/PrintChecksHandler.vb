@@ -70,9 +70,9 @@ Partial Public Class PrintChecksHandler
         Dim textToPrint As New TextObject
         ' Any error in here is caught and ignored, so the caller never sees it.
         Try
-            ' Text is measured and placed in device pixels (inches times the DPI): Mono's libgdiplus
-            ' ignores the inch page unit for text.
-            g.PageUnit = GraphicsUnit.Pixel
+            ' Text is measured and placed at dpi units an inch, in the page unit and scale that
+            ' TextDpi sets on g for it.
+            Dim dpi As SizeF = TextDpi(g, pDoc.PrintController.IsPreview)
             ' Start x is (width - 5.6875) inches in device units. For an 8.5-inch check at 100 dpi
             ' this gives 281.25, which is divided by DpiX back to 2.8125 before drawing.
             Dim MICRWidthOnScreen As Double = ((des.CheckSize.Width - 5.0F - 0.6875) * g.DpiX)
@@ -90,7 +90,7 @@ Partial Public Class PrintChecksHandler
                 textToPrint.Size = g.MeasureString(textToPrint.Text, textToPrint.Font)
 
                 textToPrint.Location = New PointF(MICRWidthOnScreen, CInt(des.CheckSize.Height * g.DpiY - MICRDistanceFromBottomOfCheck))
-                g.DrawString(textToPrint.Text, textToPrint.Font, Brushes.Black, (textToPrint.Location.X / g.DpiX + curOffSetVals.X) * g.DpiX, (textToPrint.Location.Y / g.DpiY + curOffSetVals.Y) * g.DpiY)
+                g.DrawString(textToPrint.Text, textToPrint.Font, Brushes.Black, (textToPrint.Location.X / g.DpiX + curOffSetVals.X) * dpi.Width, (textToPrint.Location.Y / g.DpiY + curOffSetVals.Y) * dpi.Height)
             Else
                 checkText = ""
                 textToPrint.Text = "C"
@@ -103,11 +103,11 @@ Partial Public Class PrintChecksHandler
 
                 textToPrint.Font = New Font("CS MICR E13B", 12, FontStyle.Regular)
                 textToPrint.Size = g.MeasureString(textToPrint.Text, textToPrint.Font)
-                MICRWidth = g.MeasureString(checkText, New Font("CS MICR E13B", 12, FontStyle.Regular)).Width / g.DpiX
+                MICRWidth = g.MeasureString(checkText, New Font("CS MICR E13B", 12, FontStyle.Regular)).Width / dpi.Width
                 ' Point takes integers, so both coordinates are rounded here.
                 textToPrint.Location = New Point(MICRWidthOnScreen, des.CheckSize.Height * g.DpiY - MICRDistanceFromBottomOfCheck)
                 ' Shifts the line left by the measured width of the leading number group.
-                g.DrawString(textToPrint.Text, textToPrint.Font, Brushes.Black, (textToPrint.Location.X / g.DpiX + curOffSetVals.X - MICRWidth) * g.DpiX, (textToPrint.Location.Y / g.DpiY + curOffSetVals.Y) * g.DpiY)
+                g.DrawString(textToPrint.Text, textToPrint.Font, Brushes.Black, (textToPrint.Location.X / g.DpiX + curOffSetVals.X - MICRWidth) * dpi.Width, (textToPrint.Location.Y / g.DpiY + curOffSetVals.Y) * dpi.Height)
 
             End If
 
@@ -115,6 +115,7 @@ Partial Public Class PrintChecksHandler
         Catch ex As Exception
 
         End Try
+        g.ResetTransform()
     End Sub
         
 

@@ -151,15 +151,13 @@ Public Class TextObject
 
                 ' Characters may overhang the layout box instead of being shifted inside it.
                 StringFormat.FormatFlags = StringFormat.FormatFlags Or StringFormatFlags.FitBlackBox
-                ' g now measures in inches, and this setting remains on g after the call.
-                g.PageUnit = GraphicsUnit.Inch
                 ' Pixels become inches, e.g. X 116, SDpiX 96 and OffsetX 0.25 give (116 - 20) / 96
                 ' + 0.25 = 1.25 in. A 192-pixel width gives 2 in.
                 printRect = New RectangleF(CSng((Me.BoundingRectangle.X - 20) / SDpiX + OffsetX), CSng((Me.BoundingRectangle.Y - 20) / SDpiY + OffsetY), Me.BoundingRectangle.Width / SDpiX, Me.BoundingRectangle.Height / SDpiY)
-                ' The text itself is placed in device pixels (inches times the DPI): Mono's
-                ' libgdiplus ignores the inch page unit for text.
-                g.PageUnit = GraphicsUnit.Pixel
-                g.DrawString(Text, Font, New SolidBrush(Color), New RectangleF(printRect.X * g.DpiX, printRect.Y * g.DpiY, printRect.Width * g.DpiX, printRect.Height * g.DpiY), StringFormat)
+                ' The text is placed at PDpiX and PDpiY units an inch, in the page unit and scale
+                ' that PrintChecksHandler.TextDpi set on g for it.
+                g.DrawString(Text, Font, New SolidBrush(Color), New RectangleF(printRect.X * PDpiX, printRect.Y * PDpiY, printRect.Width * PDpiX, printRect.Height * PDpiY), StringFormat)
+                ' g now measures in inches, and this setting remains on g after the call.
                 g.PageUnit = GraphicsUnit.Inch
             End If
         Catch ex As Exception
