@@ -187,6 +187,17 @@ Public Class AccountsTests
     End Sub
 
     <Fact>
+    Public Sub RegisterMonthStartsOnItsFirstDay()
+        Setup()
+        Dim first As Date = Today.AddDays(1 - Today.Day)
+        Add("Checking", first, Transaction.TransactionTypes.Expense, 10)
+        Add("Checking", first.AddHours(-6), Transaction.TransactionTypes.Expense, 20)
+        Dim reg As AccountRegister = Register()
+        reg.dateSel.SelectedIndex = 0
+        Assert.Single(Payees(reg))
+    End Sub
+
+    <Fact>
     Public Sub WithNoUserTheRegisterAndCategoryTotalsCoverEveryAccount()
         Setup()
         Add("Checking", Now, Transaction.TransactionTypes.Expense, 10)
@@ -472,6 +483,29 @@ Public Class AccountsTests
         Assert.True(DBManager.DeleteTransactionCategory(nested) >= 0)
         TestStore.Reload()
         Assert.Equal({"Food", "Home"}, DBManager.TransactionCategories.Select(Function(c) c.Name))
+    End Sub
+
+    <Fact>
+    Public Sub CategoriesEditedFromTheMenuReachTheEntryBox()
+        TestStore.Fresh()
+        DBManager.AddAccount(New Account With {.Name = "Checking"})
+        DBManager.AddTransactionCategory(New TransactionCategory With {.Name = "Food", .Type = Transaction.TransactionTypes.Expense}, True)
+        Using main As New MainForm
+            main.Show()
+            main.newTransactionToolstrip.PerformClick()
+            Dim box As TransactionEntryBox = DirectCast(main.ContentContainer.Controls(0), AccountRegister).TableLayoutPanel1.Controls.OfType(Of TransactionEntryBox)().Single()
+            Dim rename As Action(Of Form) = Sub(editor)
+                                                Dim food As TransactionCategory = DBManager.GetTransactionCategory("Food")
+                                                food.Name = "Groceries"
+                                                DBManager.UpdateTransactionCategory(food)
+                                                editor.Close()
+                                            End Sub
+            Using New DialogAnswers("Categories Editor", rename)
+                main.editCategoriesMenuItem.PerformClick()
+            End Using
+            Assert.Equal({"Split or Multiple Categories", "Groceries"}, box.categoryBox.Items.Cast(Of Object).Select(Function(i) i.ToString))
+            main.Close()
+        End Using
     End Sub
 
     <Fact>

@@ -20,9 +20,10 @@ Public Class ReconcileTests
 
     ''' <summary>
     ''' Takes the wizard through its panels as the user does: the account, the statement's ending
-    ''' balance, then Done, with the dialogs that follow answered in order.
+    ''' balance (and a bank fee, when one is given), then Done, with the dialogs that follow
+    ''' answered in order.
     ''' </summary>
-    Private Shared Sub Reconcile(ByVal endingBalance As String, ByVal ParamArray answers() As String)
+    Private Shared Sub Reconcile(ByVal endingBalance As String, ByVal bankFee As String, ByVal ParamArray answers() As String)
         Using host As New Form, dialogs As New DialogAnswers(answers)
             Dim wizard As New ReconcileWizard
             host.Controls.Add(wizard)
@@ -30,6 +31,10 @@ Public Class ReconcileTests
             wizard.accountList.SelectedItem = "Checking"
             wizard.nextBut1.PerformClick()
             wizard.endingBalance.Text = endingBalance
+            If bankFee <> "" Then
+                wizard.surcharges.Text = bankFee
+                wizard.surchargeCat.Text = "Bank Fees"
+            End If
             wizard.nextBut.PerformClick()
             wizard.doneBut.PerformClick()
             Assert.True(dialogs.AllAnswered)
@@ -45,7 +50,7 @@ Public Class ReconcileTests
     Public Sub MatchingStatementMarksClearedReconciledAndStampsTheDate()
         Dim id As Integer = NewAccount()
 
-        Reconcile("900.00", "Account Reconciled", "OK")
+        Reconcile("900.00", "", "Account Reconciled", "OK")
 
         Dim acct As Account = DBManager.GetAccount(id)
         Assert.Equal({Transaction.TransactionStatuses.Reconciled, Transaction.TransactionStatuses.Reconciled, Transaction.TransactionStatuses.Unreconciled}, Statuses(id))
@@ -60,11 +65,12 @@ Public Class ReconcileTests
     Public Sub AdjustmentBringsClearedBalanceOntoTheStatement(ByVal endingBalance As String, ByVal type As Transaction.TransactionTypes, ByVal amount As Double)
         Dim id As Integer = NewAccount()
 
-        Reconcile(endingBalance, "Balances Do Not Match", "Adjust Balance", "Account Reconciled", "OK")
+        Reconcile(endingBalance, "", "Balances Do Not Match", "Adjust Balance", "Account Reconciled", "OK")
 
         Dim acct As Account = DBManager.GetAccount(id)
         Assert.Equal(CDec(endingBalance), acct.AccountClearedBalance)
         Dim adjustment As Transaction = acct.Transactions(3)
+        Assert.NotEqual(Guid.Empty, adjustment.ID)
         Assert.Equal(type, adjustment.TransactionType)
         Assert.Equal(amount, adjustment.Amount)
         Assert.Equal({Transaction.TransactionStatuses.Reconciled, Transaction.TransactionStatuses.Reconciled, Transaction.TransactionStatuses.Unreconciled}, Statuses(id))
@@ -72,10 +78,22 @@ Public Class ReconcileTests
     End Sub
 
     <Fact>
+    Public Sub ABankFeeIsRecordedAsAnExpenseInANewExpenseCategory()
+        Dim id As Integer = NewAccount()
+
+        Reconcile("885.00", "15.00", "Account Reconciled", "OK")
+
+        Dim fee As Transaction = DBManager.GetAccount(id).Transactions(3)
+        Assert.Equal(Transaction.TransactionTypes.Expense, fee.TransactionType)
+        Assert.Equal(Transaction.TransactionTypes.Expense, DBManager.GetTransactionCategory(fee.Categories(0).CategoryID).Type)
+        Assert.Equal("Bank Fees", DBManager.GetTransactionCategory(fee.Categories(0).CategoryID).Name)
+    End Sub
+
+    <Fact>
     Public Sub CancellingAtTheDifferenceLeavesTheAccountAsItWas()
         Dim id As Integer = NewAccount()
 
-        Reconcile("950.00", "Balances Do Not Match", "Cancel", "Stop reconciling?", "Yes")
+        Reconcile("950.00", "", "Balances Do Not Match", "Cancel", "Stop reconciling?", "Yes")
 
         Dim acct As Account = DBManager.GetAccount(id)
         Assert.Equal(3, acct.Transactions.Count)

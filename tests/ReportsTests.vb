@@ -139,6 +139,8 @@ Public Class ReportsTests
     <Fact>
     Public Sub DateRangeKeepsTransactionsFromTheFirstToTheLastDayInclusive()
         Setup()
+        ' Bought on the evening before this month began.
+        Add("Checking", _thisMonth.AddHours(-6), Transaction.TransactionTypes.Expense, DBManager.GetPayee("Market").ID, DBManager.GetTransactionCategory("Groceries").ID, 10)
         _handler.CreateSpendingByCategoryReport()
         Choose("All Accounts", "This Month")
         Assert.Equal({"Checking|Groceries|40.00"}, Totals(False))

@@ -429,6 +429,13 @@ Public Class AccountPaneHandler
     End Sub
 
     ''' <summary>
+    ''' Reloads the entry box's payee and category lists, as after an editor changed them.
+    ''' </summary>
+    Friend Sub RefreshPayeesCategories()
+        transactionEntry.RefreshPayeesCategories()
+    End Sub
+
+    ''' <summary>
     ''' The register is rebuilt after the wizard is docked, and the wizard's events are hooked to
     ''' handlers that act on that new register.
     ''' </summary>
@@ -984,7 +991,7 @@ Public Class AccountPaneHandler
                             If actReg.dateSel.SelectedIndex <> 6 Then
                                 If DateDiff(DateInterval.Day, CDate(fromDate.ToShortDateString + " 12:00:00AM"), CDate(toDate.ToShortDateString + " 11:59:59PM")) <= -1 Then
                                     outside = True
-                                ElseIf (DateDiff(DateInterval.Day, CDate(fromDate.ToShortDateString + " 12:00:00AM"), CDate(_trans.CreatedOn.ToShortDateString + " 11:59:59PM")) >= 0) And (DateDiff(DateInterval.Day, CDate(toDate.ToShortDateString + " 12:00:00AM"), CDate(_trans.CreatedOn.ToShortDateString + " 11:59:59PM")) <= 0) Then
+                                ElseIf (DateDiff(DateInterval.Day, CDate(fromDate.ToShortDateString + " 12:00:00AM"), CDate(_trans.CreatedOn.ToShortDateString + " 12:00:00AM")) >= 0) And (DateDiff(DateInterval.Day, CDate(toDate.ToShortDateString + " 12:00:00AM"), CDate(_trans.CreatedOn.ToShortDateString + " 11:59:59PM")) <= 0) Then
                                     outside = True
                                 End If
                             Else

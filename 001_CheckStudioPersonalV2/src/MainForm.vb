@@ -248,6 +248,7 @@ Partial Public Class MainForm
         Using frm As New CategoriesEditor
             frm.ShowDialog(Me)
         End Using
+        _accountHandler.RefreshPayeesCategories()
     End Sub
 
     Private Sub editPayeesMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles editPayeesMenuItem.Click

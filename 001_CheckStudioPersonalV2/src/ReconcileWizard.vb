@@ -219,6 +219,7 @@ Public Class ReconcileWizard
             Dim tc As New TransactionCategory
             Dim p As New Payee
             tc.Name = surchargeCat.Text
+            tc.Type = Transaction.TransactionTypes.Expense
 
             ' The payee is the account's bank when one is found, otherwise "Bank Surcharges".
             If Not DBManager.GetBank(DBManager.GetAccount(accountList.Text).BankID) Is Nothing Then
@@ -407,10 +408,10 @@ Public Class ReconcileWizard
             cP.CategoryID = tc.ID
             tNew.Categories.Add(cP)
 
-            ' The adjustment is created with Reconciled status, so FinishReconcile leaves it alone.
-            DBManager.GetAccount(accountList.Text).Transactions.Add(tNew)
-
             tNew.CreatedOn = Now
+
+            ' The adjustment is created with Reconciled status, so FinishReconcile leaves it alone.
+            DBManager.AddTransaction(DBManager.GetAccount(accountList.Text).ID, tNew, True, -1L)
 
             FinishReconcile()
 

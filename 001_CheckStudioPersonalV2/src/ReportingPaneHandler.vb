@@ -401,12 +401,13 @@ Public Class ReportingPaneHandler
                             Else
                                 ' Keeps the transaction when its calendar day lies between the day
                                 ' of FromDate and the day of ToDate, with both ends included. The
-                                ' fixed times put the start at the beginning of a day and the
-                                ' transaction at the end of its own day. The clock time held in
+                                ' fixed times put both the start and the transaction at the beginning
+                                ' of their days, and for the end the transaction at the end of its
+                                ' own day, as DateDiff counts whole days. The clock time held in
                                 ' FromDate, ToDate and CreatedOn is replaced by these, so only the
                                 ' day counts. And does not short-circuit, so both comparisons
                                 ' always run.
-                                If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
+                                If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 12:00:00AM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
                                     ' is the transaction date within the range that we want???
                                     hasData = True
                                 End If
@@ -583,7 +584,7 @@ Public Class ReportingPaneHandler
                             ' the final date is outside the date range....and it's NOT the ALL TRANSACTIONS date
                             hasData = True
                         Else
-                            If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
+                            If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 12:00:00AM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
                                 ' is the transaction date within the range that we want???
                                 hasData = True
                             End If
@@ -754,7 +755,7 @@ Public Class ReportingPaneHandler
                                 ' the final date is outside the date range....and it's NOT the ALL TRANSACTIONS date
                                 hasData = True
                             Else
-                                If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
+                                If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 12:00:00AM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
                                     ' is the transaction date within the range that we want???
                                     hasData = True
                                 End If
@@ -940,7 +941,7 @@ Public Class ReportingPaneHandler
                             ' the final date is outside the date range....and it's NOT the ALL TRANSACTIONS date
                             hasData = True
                         Else
-                            If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
+                            If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 12:00:00AM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
                                 ' is the transaction date within the range that we want???
                                 hasData = True
                             End If
@@ -1145,7 +1146,7 @@ Public Class ReportingPaneHandler
                                 ' the final date is outside the date range....and it's NOT the ALL TRANSACTIONS date
                                 hasData = True
                             Else
-                                If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
+                                If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 12:00:00AM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
                                     ' is the transaction date within the range that we want???
                                     hasData = True
                                 End If
@@ -1311,7 +1312,7 @@ Public Class ReportingPaneHandler
                             ' the final date is outside the date range....and it's NOT the ALL TRANSACTIONS date
                             hasData = True
                         Else
-                            If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
+                            If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 12:00:00AM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
                                 ' is the transaction date within the range that we want???
                                 hasData = True
                             End If
@@ -1475,7 +1476,7 @@ Public Class ReportingPaneHandler
                                 ' the final date is outside the date range....and it's NOT the ALL TRANSACTIONS date
                                 hasData = True
                             Else
-                                If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
+                                If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 12:00:00AM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
                                     ' is the transaction date within the range that we want???
                                     hasData = True
                                 End If
@@ -1649,7 +1650,7 @@ Public Class ReportingPaneHandler
                             ' the final date is outside the date range....and it's NOT the ALL TRANSACTIONS date
                             hasData = True
                         Else
-                            If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
+                            If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 12:00:00AM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
                                 ' is the transaction date within the range that we want???
                                 hasData = True
                             End If
@@ -1852,7 +1853,7 @@ Public Class ReportingPaneHandler
                                 ' the final date is outside the date range....and it's NOT the ALL TRANSACTIONS date
                                 hasData = True
                             Else
-                                If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
+                                If DateDiff(DateInterval.Day, CDate(Me.FromDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 12:00:00AM")) >= 0 And DateDiff(DateInterval.Day, CDate(Me.ToDate.ToShortDateString & " 12:00:00AM"), CDate(trx.CreatedOn.ToShortDateString & " 11:59:59PM")) <= 0 Then
                                     ' is the transaction date within the range that we want???
                                     hasData = True
                                 End If

@@ -98,7 +98,7 @@ Public Class TransactionEntryBox
         End Try
     End Sub
 
-    Private Sub RefreshPayeesCategories()
+    Friend Sub RefreshPayeesCategories()
         Try
             'Refresh the payee and categories lists
             payeeBox.Items.Clear()
