@@ -286,6 +286,33 @@ Public Class DesignerTests
     End Sub
 
     <Fact>
+    Public Sub RenamingADesignToAnotherNameInOtherCaseLeavesThatDesignAsItWas()
+        TestStore.Fresh()
+        Assert.True(DBManager.AddCheckDesign(New CheckDesign With {.Name = "Business Check"}, True))
+        Assert.True(DBManager.AddCheckDesign(New CheckDesign With {.Name = "Personal Check"}, True))
+        Dim edited As CheckDesign = CType(SerializationManager.clone(DBManager.GetCheckDesign("Business Check")), CheckDesign)
+        edited.Name = "PERSONAL CHECK"
+
+        Assert.True(DBManager.UpdateCheckDesign(edited))
+
+        Assert.Null(DBManager.GetCheckDesign("Business Check"))
+        Assert.NotEqual(edited.ID, DBManager.GetCheckDesign("Personal Check").ID)
+    End Sub
+
+    <Fact>
+    Public Sub NewDesignNamedAsAStoredOneInOtherCaseIsRefused()
+        TestStore.Fresh()
+        Assert.True(DBManager.AddCheckDesign(New CheckDesign With {.Name = "Business Check"}, True))
+        Using form As New Designer, answers As New DialogAnswers("Choose Another Name", "OK")
+            form.Show()
+            Dim paperInfo As PaperInfo = CType(GetType(Designer).GetField("paperInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form), PaperInfo)
+            paperInfo.designNameBox.Text = "business check"
+            form.SaveToolStripButton.PerformClick()
+            Assert.True(answers.AllAnswered)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UndoStepsBackAndANewStepDropsTheUndoneOnes()
         TestStore.Fresh()
         Using form As New Designer

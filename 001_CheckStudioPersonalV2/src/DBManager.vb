@@ -1382,13 +1382,14 @@ Public Class DBManager
 
     Friend Shared Function UpdateCheckDesign(ByVal Act As CheckDesign) As Boolean
         Try
-            ' Found by ID as well, so a design renamed in the designer can be updated.
+            ' Found by ID first, so a design renamed in the designer updates its own record.
             If CheckDesignExists(Act) OrElse GetCheckDesign(Act.ID) IsNot Nothing Then
                 Dim Index As Integer
 
                 For Each MyAct As CheckDesign In CheckDesigns
                     If MyAct.ID = Act.ID Then
                         Index = CheckDesigns.IndexOf(MyAct)
+                        Exit For
                     ElseIf UCase(Trim(MyAct.Name)) = UCase(Trim(Act.Name)) Then
                         Index = CheckDesigns.IndexOf(MyAct)
                     End If

@@ -472,14 +472,15 @@ Public Class Designer
     End Sub
 
     ''' <summary>
-    ''' Names are compared after trimming. A new design may not reuse any stored name. In edit mode
-    ''' the only match allowed is its own record, with the same ID. Any exception returns False,
-    ''' which keeps the form open when called from PromptForSaving.
+    ''' Names are compared after trimming and ignoring case, as the store does. A new design may
+    ''' not reuse any stored name. In edit mode the only match allowed is its own record, with the
+    ''' same ID. Any exception returns False, which keeps the form open when called from
+    ''' PromptForSaving.
     ''' </summary>
     Private Function SaveDesign() As Boolean
         Try
             For Each design As CheckDesign In DBManager.CheckDesigns
-                If design.Name.Trim = paperInfo.designNameBox.Text.Trim Then
+                If UCase(design.Name.Trim) = UCase(paperInfo.designNameBox.Text.Trim) Then
                     If EditMode = False Then
                         MessageBox.Show("A check design with this name already exists." & vbCrLf & vbCrLf & "Please choose a different name for this check design.", "Choose Another Name", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Return False
