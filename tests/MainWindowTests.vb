@@ -69,13 +69,32 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub BackupReplacesAnExistingFile()
+        TestStore.Fresh()
+        DBManager.AddAccount(New Account With {.Name = "Checking"})
+        Dim backup As String = IO.Path.Combine(Environment.CurrentDirectory, "Saved")
+        IO.File.WriteAllText(backup & ".vdb3", "an older backup")
+
+        Using New DialogAnswers("Backup Failed", "OK")
+            DBManager.ExecuteBackup(backup, True)
+        End Using
+
+        Assert.Equal(IO.File.ReadAllBytes(DBManager.SQLSDF), IO.File.ReadAllBytes(backup & ".vdb3"))
+    End Sub
+
+    <Fact>
     Public Sub AutomaticBackupKeepsOnlyBackupCountFiles()
         TestStore.Fresh()
         Dim folder As String = IO.Directory.CreateDirectory("Backups").FullName
+        IO.File.WriteAllText(IO.Path.Combine(folder, "notes.txt"), "")
+        ' Under Mono a copy keeps the store's time, so backups of an unchanged store share one time.
+        Dim storeTime As Date = Now.AddDays(-20)
+        Dim olds As New List(Of String)
         For i As Integer = 1 To 4
-            Dim old As String = IO.Path.Combine(folder, "old" & i & ".vdb3")
-            IO.File.WriteAllText(old, "")
-            IO.File.SetLastWriteTime(old, Now.AddDays(-10 + i))
+            Dim made As Date = Now.AddDays(-10 + i)
+            olds.Add("CSBackupDB-" & made.Month & "-" & made.Day & "-" & made.Year & "---" & made.Hour & "-" & made.Minute & "-" & made.Second & ".vdb3")
+            IO.File.WriteAllText(IO.Path.Combine(folder, olds.Last), "")
+            IO.File.SetLastWriteTime(IO.Path.Combine(folder, olds.Last), storeTime)
         Next
         CheckStudioPersonalV2.My.MySettings.Default.DefaultBackupLocation = folder
         CheckStudioPersonalV2.My.MySettings.Default.BackupCount = 3
@@ -83,9 +102,35 @@ Public Class MainWindowTests
         DBManager.AutomaticBackup()
 
         Dim left As String() = IO.Directory.GetFiles(folder).Select(Function(f) IO.Path.GetFileName(f)).ToArray
-        Assert.Equal(3, left.Length)
-        Assert.Contains("old3.vdb3", left)
-        Assert.Contains("old4.vdb3", left)
-        Assert.Contains(left, Function(f) f.StartsWith("CSBackupDB-"))
+        Assert.Equal(4, left.Length)
+        Assert.Contains("notes.txt", left)
+        Assert.Equal(3, left.Count(Function(f) f.StartsWith("CSBackupDB-")))
+        Assert.Contains(olds(2), left)
+        Assert.Contains(olds(3), left)
+    End Sub
+
+    <Fact>
+    Public Sub OptionsStaysOpenAfterBrowseAndKeepsTheFolder()
+        TestStore.Fresh()
+        Dim folder As String = IO.Directory.CreateDirectory("Backups").FullName
+        CheckStudioPersonalV2.My.MySettings.Default.DefaultBackupLocation = folder
+        Using options As New OptionsForm, dialogs As New DialogAnswers("Options", "Browse", "Browse For Folder", "OK", "Options", "OK")
+            options.ShowDialog()
+            Assert.True(dialogs.AllAnswered)
+            Assert.Equal(folder, options.backupFolder.Text)
+        End Using
+        Assert.Equal(folder, CheckStudioPersonalV2.My.MySettings.Default.DefaultBackupLocation)
+    End Sub
+
+    <Fact>
+    Public Sub UserEditorOpensWithExtraHelpOff()
+        TestStore.Fresh()
+        CheckStudioPersonalV2.My.MySettings.Default.ShowToolTips = False
+        Using editor As New UserEditor
+            editor.Show()
+            Assert.False(editor.SuperTooltip1.Enabled)
+            Assert.Equal("Turn ON Tooltips", editor.extraHelpButton.Text)
+        End Using
+        CheckStudioPersonalV2.My.MySettings.Default.ShowToolTips = True
     End Sub
 End Class

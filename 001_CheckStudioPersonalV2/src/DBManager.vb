@@ -1632,7 +1632,7 @@ Public Class DBManager
     Friend Shared Sub ExecuteBackup(ByVal FName As String, Optional ByVal AutoBackup As Boolean = False)
         Try
             FName = Replace(FName, ".vdb3", "", Compare:=CompareMethod.Text)
-            File.Copy(SQLSDF, FName & ".vdb3")
+            File.Copy(SQLSDF, FName & ".vdb3", True)
             If AutoBackup = False Then MessageBox.Show("Backup Complete!", "Backup Successful", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
@@ -1686,28 +1686,26 @@ Public Class DBManager
                 BackupLocation = System.Windows.Forms.Application.UserAppDataPath & "\Backups"
             End If
 
-            Dim BackupFiles() As System.IO.FileInfo = DefaultPath.GetFiles
+            Dim BackupFiles() As System.IO.FileInfo = DefaultPath.GetFiles("CSBackupDB-*.vdb3")
 
             If My.Settings.BackupCount > 0 Then
                 Do Until UBound(BackupFiles) < My.Settings.BackupCount - 1
-                    Dim MinimumDate As Date = Now
+                    Dim Oldest As System.IO.FileInfo = BackupFiles(0)
 
                     For Each BackupEntry As System.IO.FileInfo In BackupFiles
-                        If DateDiff(DateInterval.Second, MinimumDate, BackupEntry.CreationTime) < 0 Then
-                            MinimumDate = BackupEntry.CreationTime
+                        ' Under Mono a copy keeps the store's CreationTime, so between equal times the name's time decides.
+                        Dim Diff As Long = DateDiff(DateInterval.Second, Oldest.CreationTime, BackupEntry.CreationTime)
+                        If Diff < 0 OrElse (Diff = 0 AndAlso BackupMadeAt(BackupEntry) < BackupMadeAt(Oldest)) Then
+                            Oldest = BackupEntry
                         End If
                     Next
-                    For Each BFile As System.IO.FileInfo In BackupFiles
-                        If BFile.CreationTime = MinimumDate Then
-                            Try
-                                System.IO.File.Delete(BFile.FullName)
-                            Catch ex As Exception
-                                Console.WriteLine(ex.ToString)
-                                Exit Do
-                            End Try
-                        End If
-                    Next
-                    BackupFiles = DefaultPath.GetFiles
+                    Try
+                        System.IO.File.Delete(Oldest.FullName)
+                    Catch ex As Exception
+                        Console.WriteLine(ex.ToString)
+                        Exit Do
+                    End Try
+                    BackupFiles = DefaultPath.GetFiles("CSBackupDB-*.vdb3")
                 Loop
             End If
             BackupLocation = BackupLocation & "\CSBackupDB-" & Now.Month & "-" & Now.Day & "-" & Now.Year & _
@@ -1717,6 +1715,10 @@ Public Class DBManager
             Console.WriteLine(ex.ToString)
         End Try
     End Sub
+    ''' <summary>The time an automatic backup was made, read from its name CSBackupDB-M-D-YYYY---H-M-S.vdb3.</summary>
+    Private Shared Function BackupMadeAt(ByVal BFile As System.IO.FileInfo) As Date
+        Return Date.ParseExact(Mid(Path.GetFileNameWithoutExtension(BFile.Name), 12), "M-d-yyyy---H-m-s", Globalization.CultureInfo.InvariantCulture)
+    End Function
     Friend Shared Sub CleanUpImageStore()
         Dim myConnection As VistaDB.Provider.VistaDBConnection = Nothing
         Try

@@ -102,7 +102,6 @@ Partial Class OptionsForm
         '
         'browseBackupFolder
         '
-        Me.browseBackupFolder.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.browseBackupFolder.Location = New System.Drawing.Point(248, 40)
         Me.browseBackupFolder.Name = "browseBackupFolder"
         Me.browseBackupFolder.Size = New System.Drawing.Size(75, 23)

@@ -37,9 +37,6 @@ Public Class OptionsForm
                 End If
             End If
             backupFolder.SelectionStart = backupFolder.Text.Length - 1
-            ' The Browse button carries DialogResult.Cancel from the designer, so clicking it
-            ' would close the whole form; resetting to None keeps the dialog open.
-            DialogResult = System.Windows.Forms.DialogResult.None
         Catch ex As Exception
             Console.WriteLine(ex.ToString())
         End Try

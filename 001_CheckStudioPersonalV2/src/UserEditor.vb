@@ -197,6 +197,14 @@ Public Class UserEditor
                 passwordLabel.Text = "New Password"
             End If
             CanChange = True
+            SuperTooltip1.Enabled = My.Settings.ShowToolTips
+            If My.Settings.ShowToolTips Then
+                extraHelpButton.Text = "Turn OFF Tooltips"
+                extraHelpButton.CheckState = CheckState.Checked
+            Else
+                extraHelpButton.Text = "Turn ON Tooltips"
+                extraHelpButton.CheckState = CheckState.Unchecked
+            End If
         Catch ex As Exception
 
         End Try
@@ -238,14 +246,6 @@ Public Class UserEditor
                 EditMode = True
                 EditingID = DBManager.GetUser(userName.Text.Trim).ID
                 Me.Close()
-            End If
-            SuperTooltip1.Enabled = My.Settings.ShowToolTips
-            If My.Settings.ShowToolTips Then
-                extraHelpButton.Text = "Turn OFF Tooltips"
-                extraHelpButton.CheckState = CheckState.Checked
-            Else
-                extraHelpButton.Text = "Turn ON Tooltips"
-                extraHelpButton.CheckState = CheckState.Unchecked
             End If
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
