@@ -1694,7 +1694,8 @@ Public Class DBManager
                     Dim Oldest As System.IO.FileInfo = BackupFiles(0)
 
                     For Each BackupEntry As System.IO.FileInfo In BackupFiles
-                        ' Under Mono a copy keeps the store's CreationTime, so between equal times the name's time decides.
+                        ' Under Mono a copy keeps the store's CreationTime, so between equal times
+                        ' the time in the name decides.
                         Dim Diff As Long = DateDiff(DateInterval.Second, Oldest.CreationTime, BackupEntry.CreationTime)
                         If Diff < 0 OrElse (Diff = 0 AndAlso BackupMadeAt(BackupEntry) < BackupMadeAt(Oldest)) Then
                             Oldest = BackupEntry
@@ -1716,7 +1717,9 @@ Public Class DBManager
             Console.WriteLine(ex.ToString)
         End Try
     End Sub
-    ''' <summary>The time an automatic backup was made, read from its name CSBackupDB-M-D-YYYY---H-M-S.vdb3.</summary>
+    ''' <summary>
+    ''' The time an automatic backup was made, read from its name CSBackupDB-M-D-YYYY---H-M-S.vdb3.
+    ''' </summary>
     Private Shared Function BackupMadeAt(ByVal BFile As System.IO.FileInfo) As Date
         Return Date.ParseExact(Mid(Path.GetFileNameWithoutExtension(BFile.Name), 12), "M-d-yyyy---H-m-s", Globalization.CultureInfo.InvariantCulture)
     End Function
