@@ -83,30 +83,32 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub AutomaticBackupKeepsOnlyBackupCountFiles()
+    Public Sub AutomaticBackupKeepsOnlyTheNewestOfItsOwnBackupsByTheTimeInTheirNames()
         TestStore.Fresh()
         Dim folder As String = IO.Directory.CreateDirectory("Backups").FullName
         IO.File.WriteAllText(IO.Path.Combine(folder, "notes.txt"), "")
-        ' Under Mono a copy keeps the store's time, so backups of an unchanged store share one time.
-        Dim storeTime As Date = Now.AddDays(-20)
+        ' A copy keeps its source's time, so after a restore the newest backup can carry the oldest time.
         Dim olds As New List(Of String)
         For i As Integer = 1 To 4
             Dim made As Date = Now.AddDays(-10 + i)
             olds.Add("CSBackupDB-" & made.Month & "-" & made.Day & "-" & made.Year & "---" & made.Hour & "-" & made.Minute & "-" & made.Second & ".vdb3")
             IO.File.WriteAllText(IO.Path.Combine(folder, olds.Last), "")
-            IO.File.SetLastWriteTime(IO.Path.Combine(folder, olds.Last), storeTime)
+            IO.File.SetLastWriteTime(IO.Path.Combine(folder, olds.Last), Now.AddDays(-30 + If(i = 4, 0, i)))
         Next
+        Dim lookAlike As String = olds(0).Replace(".vdb3", " - Copy.vdb3")
+        IO.File.WriteAllText(IO.Path.Combine(folder, lookAlike), "")
         CheckStudioPersonalV2.My.MySettings.Default.DefaultBackupLocation = folder
         CheckStudioPersonalV2.My.MySettings.Default.BackupCount = 3
 
         DBManager.AutomaticBackup()
 
         Dim left As String() = IO.Directory.GetFiles(folder).Select(Function(f) IO.Path.GetFileName(f)).ToArray
-        Assert.Equal(4, left.Length)
+        Assert.Equal(5, left.Length)
         Assert.Contains("notes.txt", left)
-        Assert.Equal(3, left.Count(Function(f) f.StartsWith("CSBackupDB-")))
+        Assert.Contains(lookAlike, left)
         Assert.Contains(olds(2), left)
         Assert.Contains(olds(3), left)
+        Assert.Single(left.Except(olds).Where(Function(f) f.StartsWith("CSBackupDB-") AndAlso f <> lookAlike))
     End Sub
 
     <Fact>

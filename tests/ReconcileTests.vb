@@ -20,10 +20,10 @@ Public Class ReconcileTests
 
     ''' <summary>
     ''' Takes the wizard through its panels as the user does: the account, the statement's ending
-    ''' balance (and a bank fee, when one is given), then Done, with the dialogs that follow
+    ''' balance (and a bank fee and interest, when given), then Done, with the dialogs that follow
     ''' answered in order.
     ''' </summary>
-    Private Shared Sub Reconcile(ByVal endingBalance As String, ByVal bankFee As String, ByVal ParamArray answers() As String)
+    Private Shared Sub Reconcile(ByVal endingBalance As String, ByVal bankFee As String, ByVal interest As String, ByVal ParamArray answers() As String)
         Using host As New Form, dialogs As New DialogAnswers(answers)
             Dim wizard As New ReconcileWizard
             host.Controls.Add(wizard)
@@ -34,6 +34,10 @@ Public Class ReconcileTests
             If bankFee <> "" Then
                 wizard.surcharges.Text = bankFee
                 wizard.surchargeCat.Text = "Bank Fees"
+            End If
+            If interest <> "" Then
+                wizard.interest.Text = interest
+                wizard.interestCat.Text = "Interest Earned"
             End If
             wizard.nextBut.PerformClick()
             wizard.doneBut.PerformClick()
@@ -50,7 +54,7 @@ Public Class ReconcileTests
     Public Sub MatchingStatementMarksClearedReconciledAndStampsTheDate()
         Dim id As Integer = NewAccount()
 
-        Reconcile("900.00", "", "Account Reconciled", "OK")
+        Reconcile("900.00", "", "", "Account Reconciled", "OK")
 
         Dim acct As Account = DBManager.GetAccount(id)
         Assert.Equal({Transaction.TransactionStatuses.Reconciled, Transaction.TransactionStatuses.Reconciled, Transaction.TransactionStatuses.Unreconciled}, Statuses(id))
@@ -65,7 +69,7 @@ Public Class ReconcileTests
     Public Sub AdjustmentBringsClearedBalanceOntoTheStatement(ByVal endingBalance As String, ByVal type As Transaction.TransactionTypes, ByVal amount As Double)
         Dim id As Integer = NewAccount()
 
-        Reconcile(endingBalance, "", "Balances Do Not Match", "Adjust Balance", "Account Reconciled", "OK")
+        Reconcile(endingBalance, "", "", "Balances Do Not Match", "Adjust Balance", "Account Reconciled", "OK")
 
         Dim acct As Account = DBManager.GetAccount(id)
         Assert.Equal(CDec(endingBalance), acct.AccountClearedBalance)
@@ -81,7 +85,7 @@ Public Class ReconcileTests
     Public Sub ABankFeeIsRecordedAsAnExpenseInANewExpenseCategory()
         Dim id As Integer = NewAccount()
 
-        Reconcile("885.00", "15.00", "Account Reconciled", "OK")
+        Reconcile("885.00", "15.00", "", "Account Reconciled", "OK")
 
         Dim fee As Transaction = DBManager.GetAccount(id).Transactions(3)
         Assert.Equal(Transaction.TransactionTypes.Expense, fee.TransactionType)
@@ -90,10 +94,23 @@ Public Class ReconcileTests
     End Sub
 
     <Fact>
+    Public Sub InterestOnAnAccountWithNoHolderIsRecordedAsClearedIncome()
+        Dim id As Integer = NewAccount()
+
+        Reconcile("901.50", "", "1.50", "Account Reconciled", "OK")
+
+        Dim earned As Transaction = DBManager.GetAccount(id).Transactions(3)
+        Assert.Equal(Transaction.TransactionTypes.Income, earned.TransactionType)
+        Assert.Equal(1.5, earned.Amount)
+        Assert.Equal("Interest Earned", DBManager.GetTransactionCategory(earned.Categories(0).CategoryID).Name)
+        Assert.Equal(901.5D, DBManager.GetAccount(id).AccountClearedBalance)
+    End Sub
+
+    <Fact>
     Public Sub CancellingAtTheDifferenceLeavesTheAccountAsItWas()
         Dim id As Integer = NewAccount()
 
-        Reconcile("950.00", "", "Balances Do Not Match", "Cancel", "Stop reconciling?", "Yes")
+        Reconcile("950.00", "", "", "Balances Do Not Match", "Cancel", "Stop reconciling?", "Yes")
 
         Dim acct As Account = DBManager.GetAccount(id)
         Assert.Equal(3, acct.Transactions.Count)

@@ -1687,27 +1687,19 @@ Public Class DBManager
                 BackupLocation = System.Windows.Forms.Application.UserAppDataPath & "\Backups"
             End If
 
-            Dim BackupFiles() As System.IO.FileInfo = DefaultPath.GetFiles("CSBackupDB-*.vdb3")
+            ' Only the program's own backups count, oldest first by the time written into each name.
+            Dim BackupFiles As New Generic.List(Of System.IO.FileInfo)(Array.FindAll(DefaultPath.GetFiles("CSBackupDB-*.vdb3"), Function(f) BackupMadeAt(f) > Date.MinValue))
+            BackupFiles.Sort(Function(a, b) BackupMadeAt(a).CompareTo(BackupMadeAt(b)))
 
             If My.Settings.BackupCount > 0 Then
-                Do Until UBound(BackupFiles) < My.Settings.BackupCount - 1
-                    Dim Oldest As System.IO.FileInfo = BackupFiles(0)
-
-                    For Each BackupEntry As System.IO.FileInfo In BackupFiles
-                        ' Under Mono a copy keeps the store's CreationTime, so between equal times
-                        ' the time in the name decides.
-                        Dim Diff As Long = DateDiff(DateInterval.Second, Oldest.CreationTime, BackupEntry.CreationTime)
-                        If Diff < 0 OrElse (Diff = 0 AndAlso BackupMadeAt(BackupEntry) < BackupMadeAt(Oldest)) Then
-                            Oldest = BackupEntry
-                        End If
-                    Next
+                Do Until BackupFiles.Count < My.Settings.BackupCount
                     Try
-                        System.IO.File.Delete(Oldest.FullName)
+                        System.IO.File.Delete(BackupFiles(0).FullName)
                     Catch ex As Exception
                         Console.WriteLine(ex.ToString)
                         Exit Do
                     End Try
-                    BackupFiles = DefaultPath.GetFiles("CSBackupDB-*.vdb3")
+                    BackupFiles.RemoveAt(0)
                 Loop
             End If
             BackupLocation = BackupLocation & "\CSBackupDB-" & Now.Month & "-" & Now.Day & "-" & Now.Year & _
@@ -1718,10 +1710,13 @@ Public Class DBManager
         End Try
     End Sub
     ''' <summary>
-    ''' The time an automatic backup was made, read from its name CSBackupDB-M-D-YYYY---H-M-S.vdb3.
+    ''' The time an automatic backup was made, read from its name CSBackupDB-M-D-YYYY---H-M-S.vdb3;
+    ''' Date.MinValue for a name the program did not write.
     ''' </summary>
     Private Shared Function BackupMadeAt(ByVal BFile As System.IO.FileInfo) As Date
-        Return Date.ParseExact(Mid(Path.GetFileNameWithoutExtension(BFile.Name), 12), "M-d-yyyy---H-m-s", Globalization.CultureInfo.InvariantCulture)
+        Dim MadeAt As Date
+        Date.TryParseExact(Mid(Path.GetFileNameWithoutExtension(BFile.Name), 12), "M-d-yyyy---H-m-s", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, MadeAt)
+        Return MadeAt
     End Function
     Friend Shared Sub CleanUpImageStore()
         Dim myConnection As VistaDB.Provider.VistaDBConnection = Nothing

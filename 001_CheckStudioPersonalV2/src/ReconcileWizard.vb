@@ -257,8 +257,13 @@ Public Class ReconcileWizard
             Dim tc As New TransactionCategory
             Dim p As New Payee
             tc.Name = interestCat.Text
-            ' Interest is recorded as income paid by the account holder.
-            p.Name = DBManager.GetUser(DBManager.GetAccount(accountList.Text).AccountHolder).FullName
+            ' Interest is recorded as income paid by the account holder, or by "Bank Interest" when the
+            ' account has none.
+            If Not DBManager.GetUser(DBManager.GetAccount(accountList.Text).AccountHolder) Is Nothing Then
+                p.Name = DBManager.GetUser(DBManager.GetAccount(accountList.Text).AccountHolder).FullName
+            Else
+                p.Name = "Bank Interest"
+            End If
 
             DBManager.AddTransactionCategory(tc, True, -1)
             DBManager.AddPayee(p, True, -1)
