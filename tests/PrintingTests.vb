@@ -62,12 +62,12 @@ Public Class PrintingTests
         t.Start()
     End Sub
 
-    ''' <summary>True when the page has dark pixels between these distances from the top, in inches.</summary>
-    Private Shared Function Ink(ByVal page As PreviewPageInfo, ByVal fromInch As Double, ByVal toInch As Double) As Boolean
+    ''' <summary>True when the page has dark pixels between these distances from the top (and from the left), in inches.</summary>
+    Private Shared Function Ink(ByVal page As PreviewPageInfo, ByVal fromInch As Double, ByVal toInch As Double, Optional ByVal leftInch As Double = 0, Optional ByVal rightInch As Double = 99) As Boolean
         Dim bmp As New Bitmap(page.Image)
         Dim dpi As Single = Graphics.FromImage(page.Image).DpiY
         For y As Integer = CInt(fromInch * dpi) To Math.Min(bmp.Height - 1, CInt(toInch * dpi))
-            For x As Integer = 0 To bmp.Width - 1 Step 2
+            For x As Integer = CInt(leftInch * dpi) To Math.Min(bmp.Width - 1, CInt(rightInch * dpi)) Step 2
                 If bmp.GetPixel(x, y).GetBrightness < 0.5 Then Return True
             Next
         Next
@@ -183,6 +183,25 @@ Public Class PrintingTests
             Assert.Equal("Pat Payer", FieldText(f, DragDropObjects.IDCodes.PayerName))
             Dim des As CheckDesign = f.GetType().GetField("des", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
             Assert.Equal("TOP", CType(des.DesignObjects(0), TextObject).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ADataFieldPrintsItsWholeValueOnItsLineThoughItsBoxIsNarrower()
+        SeedStore()
+        ' As the designer sizes a dropped field to its sample text: here 0.3 in, less than "Ann Able".
+        Dim d As CheckDesign = DBManager.GetCheckDesign("Two Up")
+        d.DesignObjects(1).Size = New SizeF(30, 18)
+        DBManager.UpdateCheckDesign(d)
+        Using f As New PrintChecksForm
+            f.Show()
+            f.checkList.Items(0).Selected = True
+            Dim preview As New CapturePreview
+            f.PrintPreviewDialog1 = preview
+            f.printPreview.PerformClick()
+
+            ' The box spans 0.71-1.02 in across and 1.83-2.02 in down; the name runs on past it.
+            Assert.True(Ink(preview.Pages(0), 1.84, 2.0, 1.06, 1.4))
         End Using
     End Sub
 

@@ -151,6 +151,12 @@ Public Class TextObject
 
                 ' Characters may overhang the layout box instead of being shifted inside it.
                 StringFormat.FormatFlags = StringFormat.FormatFlags Or StringFormatFlags.FitBlackBox
+                ' A data field's box is only as large as its sample text, so its value is neither
+                ' wrapped nor cut at the box.
+                If IsData Then
+                    StringFormat.FormatFlags = StringFormat.FormatFlags Or StringFormatFlags.NoWrap Or StringFormatFlags.NoClip
+                    StringFormat.Trimming = StringTrimming.None
+                End If
                 ' Pixels become inches, e.g. X 116, SDpiX 96 and OffsetX 0.25 give (116 - 20) / 96
                 ' + 0.25 = 1.25 in. A 192-pixel width gives 2 in.
                 printRect = New RectangleF(CSng((Me.BoundingRectangle.X - 20) / SDpiX + OffsetX), CSng((Me.BoundingRectangle.Y - 20) / SDpiY + OffsetY), Me.BoundingRectangle.Width / SDpiX, Me.BoundingRectangle.Height / SDpiY)
