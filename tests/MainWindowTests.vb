@@ -109,6 +109,12 @@ Public Class MainWindowTests
         Assert.Contains(olds(2), left)
         Assert.Contains(olds(3), left)
         Assert.Single(left.Except(olds).Where(Function(f) f.StartsWith("CSBackupDB-") AndAlso f <> lookAlike))
+
+        ' A chosen folder that does not exist yet, as Options offers it, is made and gets the backup.
+        Dim chosen As String = IO.Path.Combine(folder, "Not Yet Made")
+        CheckStudioPersonalV2.My.MySettings.Default.DefaultBackupLocation = chosen
+        DBManager.AutomaticBackup()
+        Assert.Single(IO.Directory.GetFiles(chosen, "CSBackupDB-*.vdb3"))
     End Sub
 
     <Fact>

@@ -1673,11 +1673,10 @@ Public Class DBManager
             Dim DefaultPath As IO.DirectoryInfo
             If Not String.IsNullOrEmpty(My.Settings.DefaultBackupLocation) Then 'The user chose a backup location
                 DefaultPath = New IO.DirectoryInfo(My.Settings.DefaultBackupLocation)
-                If DefaultPath.Exists Then
-                    BackupLocation = My.Settings.DefaultBackupLocation
-                Else
-                    Exit Sub
+                If Not DefaultPath.Exists Then
+                    DefaultPath.Create()
                 End If
+                BackupLocation = My.Settings.DefaultBackupLocation
             Else 'Put it in the default location
                 DefaultPath = New IO.DirectoryInfo(System.Windows.Forms.Application.UserAppDataPath & "\Backups")
                 If Not DefaultPath.Exists Then
