@@ -208,15 +208,18 @@ Public Class AccountDisplayCard
                     ' and Y+Height, so the size is reduced by one to keep them visible. A 257x151
                     ' card gets its edges at x=256 and y=150.
                     .DrawRectangle(CardBorder, New Rectangle(New Point(0, 0), New Size(Size.Width - 1, Size.Height - 1)))
+                    CardBorder.Dispose()
                 Else
                     If MouseOver = True Then
                         Dim CardBorder As New Pen(BorderMouseOverColor, 1)
                         CardBorder.DashStyle = Drawing2D.DashStyle.Dot
                         .DrawRectangle(CardBorder, New Rectangle(New Point(0, 0), New Size(Size.Width - 1, Size.Height - 1)))
+                        CardBorder.Dispose()
                     Else
                         Dim CardBorder As New Pen(BorderUnselectColor, 1)
                         CardBorder.DashStyle = Drawing2D.DashStyle.Dot
                         .DrawRectangle(CardBorder, New Rectangle(New Point(0, 0), New Size(Size.Width - 1, Size.Height - 1)))
+                        CardBorder.Dispose()
                     End If
                 End If
             End With
