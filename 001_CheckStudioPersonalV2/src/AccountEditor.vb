@@ -113,7 +113,9 @@ Public Class AccountEditor
             Dim result As DialogResult = MessageBox.Show("Do you want to save the account before closing?", "Save Account?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
             If result = Windows.Forms.DialogResult.Yes Then
-                SaveTheAccount()
+                If SaveTheAccount() = False Then
+                    e.Cancel = True
+                End If
             ElseIf result = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If
@@ -233,8 +235,9 @@ Public Class AccountEditor
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' Two separate loads, so the field and the box hold different Image objects for
                 ' the same file.
-                _logoImage = Image.FromFile(OpenFileDialog1.FileName)
-                logoImageBox.Image = Image.FromFile(OpenFileDialog1.FileName)
+                Dim imageBytes As Byte() = IO.File.ReadAllBytes(OpenFileDialog1.FileName)
+                _logoImage = Image.FromStream(New IO.MemoryStream(imageBytes))
+                logoImageBox.Image = Image.FromStream(New IO.MemoryStream(imageBytes))
             End If
 
         Catch ex As Exception
@@ -274,8 +277,9 @@ Public Class AccountEditor
             OpenFileDialog1.Filter = "Image Files (*.png, *.jpg, *.jpeg, *.gif, *.bmp)|*.png; *.jpg; *.jpeg; *.gif; *.bmp"
 
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                _signatureImage = Image.FromFile(OpenFileDialog1.FileName)
-                signatureImageBox.Image = Image.FromFile(OpenFileDialog1.FileName)
+                Dim imageBytes As Byte() = IO.File.ReadAllBytes(OpenFileDialog1.FileName)
+                _signatureImage = Image.FromStream(New IO.MemoryStream(imageBytes))
+                signatureImageBox.Image = Image.FromStream(New IO.MemoryStream(imageBytes))
             End If
 
         Catch ex As Exception
@@ -314,6 +318,7 @@ Public Class AccountEditor
             bankEditor.Editing = True
             ' The list holds bank names only, so the bank ID is looked up by the selected name.
             bankEditor.EditingBank = CInt(DBManager.GetBank(bankBox.SelectedItem).id)
+            Dim selectedBank As Object = bankBox.SelectedItem
 
             Dim ret As DialogResult = bankEditor.ShowDialog()
             RefreshSuperToolTipStatus()
@@ -329,9 +334,9 @@ Public Class AccountEditor
                         End If
                     Next
                 Else
-                    ' On Cancel, the selection falls back to the bank stored on the account being
-                    ' edited. Any failure there is ignored.
-                    bankBox.SelectedItem = DBManager.GetBank(DBManager.GetAccount(EditingAccountID).BankID).Name
+                    ' On Cancel, the selection returns to the bank that was selected before the
+                    ' editor opened. Any failure there is ignored.
+                    bankBox.SelectedItem = selectedBank
                 End If
             Catch ex As Exception
 
@@ -426,6 +431,8 @@ Public Class AccountEditor
 
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
+            DBManager.AllowDBSave()
+            MessageBox.Show(ex.Message, "Account Maintenance Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
