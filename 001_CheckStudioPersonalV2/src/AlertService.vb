@@ -63,7 +63,7 @@ Partial Public Class AlertService
         Try
             ' The flag is read once per pass, so a stop takes effect only after the current scans
             ' and up to one second of sleep.
-            While _continuePolling
+            While _continuePolling AndAlso _pollingThread Is System.Threading.Thread.CurrentThread
                 SearchForPayments()
                 SearchForBudgets()
 
@@ -71,7 +71,7 @@ Partial Public Class AlertService
             End While
 
             ' The thread clears its own reference when the loop ends.
-            _pollingThread = Nothing
+            If _pollingThread Is System.Threading.Thread.CurrentThread Then _pollingThread = Nothing
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
         End Try
@@ -85,6 +85,7 @@ Partial Public Class AlertService
             Dim pm As ScheduledPayment
             Dim i, j As Integer
             Dim shouldAlert As Boolean
+            Dim scanStart As Date = Now
 
             For i = 0 To Accounts.Count - 1
                 ' The For bound is worked out once, on entry, and i can be stepped back, so the
@@ -137,15 +138,14 @@ Partial Public Class AlertService
                                     ' LastAlerted and ShownInitialAlert are saved before the alert
                                     ' is shown, so the poll one second later sees them in
                                     ' CheckRecurrenceLength and waits out the repeat interval.
-                                    If shouldAlert Then
+                                    If shouldAlert AndAlso Not (pm.ShownInitialAlert AndAlso pm.LastAlerted >= scanStart) Then
                                         pm.LastAlerted = Now
                                         pm.ShownInitialAlert = True
                                         UpdateScheduledPayment(Accounts(i).ID, pm)
                                         CreateNewAlert(pm)
                                         ' Restarts this account's payments from the first one
                                         ' after a save. The alerted payment now carries a fresh
-                                        ' LastAlerted, so it is skipped unless its repeat interval
-                                        ' is zero.
+                                        ' LastAlerted, so it is skipped for the rest of this pass.
                                         i -= 1
                                         Exit For
                                     End If
@@ -174,9 +174,9 @@ Partial Public Class AlertService
                             ' The end of today (11:59:59 PM) is the reference time, so a budget
                             ' rolls at most once per calendar day, whatever second of the day the
                             ' poll runs. Example: with LastStartDate 3 June 12:00 AM the window
-                            ' runs to 4 June 12:00 AM and holds 3 June 11:59:59 PM, so nothing
-                            ' changes on the 3rd.
-                            If Not IsDateBetween(CDate(Now.ToShortDateString & " 11:59:59 PM"), tmpBudget.LastStartDate, DateAdd(DateInterval.Day, 1, tmpBudget.LastStartDate)) Then
+                            ' is 3 June alone and holds 3 June 11:59:59 PM, so nothing changes on
+                            ' the 3rd, and the budget rolls on the 4th.
+                            If Not IsDateBetween(CDate(Now.ToShortDateString & " 11:59:59 PM"), tmpBudget.LastStartDate, tmpBudget.LastStartDate) Then
                                 If DateDiff(DateInterval.Day, tmpBudget.LastStartDate, CDate(Now.ToShortDateString & " 11:59:59 PM")) > 0 Then
                                     Dim validDate As Boolean = True
 
@@ -199,8 +199,8 @@ Partial Public Class AlertService
                                 End If
                             End If
                         Case Budget.FrequencyTypes.Weekly
-                            If Not IsDateBetween(CDate(Now.ToShortDateString & " 11:59:59 PM"), tmpBudget.LastStartDate, DateAdd(DateInterval.Day, 7, tmpBudget.LastStartDate)) Then
-                                If DateDiff(DateInterval.Day, tmpBudget.LastStartDate, CDate(Now.ToShortDateString & " 11:59:59 PM")) > 7 Then
+                            If Not IsDateBetween(CDate(Now.ToShortDateString & " 11:59:59 PM"), tmpBudget.LastStartDate, DateAdd(DateInterval.Day, 6, tmpBudget.LastStartDate)) Then
+                                If DateDiff(DateInterval.Day, tmpBudget.LastStartDate, CDate(Now.ToShortDateString & " 11:59:59 PM")) >= 7 Then
                                     Dim validDate As Boolean = True
 
                                     If Not tmpBudget.NoEndDate Then
@@ -215,11 +215,11 @@ Partial Public Class AlertService
                                             ' Steps in whole weeks from the old start until the
                                             ' window holds today, which keeps the weekday of the
                                             ' first start. Example: start 1 March, today 20 March
-                                            ' gives 8 March, then 15 March, whose window 15–22
+                                            ' gives 8 March, then 15 March, whose window 15–21
                                             ' March holds the 20th.
                                             tmpBudget.LastStartDate = DateAdd(DateInterval.Day, 7, tmpBudget.LastStartDate)
 
-                                            If (IsDateBetween(CDate(Now.ToShortDateString & " 11:59:59 PM"), tmpBudget.LastStartDate, DateAdd(DateInterval.Day, 7, tmpBudget.LastStartDate))) Then
+                                            If (IsDateBetween(CDate(Now.ToShortDateString & " 11:59:59 PM"), tmpBudget.LastStartDate, DateAdd(DateInterval.Day, 6, tmpBudget.LastStartDate))) Then
                                                 found = True
                                             End If
                                         End While
@@ -230,7 +230,7 @@ Partial Public Class AlertService
                                 End If
                             End If
                         Case Budget.FrequencyTypes.Monthly
-                            If Not IsDateBetween(CDate(Now.ToShortDateString & " 11:59:59 PM"), tmpBudget.LastStartDate, DateAdd(DateInterval.Month, 1, tmpBudget.LastStartDate)) Then
+                            If Not IsDateBetween(CDate(Now.ToShortDateString & " 11:59:59 PM"), tmpBudget.LastStartDate, DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 1, tmpBudget.LastStartDate))) Then
                                 If DateDiff(DateInterval.Month, tmpBudget.LastStartDate, CDate(Now.ToShortDateString & " 11:59:59 PM")) > 0 Then
                                     Dim validDate As Boolean = True
 
@@ -248,7 +248,7 @@ Partial Public Class AlertService
                                             ' month arithmetic.
                                             tmpBudget.LastStartDate = DateAdd(DateInterval.Month, 1, tmpBudget.LastStartDate)
 
-                                            If (IsDateBetween(CDate(Now.ToShortDateString & " 11:59:59 PM"), tmpBudget.LastStartDate, DateAdd(DateInterval.Month, 1, tmpBudget.LastStartDate))) Then
+                                            If (IsDateBetween(CDate(Now.ToShortDateString & " 11:59:59 PM"), tmpBudget.LastStartDate, DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 1, tmpBudget.LastStartDate)))) Then
                                                 found = True
                                             End If
                                         End While
@@ -261,7 +261,7 @@ Partial Public Class AlertService
                         Case Budget.FrequencyTypes.BiMonthly
                         Case Budget.FrequencyTypes.Quarterly
                         Case Budget.FrequencyTypes.Annually
-                            If Not IsDateBetween(CDate(Now.ToShortDateString & " 11:59:59 PM"), tmpBudget.LastStartDate, DateAdd(DateInterval.Year, 1, tmpBudget.LastStartDate)) Then
+                            If Not IsDateBetween(CDate(Now.ToShortDateString & " 11:59:59 PM"), tmpBudget.LastStartDate, DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Year, 1, tmpBudget.LastStartDate))) Then
                                 If DateDiff(DateInterval.Month, tmpBudget.LastStartDate, CDate(Now.ToShortDateString & " 11:59:59 PM")) > 0 Then
                                     Dim validDate As Boolean = True
 
@@ -276,7 +276,7 @@ Partial Public Class AlertService
                                         While Not found
                                             tmpBudget.LastStartDate = DateAdd(DateInterval.Year, 1, tmpBudget.LastStartDate)
 
-                                            If (IsDateBetween(CDate(Now.ToShortDateString & " 11:59:59 PM"), tmpBudget.LastStartDate, DateAdd(DateInterval.Year, 1, tmpBudget.LastStartDate))) Then
+                                            If (IsDateBetween(CDate(Now.ToShortDateString & " 11:59:59 PM"), tmpBudget.LastStartDate, DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Year, 1, tmpBudget.LastStartDate)))) Then
                                                 found = True
                                             End If
                                         End While
@@ -303,6 +303,7 @@ Partial Public Class AlertService
             AllowDBSave()
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
+            AllowDBSave()
         End Try
     End Sub
 
