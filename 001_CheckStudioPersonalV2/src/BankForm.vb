@@ -67,6 +67,9 @@ Public Class BankForm
             End If
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
+            MessageBox.Show(ex.Message, _
+            "Bank Maintenance Error", _
+            MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -102,7 +105,7 @@ Public Class BankForm
     End Function
 
     Private Sub LoadEditingBank()
-        ' Any failure is swallowed, leaving the boxes with whatever was filled before it.
+        ' Any failure is reported and saving is disabled, so partly filled boxes are not stored.
         Try
             Dim loadedBank As Bank = DBManager.GetBank(Me.EditingBank)
 
@@ -110,11 +113,15 @@ Public Class BankForm
 
             For Each singleLine As String In loadedBank.Address
                 If Not singleLine Is Nothing Then
-                    ' Each line gets a line break appended, so the box ends with one; its Lines
-                    ' then ends with an empty string, which CreateBank adds to Address on save.
+                    ' Each line gets a line break appended; the final one is removed after the
+                    ' loop so that Lines matches Address exactly.
                     bankAddressBox.Text &= singleLine & vbNewLine
                 End If
             Next
+
+            If bankAddressBox.Text.EndsWith(vbNewLine) Then
+                bankAddressBox.Text = bankAddressBox.Text.Substring(0, bankAddressBox.Text.Length - vbNewLine.Length)
+            End If
 
             bankBranchBox.Text = loadedBank.BranchNumber
 
@@ -124,7 +131,10 @@ Public Class BankForm
 
             loadedBank = Nothing
         Catch ex As Exception
-
+            saveBut.Enabled = False
+            MessageBox.Show("The bank could not be loaded for editing.", _
+            "Bank Maintenance Error", _
+            MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
