@@ -135,9 +135,9 @@ Imports System.Collections.ObjectModel
             Dim ed As DateTime
             If Not Me.NoEndDate Then
                 If (DateDiff(DateInterval.Day, Now, _endDate) < 0) Then
-                    ed = Now
-                Else
                     ed = _endDate
+                Else
+                    ed = Now
                 End If
             Else
                 ed = Now
@@ -145,7 +145,7 @@ Imports System.Collections.ObjectModel
             For Each budgetCategory As CategoryPortion In Categories
                 If DBManager.GetTransactionCategory(budgetCategory.CategoryID) IsNot Nothing Then
                     If DBManager.GetTransactionCategory(budgetCategory.CategoryID).Type = categoryType Then
-                        budgetTotal += DBManager.GetTransactionCategory(budgetCategory.CategoryID).GetCategoryTotal(False, DBManager.GetUser(DBManager.CurrentUser).GetAuthorizedAccounts, _lastStartDate, Now, False)
+                        budgetTotal += DBManager.GetTransactionCategory(budgetCategory.CategoryID).GetCategoryTotal(False, DBManager.GetUser(DBManager.CurrentUser).GetAuthorizedAccounts, _lastStartDate, ed, False)
                     End If
                 End If
             Next
