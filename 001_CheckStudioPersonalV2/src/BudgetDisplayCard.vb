@@ -216,14 +216,17 @@ Public Class BudgetDisplayCard
                 selectedPen = New Drawing.Pen(BorderSelectColor, 1)
                 selectedPen.DashStyle = Drawing.Drawing2D.DashStyle.Solid
                 g.DrawRectangle(selectedPen, New Drawing.Rectangle(New Drawing.Point(0, 0), New Drawing.Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                selectedPen.Dispose()
             ElseIf Me.MouseOver = True Then
                 mouseOverPen = New Drawing.Pen(BorderMouseOverColor, 1)
                 mouseOverPen.DashStyle = Drawing.Drawing2D.DashStyle.Dot
                 g.DrawRectangle(mouseOverPen, New Drawing.Rectangle(New Drawing.Point(0, 0), New Drawing.Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                mouseOverPen.Dispose()
             Else
                 unselectedPen = New Drawing.Pen(BorderUnselectColor, 1)
                 unselectedPen.DashStyle = Drawing.Drawing2D.DashStyle.Dot
                 g.DrawRectangle(unselectedPen, New Drawing.Rectangle(New Drawing.Point(0, 0), New Drawing.Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                unselectedPen.Dispose()
             End If
             g = Nothing
         Catch ex As Exception
