@@ -21,7 +21,7 @@ Public Class BudgetPaneHandler
 
     ''' <summary>
     ''' Up to five attempts are made (retryAttempt 0 to 4). An InvalidOperationException starts the
-    ''' next attempt, and any other exception is swallowed with nothing reported.
+    ''' next attempt, and any other exception is reported to the user in a message box.
     ''' </summary>
     Friend Sub ListBudgets(Optional ByVal retryAttempt As Integer = 0)
         Try
@@ -36,6 +36,9 @@ Public Class BudgetPaneHandler
                 ' The table and _cards are cleared together. Selection, edit and delete all search
                 ' _cards, so the two must hold the same cards.
                 _viewer.CardTable.Controls.Clear()
+                For Each oldCard As BudgetDisplayCard In _cards
+                    oldCard.Dispose()
+                Next
                 _cards.Clear()
 
                 ' Layout stays suspended while cards are added, so the table lays out once at
@@ -177,9 +180,11 @@ Public Class BudgetPaneHandler
             End If
         Catch ex As InvalidOperationException
             'If we get an InvalidOperationException, the DBManager was locked up. Try again.
+            _viewer.ResumeLayout()
             ListBudgets(retryAttempt + 1)
         Catch ex As Exception
-
+            _viewer.ResumeLayout()
+            MessageBox.Show("The budget list could not be displayed: " + ex.Message, "Budgets", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     ''' <summary>
