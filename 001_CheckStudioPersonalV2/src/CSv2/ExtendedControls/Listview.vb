@@ -129,8 +129,9 @@ Public Class Listview
         End If
     End Sub
     Private Sub Listview_DrawColumnHeaderNew(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawListViewColumnHeaderEventArgs) Handles Me.DrawColumnHeader
+        Dim stFormat As New StringFormat
+        Dim foreBrush As New SolidBrush(headerForecolor)
         Try
-            Dim stFormat As New StringFormat
             ' Insets the text 2 px from the left edge.
             Dim rect As New Rectangle(e.Bounds.X + 2, e.Bounds.Y, e.Bounds.Width - 2, e.Bounds.Height)
             Select Case e.Header.TextAlign
@@ -144,28 +145,37 @@ Public Class Listview
             stFormat.FormatFlags = stFormat.FormatFlags Or StringFormatFlags.NoWrap
             e.DrawBackground()
             If e.ColumnIndex <> _selectedColumn Then
-                e.Graphics.FillRectangle(New SolidBrush(headerBGColor), e.Bounds)
-                e.Graphics.DrawString(e.Header.Text, headerFont, New SolidBrush(headerForecolor), rect, stFormat)
+                Using bgBrush As New SolidBrush(headerBGColor)
+                    e.Graphics.FillRectangle(bgBrush, e.Bounds)
+                End Using
+                e.Graphics.DrawString(e.Header.Text, headerFont, foreBrush, rect, stFormat)
             Else
-                e.Graphics.FillRectangle(New SolidBrush(_headerSortedBG), e.Bounds)
+                Using sortedBrush As New SolidBrush(_headerSortedBG)
+                    e.Graphics.FillRectangle(sortedBrush, e.Bounds)
+                End Using
                 e.Graphics.SmoothingMode = Drawing.Drawing2D.SmoothingMode.AntiAlias
                 Select Case Me.Sorting
                     Case SortOrder.Descending
                         ' Text is moved 12 px right to clear the 11 px arrow drawn at X+1.
                         rect = New Rectangle(e.Bounds.X + 12, e.Bounds.Y, e.Bounds.Width - 12, e.Bounds.Height)
-                        e.Graphics.DrawString(e.Header.Text, headerFont, New SolidBrush(headerForecolor), rect, stFormat)
+                        e.Graphics.DrawString(e.Header.Text, headerFont, foreBrush, rect, stFormat)
                         e.Graphics.DrawImage(My.Resources.SortUp, e.Bounds.X + 1, e.Bounds.Y + 4, 11, 11)
                     Case SortOrder.Ascending
                         rect = New Rectangle(e.Bounds.X + 12, e.Bounds.Y, e.Bounds.Width - 12, e.Bounds.Height)
-                        e.Graphics.DrawString(e.Header.Text, headerFont, New SolidBrush(headerForecolor), rect, stFormat)
+                        e.Graphics.DrawString(e.Header.Text, headerFont, foreBrush, rect, stFormat)
                         e.Graphics.DrawImage(My.Resources.SortDown, e.Bounds.X + 1, e.Bounds.Y + 4, 11, 11)
                 End Select
                 e.Graphics.SmoothingMode = Drawing.Drawing2D.SmoothingMode.Default
             End If
             ' Bottom edge line in the sizer colour.
-            e.Graphics.DrawLine(New Pen(_headerSizerColor), e.Bounds.X, e.Bounds.Y + e.Bounds.Height - 1, e.Bounds.X + e.Bounds.Width, e.Bounds.Y + e.Bounds.Height - 1)
+            Using sizerPen As New Pen(_headerSizerColor)
+                e.Graphics.DrawLine(sizerPen, e.Bounds.X, e.Bounds.Y + e.Bounds.Height - 1, e.Bounds.X + e.Bounds.Width, e.Bounds.Y + e.Bounds.Height - 1)
+            End Using
         Catch ex As Exception
 
+        Finally
+            foreBrush.Dispose()
+            stFormat.Dispose()
         End Try
     End Sub
     Private Sub Listview_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawListViewItemEventArgs) Handles Me.DrawItem
@@ -222,7 +232,9 @@ Public Class Listview
     End Sub
 
     Private Sub Listview_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
-        AutoResizeColumn(Columns.Count - 1, ColumnHeaderAutoResizeStyle.HeaderSize)
+        If Columns.Count > 0 Then
+            AutoResizeColumn(Columns.Count - 1, ColumnHeaderAutoResizeStyle.HeaderSize)
+        End If
     End Sub
 
     Private Sub Listview_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
