@@ -46,7 +46,7 @@ Public Class CategoryEditBox
 #Region "Methods"
     Private Sub okBut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles okBut.Click
         Try
-            If (ValidateInput()) Then
+            If (Not String.IsNullOrEmpty(nameBox.Text.Trim()) AndAlso ValidateInput()) Then
                 DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
             End If
