@@ -166,11 +166,15 @@ Public Class ColorFunctions
             b2.TextRenderingHint = TextRenderingHint.AntiAlias
             Dim m As New Matrix(CSng(b.Width / drawSize.Width), 0, 0, CSng(b.Height / drawSize.Height), 0, 0)
             b2.Transform = m
-            b2.DrawString(str, font, New SolidBrush(Color.FromArgb(opacity, Color.Black)), New Rectangle(New Point(0, 0), drawSize), sFormat)
+            Dim br As New SolidBrush(Color.FromArgb(opacity, Color.Black))
+            b2.DrawString(str, font, br, New Rectangle(New Point(0, 0), drawSize), sFormat)
+            br.Dispose()
             b2.Dispose()
+            m.Dispose()
             'now draw and blend the new image back
             g.InterpolationMode = InterpolationMode.HighQualityBicubic
             g.DrawImage(b, New Rectangle(New Point(0, 0), drawSize), 0, 0, b.Width, b.Height, GraphicsUnit.Pixel)
+            b.Dispose()
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
         End Try
@@ -187,11 +191,15 @@ Public Class ColorFunctions
             Dim b2 As Graphics = Graphics.FromImage(b)
             Dim m As New Matrix(w / CSng(drawSize.Width), 0, 0, h / CSng(drawSize.Height), 0, 1)
             b2.Transform = m
-            b2.FillRectangle(New SolidBrush(Color.FromArgb(opacity, 0, 0, 0)), New Rectangle(0, 0, drawSize.Width, drawSize.Height))
+            Dim br As New SolidBrush(Color.FromArgb(opacity, 0, 0, 0))
+            b2.FillRectangle(br, New Rectangle(0, 0, drawSize.Width, drawSize.Height))
+            br.Dispose()
             b2.Dispose()
+            m.Dispose()
             'now draw and blend the new image back
             g.InterpolationMode = InterpolationMode.HighQualityBicubic
             g.DrawImage(b, New Rectangle(New Point(0, 0), drawSize), 0, 0, b.Width, b.Height, GraphicsUnit.Pixel)
+            b.Dispose()
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
         End Try
