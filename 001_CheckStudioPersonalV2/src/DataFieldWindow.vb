@@ -176,6 +176,8 @@ Public Class DataFieldWindow
     Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Object) As Integer
     Declare Function PostMessage Lib "user32" Alias "PostMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
 
+    Private m_AllowInactive As Boolean
+
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
 
         ' The title bar calls below go to Windows' user32, which Mono has not got: there they throw,
@@ -188,12 +190,18 @@ Public Class DataFieldWindow
         ' this tool window looking active while another window has focus.
         If m.Msg = WM_NCACTIVATE Then
             If m.WParam = 0 Then
-                Call SendMessage(Me.Handle, WM_NCACTIVATE, 1, IntPtr.Zero)
+                If m_AllowInactive Then
+                    m_AllowInactive = False
+                Else
+                    Call SendMessage(Me.Handle, WM_NCACTIVATE, 1, IntPtr.Zero)
+                    m.WParam = New IntPtr(1)
+                End If
             End If
         ElseIf m.Msg = WM_ACTIVATEAPP Then
             If m.WParam = 0 Then
                 ' When the whole application loses activation, the border is allowed to go
                 ' inactive through a posted message, handled after this one.
+                m_AllowInactive = True
                 Call PostMessage(Me.Handle, WM_NCACTIVATE, 0, 0)
                 ' This stops the window floating above other programs. This class never sets
                 ' TopMost back to True.
@@ -206,7 +214,7 @@ Public Class DataFieldWindow
             End If
         End If
 
-        ' The original message is always passed on unchanged after any extra send.
+        ' The message is passed on after any extra send, forced active unless inactive is allowed.
         MyBase.WndProc(m)
 
     End Sub
@@ -215,10 +223,12 @@ Public Class DataFieldWindow
 
 
     Private Sub DataFieldWindow_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing only hides the form, so Load runs once per instance and the image lists show the
+        ' A user close only hides the form, so Load runs once per instance and the image lists show the
         ' accounts present at first load.
-        e.Cancel = True
-        Me.Hide()
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
     End Sub
 
     Private Sub DataFieldWindow_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
