@@ -408,7 +408,9 @@
             ' Alpha 50 of 255 keeps the shading translucent, so the element stays visible under
             ' it.
             Dim b As Color = Color.FromArgb(50, 150, 150, 150)
-            g.FillRectangle(New SolidBrush(b), BoundingRectangle)
+            Using br As New SolidBrush(b)
+                g.FillRectangle(br, BoundingRectangle)
+            End Using
 
         Catch ex As Exception
         End Try
@@ -440,6 +442,7 @@
             End If
         Catch ex As Exception
         End Try
+        p.Dispose()
     End Sub
 
     ''' <summary>
@@ -451,12 +454,12 @@
         Try
 
             'Draw the beginning point
-            g.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(CInt(LinePoint1.X - 3), CInt(LinePoint1.Y - 3), 6, 6))
-            g.FillRectangle(New SolidBrush(Color.White), New Rectangle(CInt(LinePoint1.X - 2), CInt(LinePoint1.Y - 2), 5, 5))
+            g.DrawRectangle(Pens.Black, New Rectangle(CInt(LinePoint1.X - 3), CInt(LinePoint1.Y - 3), 6, 6))
+            g.FillRectangle(Brushes.White, New Rectangle(CInt(LinePoint1.X - 2), CInt(LinePoint1.Y - 2), 5, 5))
 
             'Draw the ending point 
-            g.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(CInt(LinePoint2.X - 3), CInt(LinePoint2.Y - 3), 6, 6))
-            g.FillRectangle(New SolidBrush(Color.White), New Rectangle(CInt(LinePoint2.X - 2), CInt(LinePoint2.Y - 2), 5, 5))
+            g.DrawRectangle(Pens.Black, New Rectangle(CInt(LinePoint2.X - 3), CInt(LinePoint2.Y - 3), 6, 6))
+            g.FillRectangle(Brushes.White, New Rectangle(CInt(LinePoint2.X - 2), CInt(LinePoint2.Y - 2), 5, 5))
 
 
         Catch ex As Exception
@@ -468,7 +471,7 @@
     ''' </summary>
     Public Sub DrawLeftSizeBoxes(ByVal g As Graphics)
         Try
-            g.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(CInt(BoundingRectangle.X - 3), CInt(BoundingRectangle.Y + CInt(BoundingRectangle.Height / 2) - 3), 6, 6))
+            g.DrawRectangle(Pens.Black, New Rectangle(CInt(BoundingRectangle.X - 3), CInt(BoundingRectangle.Y + CInt(BoundingRectangle.Height / 2) - 3), 6, 6))
             g.FillRectangle(Brushes.White, BoundingRectangle.X - 2, BoundingRectangle.Y + CInt(BoundingRectangle.Height / 2) - 2, 5, 5)
         Catch ex As Exception
         End Try
@@ -480,7 +483,7 @@
             ' handles can sit one pixel apart. A height of 45.4 gives 45 / 2 = 22.5, which rounds
             ' to 22 here and also 22 on the left; a height of 44.6 gives 45 / 2 here, but 22.3
             ' rounds to 22 on the left.
-            g.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(CInt(BoundingRectangle.X + CInt(BoundingRectangle.Width) - 3), CInt(BoundingRectangle.Y + CInt(CInt(BoundingRectangle.Height) / 2) - 3), 6, 6))
+            g.DrawRectangle(Pens.Black, New Rectangle(CInt(BoundingRectangle.X + CInt(BoundingRectangle.Width) - 3), CInt(BoundingRectangle.Y + CInt(CInt(BoundingRectangle.Height) / 2) - 3), 6, 6))
             g.FillRectangle(Brushes.White, BoundingRectangle.X + CInt(BoundingRectangle.Width) - 2, BoundingRectangle.Y + CInt(CInt(BoundingRectangle.Height) / 2) - 2, 5, 5)
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
@@ -492,16 +495,16 @@
     ''' </summary>
     Public Sub DrawSizingCorners(ByVal g As Graphics)
         Try
-            g.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(CInt(BoundingRectangle.X - 3), CInt(BoundingRectangle.Y - 3), 6, 6))
+            g.DrawRectangle(Pens.Black, New Rectangle(CInt(BoundingRectangle.X - 3), CInt(BoundingRectangle.Y - 3), 6, 6))
             g.FillRectangle(Brushes.White, BoundingRectangle.X - 2, BoundingRectangle.Y - 2, 5, 5)
 
-            g.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(CInt(BoundingRectangle.X - 3), CInt(BoundingRectangle.Y + CInt(BoundingRectangle.Height) - 3), 6, 6))
+            g.DrawRectangle(Pens.Black, New Rectangle(CInt(BoundingRectangle.X - 3), CInt(BoundingRectangle.Y + CInt(BoundingRectangle.Height) - 3), 6, 6))
             g.FillRectangle(Brushes.White, BoundingRectangle.X - 2, BoundingRectangle.Y + CInt(BoundingRectangle.Height) - 2, 5, 5)
 
-            g.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(CInt(BoundingRectangle.X + CInt(BoundingRectangle.Width) - 3), CInt(BoundingRectangle.Y - 3), 6, 6))
+            g.DrawRectangle(Pens.Black, New Rectangle(CInt(BoundingRectangle.X + CInt(BoundingRectangle.Width) - 3), CInt(BoundingRectangle.Y - 3), 6, 6))
             g.FillRectangle(Brushes.White, BoundingRectangle.X + CInt(BoundingRectangle.Width) - 2, BoundingRectangle.Y - 2, 5, 5)
 
-            g.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(CInt(BoundingRectangle.X + CInt(BoundingRectangle.Width) - 3), CInt(BoundingRectangle.Y + CInt(BoundingRectangle.Height) - 3), 6, 6))
+            g.DrawRectangle(Pens.Black, New Rectangle(CInt(BoundingRectangle.X + CInt(BoundingRectangle.Width) - 3), CInt(BoundingRectangle.Y + CInt(BoundingRectangle.Height) - 3), 6, 6))
             g.FillRectangle(Brushes.White, BoundingRectangle.X + CInt(BoundingRectangle.Width) - 2, BoundingRectangle.Y + CInt(BoundingRectangle.Height) - 2, 5, 5)
 
         Catch ex As Exception
@@ -513,10 +516,10 @@
     ''' </summary>
     Public Sub DrawTopBottomSizeBoxes(ByVal g As Graphics)
         Try
-            g.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(CInt(BoundingRectangle.X + CInt(BoundingRectangle.Width / 2) - 3), CInt(BoundingRectangle.Y - 3), 6, 6))
+            g.DrawRectangle(Pens.Black, New Rectangle(CInt(BoundingRectangle.X + CInt(BoundingRectangle.Width / 2) - 3), CInt(BoundingRectangle.Y - 3), 6, 6))
             g.FillRectangle(Brushes.White, BoundingRectangle.X + CInt(BoundingRectangle.Width / 2) - 2, BoundingRectangle.Y - 2, 5, 5)
 
-            g.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(CInt(BoundingRectangle.X + CInt(BoundingRectangle.Width / 2) - 3), CInt(BoundingRectangle.Y + BoundingRectangle.Height - 3), 6, 6))
+            g.DrawRectangle(Pens.Black, New Rectangle(CInt(BoundingRectangle.X + CInt(BoundingRectangle.Width / 2) - 3), CInt(BoundingRectangle.Y + BoundingRectangle.Height - 3), 6, 6))
             g.FillRectangle(Brushes.White, BoundingRectangle.X + CInt((BoundingRectangle.Width / 2)) - 2, BoundingRectangle.Y + BoundingRectangle.Height - 2, 5, 5)
         Catch ex As Exception
         End Try
@@ -552,6 +555,7 @@
 
         Catch ex As Exception
         End Try
+        p.Dispose()
 
     End Sub
 
