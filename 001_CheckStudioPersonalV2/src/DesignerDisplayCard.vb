@@ -170,19 +170,22 @@ Public Class DesignerDisplayCard
         Try
             Dim g As Graphics = e.Graphics
             If Selected = True Then
-                Dim borderColor As Pen = New Pen(BorderSelectColor, 1)
-                borderColor.DashStyle = Drawing2D.DashStyle.Solid
-                g.DrawRectangle(borderColor, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                Using borderColor As Pen = New Pen(BorderSelectColor, 1)
+                    borderColor.DashStyle = Drawing2D.DashStyle.Solid
+                    g.DrawRectangle(borderColor, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                End Using
 
             ElseIf MouseOver = True Then
-                Dim borderColor As Pen = New Pen(BorderMouseOverColor, 1)
-                borderColor.DashStyle = Drawing2D.DashStyle.Dot
-                g.DrawRectangle(borderColor, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                Using borderColor As Pen = New Pen(BorderMouseOverColor, 1)
+                    borderColor.DashStyle = Drawing2D.DashStyle.Dot
+                    g.DrawRectangle(borderColor, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                End Using
 
             Else
-                Dim borderColor As Pen = New Pen(BorderUnselectColor, 1)
-                borderColor.DashStyle = Drawing2D.DashStyle.Dot
-                g.DrawRectangle(borderColor, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                Using borderColor As Pen = New Pen(BorderUnselectColor, 1)
+                    borderColor.DashStyle = Drawing2D.DashStyle.Dot
+                    g.DrawRectangle(borderColor, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                End Using
             End If
         Catch ex As Exception
             Console.WriteLine(ex.ToString())
