@@ -63,6 +63,9 @@ Public Class DesignerPaneHandler
             If Not DBManager.CheckDesigns Is Nothing Then
                 ' Emptying the list first keeps the rebuild from adding a second copy of each
                 ' card.
+                For Each oldCard As DesignerDisplayCard In _cards
+                    oldCard.Dispose()
+                Next
                 _cards.Clear()
                 DBManager.RefreshDB()
                 For Each currentDesign In DBManager.CheckDesigns
@@ -131,6 +134,7 @@ Public Class DesignerPaneHandler
 
             dForm.UntitledCount = UntitledCount
             dForm.ShowDialog()
+            dForm.Dispose()
             LoadDesignList()
         Catch ex As Exception
 
@@ -161,6 +165,7 @@ Public Class DesignerPaneHandler
                     dForm.DesignerPanel1.Design = cd
                     dForm.DesignerPanel1.SetDesignObjects()
                     dForm.ShowDialog()
+                    dForm.Dispose()
                     LoadDesignList()
                     ' LoadDesignList has just rebuilt _cards, so the loop must stop here or the
                     ' next step of the For Each would fail on the changed collection.
@@ -184,7 +189,8 @@ Public Class DesignerPaneHandler
                 LoadDesignList()
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Delete Design", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            LoadDesignList()
         End Try
     End Sub
     Private Sub ArrangeCards()
