@@ -11,6 +11,7 @@ Public Class ImageEditor
     Dim _constrainedResize As Boolean = False
     Dim _oldImage As Image
     Dim _newImage As Image
+    Dim _previewImage As Image
     Public Property OldImage() As Image
         Get
             Return _oldImage
@@ -54,6 +55,7 @@ Public Class ImageEditor
         'Rotate the image by 90 Degrees
         PictureBox1.Image.RotateFlip(RotateFlipType.Rotate90FlipNone)
         OldImage.RotateFlip(RotateFlipType.Rotate90FlipNone)
+        SwapSizeBoxes()
         PictureBox1.Refresh()
     End Sub
 
@@ -61,6 +63,7 @@ Public Class ImageEditor
         'Rotate the image by 90 Degrees
         PictureBox1.Image.RotateFlip(RotateFlipType.Rotate270FlipNone)
         OldImage.RotateFlip(RotateFlipType.Rotate270FlipNone)
+        SwapSizeBoxes()
         PictureBox1.Refresh()
     End Sub
 
@@ -96,7 +99,7 @@ Public Class ImageEditor
             If IsNumeric(ToolStripTextBox1.Text) And IsNumeric(ToolStripTextBox2.Text) Then
                 ' Resizes from OldImage, not from the current preview, so repeated edits do not
                 ' compound scaling.
-                PictureBox1.Image = ResizeImage(OldImage, New Size(CInt(ToolStripTextBox1.Text), CInt(ToolStripTextBox2.Text)))
+                SetPreview(ResizeImage(OldImage, New Size(CInt(ToolStripTextBox1.Text), CInt(ToolStripTextBox2.Text))))
                 PictureBox1.Refresh()
             End If
         Else
@@ -114,7 +117,7 @@ Public Class ImageEditor
                 End If
             End If
             If IsNumeric(ToolStripTextBox1.Text) And IsNumeric(ToolStripTextBox2.Text) Then
-                PictureBox1.Image = ResizeImage(OldImage, New Size(CInt(ToolStripTextBox1.Text), CInt(ToolStripTextBox2.Text)))
+                SetPreview(ResizeImage(OldImage, New Size(CInt(ToolStripTextBox1.Text), CInt(ToolStripTextBox2.Text))))
                 PictureBox1.Refresh()
             End If
         Else
@@ -128,14 +131,31 @@ Public Class ImageEditor
         Dim q As Graphics = Graphics.FromImage(newBitMap)
         ' Draws one pixel past the target size so the image reaches the right and bottom edges.
         q.DrawImage(b, 0, 0, newBitMap.Width + 1, newBitMap.Height + 1)
-
+        q.Dispose()
+        b.Dispose()
 
         Return newBitMap
     End Function
 
+    Private Sub SetPreview(ByVal img As Image)
+        Dim previous As Image = _previewImage
+        PictureBox1.Image = img
+        _previewImage = img
+        If previous IsNot Nothing Then previous.Dispose()
+    End Sub
+
+    Private Sub SwapSizeBoxes()
+        Dim w As String = ToolStripTextBox1.Text
+        If w = ToolStripTextBox2.Text Then Exit Sub
+        _constrainedResize = True
+        ToolStripTextBox1.Text = ToolStripTextBox2.Text
+        _constrainedResize = True
+        ToolStripTextBox2.Text = w
+    End Sub
+
     Private Sub saveBut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles saveBut.Click
-        ' Both boxes must hold numbers here, because CInt throws on other text.
-        If Not (OldImage.Size.Width = CInt(ToolStripTextBox1.Text)) Or Not (OldImage.Size.Height = CInt(ToolStripTextBox2.Text)) Then
+        ' CInt throws on other text, so the size is only applied when both boxes hold numbers.
+        If IsNumeric(ToolStripTextBox1.Text) AndAlso IsNumeric(ToolStripTextBox2.Text) AndAlso (Not (OldImage.Size.Width = CInt(ToolStripTextBox1.Text)) Or Not (OldImage.Size.Height = CInt(ToolStripTextBox2.Text))) Then
             ' Through the setter, this also resets NewImage to a clone of the resized image.
             OldImage = ResizeImage(OldImage, New Size(CInt(ToolStripTextBox1.Text), CInt(ToolStripTextBox2.Text)))
 
