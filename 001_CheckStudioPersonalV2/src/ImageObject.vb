@@ -216,6 +216,8 @@ Imports System.Drawing.Image
 
 
         Graph.DrawImage(canvas, 0, 0, bmp.Width + 1, bmp.Height + 1)
+        Graph.Dispose()
+        canvas.Dispose()
 
 
         Return bmp
