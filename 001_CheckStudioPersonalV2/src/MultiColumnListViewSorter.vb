@@ -62,17 +62,31 @@ Public Class MultiColumnListViewSorter
             Select Case ColumnDataType
                 Case "Numeric"
                     ' Parsing uses the current culture. A value that fails to parse, or a Column
-                    ' beyond the item's subitems, reaches the Catch and compares as equal (0).
-                    Dim numX As Decimal = Decimal.Parse(listViewX.SubItems(Column).Text)
-                    Dim numY As Decimal = Decimal.Parse(listViewY.SubItems(Column).Text)
-                    result = Decimal.Compare(numX, numY)
+                    ' beyond the item's subitems, sorts before every parseable value.
+                    Dim numX As Decimal, numY As Decimal
+                    Dim okX As Boolean = Decimal.TryParse(CellText(listViewX), numX)
+                    Dim okY As Boolean = Decimal.TryParse(CellText(listViewY), numY)
+                    If okX AndAlso okY Then
+                        result = Decimal.Compare(numX, numY)
+                    ElseIf okX = okY Then
+                        result = System.String.Compare(CellText(listViewX), CellText(listViewY))
+                    Else
+                        result = okX.CompareTo(okY)
+                    End If
                 Case "DateTime"
-                    Dim date1 As DateTime = DateTime.Parse(listViewX.SubItems(Column).Text)
-                    Dim date2 As DateTime = DateTime.Parse(listViewY.SubItems(Column).Text)
-                    result = DateTime.Compare(date1, date2)
+                    Dim date1 As DateTime, date2 As DateTime
+                    Dim okX As Boolean = DateTime.TryParse(CellText(listViewX), date1)
+                    Dim okY As Boolean = DateTime.TryParse(CellText(listViewY), date2)
+                    If okX AndAlso okY Then
+                        result = DateTime.Compare(date1, date2)
+                    ElseIf okX = okY Then
+                        result = System.String.Compare(CellText(listViewX), CellText(listViewY))
+                    Else
+                        result = okX.CompareTo(okY)
+                    End If
                 Case Else
-                    Dim xVal As String = listViewX.SubItems(Column).Text
-                    Dim yVal As String = listViewY.SubItems(Column).Text
+                    Dim xVal As String = CellText(listViewX)
+                    Dim yVal As String = CellText(listViewY)
                     ' This comparison is culture-sensitive and case-sensitive.
                     result = System.String.Compare(xVal, yVal)
             End Select
@@ -85,5 +99,10 @@ Public Class MultiColumnListViewSorter
         Catch ex As Exception
             Return 0
         End Try
+    End Function
+
+    Private Function CellText(ByVal item As ListViewItem) As String
+        If Column < 0 OrElse Column >= item.SubItems.Count Then Return String.Empty
+        Return item.SubItems(Column).Text
     End Function
 End Class
