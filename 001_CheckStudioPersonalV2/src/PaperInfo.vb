@@ -11,6 +11,7 @@ Public Class PaperInfo
     Const WM_NCACTIVATE As Integer = &H86
     Const WM_ACTIVATEAPP As Integer = &H1C
     Const WM_ACTIVATE As Integer = &H6
+    Private appInactive As Boolean
 
 
     ''' <summary>
@@ -25,7 +26,7 @@ Public Class PaperInfo
             Return
         End If
         If m.Msg = WM_NCACTIVATE Then
-            If m.WParam = 0 Then
+            If m.WParam = 0 AndAlso Not appInactive Then
                 SendMessage(CType(Me.Handle, Integer), WM_NCACTIVATE, 1, IntPtr.Zero)
             End If
         ElseIf m.Msg = WM_ACTIVATEAPP Then
@@ -34,8 +35,11 @@ Public Class PaperInfo
             If m.WParam = 0 Then
                 ' Posted rather than sent, so it is handled after the current message. That way it
                 ' is not undone by the WM_NCACTIVATE handler above.
+                appInactive = True
                 PostMessage(CType(Me.Handle, Integer), WM_NCACTIVATE, 0, IntPtr.Zero)
                 Me.TopMost = False
+            Else
+                appInactive = False
             End If
         ElseIf m.Msg = WM_ACTIVATE Then
             If m.WParam = 0 Then
@@ -49,8 +53,10 @@ Public Class PaperInfo
     Private Sub PaperInfo_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Cancelling keeps the instance and its control values, so reopening shows the earlier
         ' edits.
-        e.Cancel = True     'in order to keep user edited values, just don't let the user close the form.
-        Hide()
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True     'in order to keep user edited values, just don't let the user close the form.
+            Hide()
+        End If
     End Sub
 
     Private Sub PaperInfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
