@@ -283,7 +283,7 @@ Public Class PrimaryLogin
 
     Private Sub DownloadUpdateComplete(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
         Try
-            If e.Cancelled = False Then
+            If e.Cancelled = False AndAlso e.Error Is Nothing Then
                 Dim args(1) As Object
                 args(0) = "Update found, download completed"
                 args(1) = 100
@@ -315,6 +315,8 @@ Public Class PrimaryLogin
             End If
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
+        Finally
+            CType(sender, System.Net.WebClient).Dispose()
         End Try
     End Sub
 
