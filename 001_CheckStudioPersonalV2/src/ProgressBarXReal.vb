@@ -125,30 +125,35 @@ Public Class ProgressBarXReal
                 If b.Width < Width Then
                     gapWidth = Width - b.Width
                     Dim gap As New Rectangle(b.X + 1 + b.Width - 2, b.Y + 1, gapWidth, b.Height - 2)
-                    e.Graphics.DrawLine(New Pen(Color.FromArgb(30, 0, 0, 0)), gap.X - 1, gap.Y, gap.X - 1, gap.Y + gap.Height)
-                    e.Graphics.DrawLine(New Pen(Color.FromArgb(50, 0, 0, 0)), gap.X, gap.Y, gap.X, gap.Y + gap.Height)
-                    If gapWidth >= 2 Then e.Graphics.DrawLine(New Pen(Color.FromArgb(40, 0, 0, 0)), gap.X + 1, gap.Y, gap.X + 1, gap.Y + gap.Height - 1)
-                    If gapWidth >= 3 Then e.Graphics.DrawLine(New Pen(Color.FromArgb(30, 0, 0, 0)), gap.X + 2, gap.Y, gap.X + 2, gap.Y + gap.Height - 1)
-                    If gapWidth >= 4 Then e.Graphics.DrawLine(New Pen(Color.FromArgb(20, 0, 0, 0)), gap.X + 3, gap.Y, gap.X + 3, gap.Y + gap.Height - 1)
-                    If gapWidth >= 5 Then e.Graphics.DrawLine(New Pen(Color.FromArgb(10, 0, 0, 0)), gap.X + 4, gap.Y, gap.X + 4, gap.Y + gap.Height - 1)
+                    Using p30 As New Pen(Color.FromArgb(30, 0, 0, 0)), p50 As New Pen(Color.FromArgb(50, 0, 0, 0)), p40 As New Pen(Color.FromArgb(40, 0, 0, 0)), p20 As New Pen(Color.FromArgb(20, 0, 0, 0)), p10 As New Pen(Color.FromArgb(10, 0, 0, 0))
+                        e.Graphics.DrawLine(p30, gap.X - 1, gap.Y, gap.X - 1, gap.Y + gap.Height)
+                        e.Graphics.DrawLine(p50, gap.X, gap.Y, gap.X, gap.Y + gap.Height)
+                        If gapWidth >= 2 Then e.Graphics.DrawLine(p40, gap.X + 1, gap.Y, gap.X + 1, gap.Y + gap.Height - 1)
+                        If gapWidth >= 3 Then e.Graphics.DrawLine(p30, gap.X + 2, gap.Y, gap.X + 2, gap.Y + gap.Height - 1)
+                        If gapWidth >= 4 Then e.Graphics.DrawLine(p20, gap.X + 3, gap.Y, gap.X + 3, gap.Y + gap.Height - 1)
+                        If gapWidth >= 5 Then e.Graphics.DrawLine(p10, gap.X + 4, gap.Y, gap.X + 4, gap.Y + gap.Height - 1)
+                    End Using
                 End If
             End If
             If TextVisible Then
-                Dim stf As New StringFormat()
-                Select Case TextAlign
-                    Case HorizontalAlignment.Center
-                        stf.Alignment = StringAlignment.Center
-                    Case HorizontalAlignment.Left
-                        stf.Alignment = StringAlignment.Near
-                    Case HorizontalAlignment.Right
-                        stf.Alignment = StringAlignment.Far
-                End Select
-                stf.LineAlignment = StringAlignment.Center
-                e.Graphics.TextRenderingHint = TextRenderingHint.SystemDefault
-                ' The shadow rectangle is sized to the measured text and drawn from the top-left
-                ' corner, whatever the TextAlign.
-                ColorFunctions.DrawTextDropShadowRect(100, 0.5F, e.Graphics, e.Graphics.MeasureString(Text, Font).ToSize())
-                e.Graphics.DrawString(Text, Font, New SolidBrush(ForeColor), New Rectangle(0, 0, Width - 1, Height - 1), stf)
+                Using stf As New StringFormat()
+                    Select Case TextAlign
+                        Case HorizontalAlignment.Center
+                            stf.Alignment = StringAlignment.Center
+                        Case HorizontalAlignment.Left
+                            stf.Alignment = StringAlignment.Near
+                        Case HorizontalAlignment.Right
+                            stf.Alignment = StringAlignment.Far
+                    End Select
+                    stf.LineAlignment = StringAlignment.Center
+                    e.Graphics.TextRenderingHint = TextRenderingHint.SystemDefault
+                    ' The shadow rectangle is sized to the measured text and drawn from the top-left
+                    ' corner, whatever the TextAlign.
+                    ColorFunctions.DrawTextDropShadowRect(100, 0.5F, e.Graphics, e.Graphics.MeasureString(Text, Font).ToSize())
+                    Using textBrush As New SolidBrush(ForeColor)
+                        e.Graphics.DrawString(Text, Font, textBrush, New Rectangle(0, 0, Width - 1, Height - 1), stf)
+                    End Using
+                End Using
 
             End If
 
