@@ -13,6 +13,7 @@ Public Class ReconcileHandler
     Public Sub DockWizard()
         Try
             ' Each call builds a new wizard instance and adds it to the panel.
+            If ReconcileWiz IsNot Nothing Then ReconcileWiz.Dispose()
             ReconcileWiz = New ReconcileWizard
             ReconcileWiz.Dock = DockStyle.Fill
             ' _splitC must be assigned before this call. If it is Nothing, the exception is caught
