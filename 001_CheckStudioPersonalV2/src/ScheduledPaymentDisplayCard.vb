@@ -179,14 +179,17 @@ Public Class ScheduledPaymentDisplayCard
                 ' also paints the pixel at x+width. On a 246x155 card the border spans pixels
                 ' 0..245 and 0..154, so it stays inside the client area.
                 G.DrawRectangle(GreenPen, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                GreenPen.Dispose()
             ElseIf MouseOver = True Then
                 Dim RedPen As New Pen(BorderMouseOverColor, 1)
                 RedPen.DashStyle = Drawing2D.DashStyle.Dot
                 G.DrawRectangle(RedPen, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                RedPen.Dispose()
             Else
                 Dim GrayPen As New Pen(BorderUnselectColor, 1)
                 GrayPen.DashStyle = Drawing2D.DashStyle.Dot
                 G.DrawRectangle(GrayPen, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                GrayPen.Dispose()
             End If
             G = Nothing
         Catch ex As Exception
