@@ -49,6 +49,9 @@ Public Class ScheduledPaymentPaneHandler
             _containerControl.Controls.Add(_viewer)
             _viewer.Size = New System.Drawing.Size(_containerControl.Width - 2, _containerControl.Height - 25)
             _viewer.Dock = DockStyle.Fill
+            For i As Integer = _viewer.CardTable.Controls.Count - 1 To 0 Step -1
+                _viewer.CardTable.Controls(i).Dispose()
+            Next
             _viewer.CardTable.Controls.Clear()
 
 
@@ -245,7 +248,7 @@ Public Class ScheduledPaymentPaneHandler
 
                     End If
 
-                    If payment.Transaction.Categories.Count >= 1 Then
+                    If payment.Transaction.Categories Is Nothing = False AndAlso payment.Transaction.Categories.Count >= 1 Then
                         For Each portion As CategoryPortion In payment.Transaction.Categories
                             Editor.CatPortions.Add(portion)
                         Next
