@@ -112,6 +112,7 @@ Partial Public Class SegmentedBar
             Next
 
             RenderBar(e.Graphics)
+            MyBase.OnPaint(e)
 
         Catch ex As Exception
             ' Errors are written to the console and not rethrown, so painting goes on.
@@ -191,7 +192,9 @@ Partial Public Class SegmentedBar
         Try
             ' DrawRectangle paints one pixel past width and height, so size minus 1 keeps the
             ' right and bottom edges visible.
-            g.DrawRectangle(New Pen(BorderColor), New Rectangle(0, 0, Width - 1, Height - 1))
+            Using borderPen As New Pen(BorderColor)
+                g.DrawRectangle(borderPen, New Rectangle(0, 0, Width - 1, Height - 1))
+            End Using
         Catch ex As Exception
             Console.WriteLine(ex.ToString())
         End Try
@@ -202,8 +205,9 @@ Partial Public Class SegmentedBar
             Dim location As New Rectangle(pt, Me.Size)
             ' A zero-size control makes this brush throw, and the empty catch leaves the
             ' background undrawn.
-            Dim bb As New LinearGradientBrush(location, BackgroundStartGradientColor, BackgroundStopGradientColor, LinearGradientMode.Vertical)
-            g.FillRectangle(bb, location)
+            Using bb As New LinearGradientBrush(location, BackgroundStartGradientColor, BackgroundStopGradientColor, LinearGradientMode.Vertical)
+                g.FillRectangle(bb, location)
+            End Using
         Catch ex As Exception
 
         End Try
@@ -219,14 +223,19 @@ Partial Public Class SegmentedBar
             ' draw a linear gradient
 
             Dim location As New Rectangle(startLocation, size)
-            Dim lgb As New LinearGradientBrush(location, s.SegmentStartGradientColor, s.SegmentStopGradientColor, LinearGradientMode.Vertical)
-            g.FillRectangle(lgb, location)
+            Using lgb As New LinearGradientBrush(location, s.SegmentStartGradientColor, s.SegmentStopGradientColor, LinearGradientMode.Vertical)
+                g.FillRectangle(lgb, location)
+            End Using
 
             ' draw right hand delimiter
-            g.DrawLine(New Pen(Color.FromArgb(150, Color.DarkGray.R, Color.DarkGray.G, Color.DarkGray.B)), startLocation.X + size.Width - 1, startLocation.Y, startLocation.X + size.Width - 1, startLocation.Y + size.Height)
+            Using grayPen As New Pen(Color.FromArgb(150, Color.DarkGray.R, Color.DarkGray.G, Color.DarkGray.B))
+                g.DrawLine(grayPen, startLocation.X + size.Width - 1, startLocation.Y, startLocation.X + size.Width - 1, startLocation.Y + size.Height)
+            End Using
             ' This line sits one pixel left of the gray one, so the delimiter is two pixels wide
             ' and stays inside the segment. Alpha 150 lets the gradient show through.
-            g.DrawLine(New Pen(Color.FromArgb(150, Color.Black.R, Color.Black.G, Color.Black.B)), startLocation.X + size.Width - 2, startLocation.Y, startLocation.X + size.Width - 2, startLocation.Y + size.Height)
+            Using blackPen As New Pen(Color.FromArgb(150, Color.Black.R, Color.Black.G, Color.Black.B))
+                g.DrawLine(blackPen, startLocation.X + size.Width - 2, startLocation.Y, startLocation.X + size.Width - 2, startLocation.Y + size.Height)
+            End Using
         Catch ex As Exception
             Console.WriteLine(ex.ToString())
         End Try
