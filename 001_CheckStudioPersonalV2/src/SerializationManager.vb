@@ -62,15 +62,16 @@ Public Class SerializationManager
 
 
                 Dim SerializerObj As New BinaryFormatter
-                Dim WriteStream As New FileStream(FilePath, FileMode.Create, FileAccess.Write, FileShare.None) ' a kind of book mark,a reference point
-                SerializerObj.Serialize(WriteStream, Obj)
-                WriteStream.Close()
+                Using WriteStream As New FileStream(FilePath, FileMode.Create, FileAccess.Write, FileShare.None) ' a kind of book mark,a reference point
+                    SerializerObj.Serialize(WriteStream, Obj)
+                End Using
                 Obj = Nothing
 
                 FinishedExecution = True
 
             Catch e As System.IO.IOException
-                FinishedExecution = False
+                System.Windows.Forms.MessageBox.Show("The file could not be saved: " & e.Message, "File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit While
 
 
             Catch e As System.Security.SecurityException
@@ -99,7 +100,8 @@ Public Class SerializationManager
                         FinishedExecution = True
 
                     Catch ex As Exception
-                        FinishedExecution = False
+                        Console.WriteLine(ex.ToString)
+                        Return Nothing
 
                     End Try
 
@@ -149,6 +151,7 @@ Public Class SerializationManager
         Try
             CreateREDISTSQLDB()
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show("The designs could not be saved: " & ex.Message, "Save Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -201,9 +204,12 @@ Public Class SerializationManager
 
             Dim bytes() As Byte = serializer.GetSerializedObjBytes(temp)
             bytes = serializer.EncryptDBObjBytes(bytes)
+            If bytes Is Nothing Then Throw New InvalidOperationException("The design data could not be prepared for saving.")
             serializer.SaveToSQLREDIST(bytes)
         Catch ex As Exception
             If con IsNot Nothing AndAlso con.State = ConnectionState.Open Then con.Close()
+            Console.WriteLine(ex.ToString)
+            Throw
         End Try
 
 
@@ -230,6 +236,7 @@ Public Class SerializationManager
                 con.Close()
             End If
             Console.WriteLine(ex.ToString)
+            Throw
         End Try
 
     End Sub
@@ -323,9 +330,10 @@ Public Class SerializationManager
         Try
             Dim byteAr() As Byte = GetSerializedObjBytes(obj)
             byteAr = EncryptDBObjBytes(byteAr)
+            If byteAr Is Nothing Then Throw New InvalidOperationException("The program data could not be prepared for saving.")
             SaveToSQL(byteAr)
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show("The program data could not be saved: " & ex.Message, "Save Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -357,9 +365,9 @@ Public Class SerializationManager
 
 
             If AttemptCT < 10 Then
-                Dim output As New System.IO.FileStream(filePath, FileMode.Create)
-                output.Write(byteAr, 0, byteAr.Length)
-                output.Close()
+                Using output As New System.IO.FileStream(filePath, FileMode.Create)
+                    output.Write(byteAr, 0, byteAr.Length)
+                End Using
             End If
 
         Catch ex As Exception
@@ -389,6 +397,7 @@ Public Class SerializationManager
                 con.Close()
             End If
             Console.WriteLine(ex.ToString)
+            Throw
         End Try
 
     End Sub
