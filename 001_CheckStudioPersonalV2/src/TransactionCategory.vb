@@ -103,7 +103,7 @@ Public Class TransactionCategory
             For Each ID As Integer In accounts
                 Dim A As Account = SerializationManager.clone(DBManager.GetAccount(ID))
                 For Each t As Transaction In A.Transactions
-                    If t.WasCreatedBetween(fromDate, toDate) Then
+                    If allDates OrElse t.WasCreatedBetween(fromDate, toDate) Then
                         For Each p As CategoryPortion In t.Categories
                             If p.CategoryID = Me.ID Then
                                 ' An expense category adds expense portions and subtracts every
@@ -137,7 +137,7 @@ Public Class TransactionCategory
                         ' accounts and dates. There is no cycle guard, so the tree must stay
                         ' acyclic (see IsParentValid). A cycle would recurse until the stack
                         ' overflows, and that cannot be caught here.
-                        total += c.GetCategoryTotal(True, accounts, fromDate, toDate, True)
+                        total += c.GetCategoryTotal(True, accounts, fromDate, toDate, allDates)
                     End If
                 Next
             End If
@@ -177,6 +177,7 @@ Public Class TransactionCategory
         Try
             ' To avoid problems with multiple databases being added, we fill the category list every time the database is changed
             Dim categoryList As New Collections.Specialized.NameValueCollection
+            Dim itemsByID As New Collections.Generic.Dictionary(Of Long, GFControls.ComboItem)
             If withSplit Then
                 Dim ci As GFControls.ComboItem
                 ci = New GFControls.ComboItem(Nothing)
@@ -192,11 +193,11 @@ Public Class TransactionCategory
                     If DBManager.GetTransactionCategory(Convert.ToInt32(categoryList.Keys(i))).Type = Transaction.TransactionTypes.Expense Then
                         Dim c As TransactionCategory = SerializationManager.clone(DBManager.GetTransactionCategory(Convert.ToInt32(categoryList.Keys(i))))
                         Dim ci As GFControls.ComboItem
-                        ' A depth above 0 means a child. Its parent is found by display text, so
+                        ' A depth above 0 means a child. Its parent item is found by its ID, so
                         ' the parent item must already be in the box.
                         If Convert.ToInt32(categoryList(i)) > 0 Then
                             For j As Integer = 0 To categoryBox.Items.Count - 1
-                                If categoryBox.Items(j).ToString = DBManager.GetTransactionCategory(c.Parent).Name Then
+                                If categoryBox.Items(j) Is itemsByID(c.Parent) Then
                                     ci = New GFControls.ComboItem(categoryBox.Items(j))
                                     Exit For
                                 End If
@@ -212,6 +213,7 @@ Public Class TransactionCategory
 
                         ci.AlternativeText = "(Expense)"
                         categoryBox.Items.Add(ci)
+                        itemsByID(c.ID) = ci
                     End If
                 Next
             End If
@@ -225,7 +227,7 @@ Public Class TransactionCategory
                         Dim ci As GFControls.ComboItem
                         If Convert.ToInt32(categoryList(i)) > 0 Then
                             For j As Integer = 0 To categoryBox.Items.Count - 1
-                                If categoryBox.Items(j).ToString = DBManager.GetTransactionCategory(c.Parent).Name Then
+                                If categoryBox.Items(j) Is itemsByID(c.Parent) Then
                                     ci = New GFControls.ComboItem(categoryBox.Items(j))
                                     Exit For
                                 End If
@@ -240,6 +242,7 @@ Public Class TransactionCategory
                         ci.SelectedColor = SystemColors.Highlight
                         ci.AlternativeText = "(Income)"
                         categoryBox.Items.Add(ci)
+                        itemsByID(c.ID) = ci
                     End If
                 Next
             End If
