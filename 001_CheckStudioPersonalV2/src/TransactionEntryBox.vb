@@ -129,9 +129,9 @@ Public Class TransactionEntryBox
                 MessageBox.Show("You must select whether this transaction is a withdrawal or deposit.", "Withdrawal or deposit not Specified", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If
-            ' A list selection or any typed text satisfies this check. A typed check number is
+            ' A list selection or a typed check number satisfies this check. A typed check number is
             ' accepted here.
-            If numberBox.SelectedItem Is Nothing And String.IsNullOrEmpty(numberBox.Text) Then
+            If numberBox.SelectedItem Is Nothing And Not IsNumeric(numberBox.Text) Then
                 MessageBox.Show("You must select a type for the transaction or enter a check number.", "Type or Check # Field Blank", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If
@@ -184,14 +184,16 @@ Public Class TransactionEntryBox
                 DBManager.AddTransactionCategory(newTC, True, -1)
             End If
 
+            Dim builtTrans As Transaction = CreateTransaction(resetCheckNumber)
+            If builtTrans Is Nothing Then Throw New InvalidOperationException("The transaction could not be created.")
             If Editing Then
                 ' CreateTransaction runs while Editing is still True so it reuses TransactionID.
                 ' Both are reset only afterwards.
-                DBManager.UpdateTransaction(AccountID, CreateTransaction(resetCheckNumber))
+                DBManager.UpdateTransaction(AccountID, builtTrans)
                 Editing = False
                 TransactionID = Guid.Empty
             Else
-                DBManager.AddTransaction(AccountID, CreateTransaction(resetCheckNumber), True, -1)
+                DBManager.AddTransaction(AccountID, builtTrans, True, -1)
             End If
 
             'If from a scheduled payment, update the scheduled payment next pay date
@@ -230,6 +232,8 @@ Public Class TransactionEntryBox
             typeBox.Focus()
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
+            DBManager.AllowDBSave()
+            MessageBox.Show(ex.Message, "Transaction Not Saved", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -253,8 +257,8 @@ Public Class TransactionEntryBox
                 If ResetCheckNumber Then DBManager.SetNextCheckNumber(AccountID, newTrans.CheckNumber + 1)
             Else
                 ' The numberBox item order is cast straight to TransactionNumberTypes. Free text
-                ' that is not numeric and not in the list gives SelectedIndex -1, and that is cast
-                ' as is.
+                ' that is not numeric and not in the list is rejected before the transaction is
+                ' built.
                 newTrans.TransactionNumberType = CType(numberBox.SelectedIndex, Transaction.TransactionNumberTypes)
                 newTrans.CheckNumber = -1
             End If
@@ -371,37 +375,39 @@ Public Class TransactionEntryBox
         Try
             'Check to see if they selected "Split Transaction..."
             If categoryBox.SelectedIndex = 0 And ShowSplitter Then
-                Dim s As New SplitEntryForm
-                Dim amount As Decimal
-                s.Cats.Clear()
-                For Each c As CategoryPortion In CatPortions
-                    s.Cats.Add(c)
-                Next
-                If s.ShowDialog() = DialogResult.OK Then
-                    ' CatPortions is replaced only on OK, so Cancel keeps the previous split.
-                    CatPortions.Clear()
-                    For Each c As CategoryPortion In s.Cats
-                        CatPortions.Add(c)
-                        amount = amount + c.Amount
+                Using s As New SplitEntryForm
+                    Dim amount As Decimal
+                    s.Cats.Clear()
+                    For Each c As CategoryPortion In CatPortions
+                        s.Cats.Add(c)
                     Next
-                    ' The amount field shows the sum of the portions with two decimals, a leading
-                    ' zero, a minus sign rather than parentheses, and digit grouping, so 1234.5
-                    ' shows as 1,234.50.
-                    amountBox.Text = FormatNumber(amount, 2, TriState.True, TriState.False, TriState.True)
-
-                    'Check to see if only one category is selected
-                    If CatPortions.Count = 1 Then
-                        For i As Integer = 0 To categoryBox.Items.Count - 1
-                            If categoryBox.Items(i).ToString = DBManager.GetTransactionCategory(CatPortions(0).CategoryID).Name Then
-                                categoryBox.SelectedIndex = i
-                                Exit For
-                            End If
+                    If s.ShowDialog() = DialogResult.OK Then
+                        ' CatPortions is replaced only on OK, so Cancel keeps the previous split.
+                        CatPortions.Clear()
+                        For Each c As CategoryPortion In s.Cats
+                            CatPortions.Add(c)
+                            amount = amount + c.Amount
                         Next
+                        ' The amount field shows the sum of the portions with two decimals, a leading
+                        ' zero, a minus sign rather than parentheses, and digit grouping, so 1234.5
+                        ' shows as 1,234.50.
+                        amountBox.Text = FormatNumber(amount, 2, TriState.True, TriState.False, TriState.True)
+
+                        'Check to see if only one category is selected
+                        If CatPortions.Count = 1 Then
+                            For i As Integer = 0 To categoryBox.Items.Count - 1
+                                If categoryBox.Items(i).ToString = DBManager.GetTransactionCategory(CatPortions(0).CategoryID).Name Then
+                                    categoryBox.SelectedIndex = i
+                                    Exit For
+                                End If
+                            Next
+                        End If
                     End If
-                End If
+                End Using
             End If
         Catch e2 As Exception
-
+            Console.WriteLine(e2.ToString)
+            MessageBox.Show(e2.Message, "Split Transaction Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
