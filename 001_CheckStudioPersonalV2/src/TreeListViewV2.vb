@@ -37,10 +37,14 @@ Public Class TreeListView
 
             If e.Item.Selected Then
                 str_color = SystemColors.HighlightText
-                e.Graphics.FillRectangle(New SolidBrush(SystemColors.Highlight), e.Bounds)
+                Using bgBrush As New SolidBrush(SystemColors.Highlight)
+                    e.Graphics.FillRectangle(bgBrush, e.Bounds)
+                End Using
             Else
                 str_color = e.Item.ForeColor
-                e.Graphics.FillRectangle(New SolidBrush(Me.BackColor), e.Bounds)
+                Using bgBrush As New SolidBrush(Me.BackColor)
+                    e.Graphics.FillRectangle(bgBrush, e.Bounds)
+                End Using
             End If
 
             ' Every row in Items must be a TreeListViewItem. Any other row makes this cast throw;
@@ -85,7 +89,10 @@ Public Class TreeListView
                 End Select
                 itemrect = e.Bounds
             End If
-            e.Graphics.DrawString(e.SubItem.Text, Me.Font, New SolidBrush(str_color), itemrect, fm)
+            Using textBrush As New SolidBrush(str_color)
+                e.Graphics.DrawString(e.SubItem.Text, Me.Font, textBrush, itemrect, fm)
+            End Using
+            fm.Dispose()
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
         End Try
@@ -293,7 +300,7 @@ Public Class TreeListViewItem
                 Else
                     If item.Children.Count > 0 Then
                         For Each sitem As TreeListViewItem In item.Children
-                            MyParent = sitem.GetParentOf(categoryName)
+                            If sitem.Name.ToUpper.Trim = categoryName.ToUpper.Trim Then MyParent = sitem Else MyParent = sitem.GetParentOf(categoryName)
                             If Not MyParent Is Nothing Then
                                 Exit For
                             End If
