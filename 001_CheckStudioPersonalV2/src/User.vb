@@ -319,9 +319,8 @@ Public Class User
             Next
             Return allowedAccounts
         Catch ex As Exception
-            ' A failure returns Nothing rather than an empty collection, so callers must handle
-            ' both.
-            Return Nothing
+            ' A failure is passed on to the caller.
+            Throw
         End Try
     End Function
 
