@@ -191,19 +191,22 @@ Public Class UserDisplayCard
             With e.Graphics
                 ' Selected wins over MouseOver when both are set.
                 If Selected = True Then
-                    Dim pn As New Pen(Me.BorderSelectColor, 1)
-                    pn.DashStyle = Drawing2D.DashStyle.Solid
-                    ' Width and height are reduced by 1 so the 1-pixel right and bottom edges stay
-                    ' inside the control. A 265x147 card draws a 264x146 rectangle.
-                    .DrawRectangle(pn, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                    Using pn As New Pen(Me.BorderSelectColor, 1)
+                        pn.DashStyle = Drawing2D.DashStyle.Solid
+                        ' Width and height are reduced by 1 so the 1-pixel right and bottom edges stay
+                        ' inside the control. A 265x147 card draws a 264x146 rectangle.
+                        .DrawRectangle(pn, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                    End Using
                 ElseIf MouseOver = True Then
-                    Dim pn As New Pen(Me.BorderMouseOverColor, 1)
-                    pn.DashStyle = Drawing2D.DashStyle.Dot
-                    .DrawRectangle(pn, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                    Using pn As New Pen(Me.BorderMouseOverColor, 1)
+                        pn.DashStyle = Drawing2D.DashStyle.Dot
+                        .DrawRectangle(pn, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                    End Using
                 Else
-                    Dim pn As New Pen(Me.BorderUnselectColor, 1)
-                    pn.DashStyle = Drawing2D.DashStyle.Dot
-                    .DrawRectangle(pn, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                    Using pn As New Pen(Me.BorderUnselectColor, 1)
+                        pn.DashStyle = Drawing2D.DashStyle.Dot
+                        .DrawRectangle(pn, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                    End Using
                 End If
             End With
         Catch ex As Exception
