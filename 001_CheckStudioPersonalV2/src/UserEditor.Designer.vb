@@ -116,8 +116,6 @@ Partial Class UserEditor
         Me.TabControl1.Name = "TabControl1"
         Me.TabControl1.SelectedIndex = 0
         Me.TabControl1.Size = New System.Drawing.Size(586, 311)
-        Me.SuperTooltip1.SetSuperTooltip(Me.TabControl1, New DevComponents.DotNetBar.SuperTooltipInfo("Can enter/edit transactions", "", "This permission allows the user to enter or edit transactions for the accounts th" & _
-                    "ey have access to.", Nothing, Nothing, DevComponents.DotNetBar.eTooltipColor.System, True, True, New System.Drawing.Size(250, 70)))
         Me.TabControl1.TabIndex = 0
         '
         'TabPage1
@@ -515,6 +513,8 @@ Partial Class UserEditor
         Me.enterTransactions.Location = New System.Drawing.Point(7, 19)
         Me.enterTransactions.Name = "enterTransactions"
         Me.enterTransactions.Size = New System.Drawing.Size(154, 17)
+        Me.SuperTooltip1.SetSuperTooltip(Me.enterTransactions, New DevComponents.DotNetBar.SuperTooltipInfo("Can enter/edit transactions", "", "This permission allows the user to enter or edit transactions for the accounts th" & _
+                    "ey have access to.", Nothing, Nothing, DevComponents.DotNetBar.eTooltipColor.System, True, True, New System.Drawing.Size(250, 70)))
         Me.enterTransactions.TabIndex = 0
         Me.enterTransactions.Text = "Can enter/edit transactions"
         Me.enterTransactions.UseVisualStyleBackColor = True
