@@ -159,7 +159,7 @@ Public Class UserEditor
                 If DBManager.GetUser(EditingID).Equals(CreateUser()) = False Then
                     Dim res As DialogResult = MessageBox.Show("Do you want to save the changes you made to this user?", "Save User Changes?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                     If res = Windows.Forms.DialogResult.Yes Then
-                        SaveUser()
+                        If Not SaveUser() Then e.Cancel = True
                     ElseIf res = Windows.Forms.DialogResult.Cancel Then
                         e.Cancel = True
                     End If
@@ -169,7 +169,7 @@ Public Class UserEditor
                 If NewUser.Equals(CreateUser()) = False Then
                     Dim res As DialogResult = MessageBox.Show("Do you want to save the changes you made to this user?", "Save User Changes?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                     If res = Windows.Forms.DialogResult.Yes Then
-                        SaveUser()
+                        If Not SaveUser() Then e.Cancel = True
                     ElseIf res = Windows.Forms.DialogResult.Cancel Then
                         e.Cancel = True
                     End If
