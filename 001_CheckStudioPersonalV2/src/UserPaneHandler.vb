@@ -42,6 +42,9 @@ Public Class UserPaneHandler
                 Dim tmpUser As User
                 Dim tmpCard As UserDisplayCard
 
+                For Each oldCard As UserDisplayCard In _cards
+                    oldCard.Dispose()
+                Next
                 _cards.Clear()
 
                 RefreshDB()
@@ -98,6 +101,9 @@ Public Class UserPaneHandler
             LoadUserList()
             If FirstUser And Users.Count > 0 Then CurrentUser = Users(0).ID
         Catch ex As Exception
+            WriteLine(ex.ToString)
+        Finally
+            frmNew.Dispose()
         End Try
     End Sub
     Private Sub EditSelectedUser(ByVal sender As Object, ByVal e As EventArgs)
@@ -110,6 +116,7 @@ Public Class UserPaneHandler
     End Sub
     Public Sub OpenSelectedForEditing()
         Try
+            If CurrentUser > -1 AndAlso Not GetUser(CurrentUser).SecurityRights.Users Then Exit Sub
             For Each userCard As UserDisplayCard In _cards
                 If userCard.Selected Then
                     Dim tmpUser As New User
@@ -143,6 +150,7 @@ Public Class UserPaneHandler
                     frmEdit.accessAllButAccounts.Checked = tmpUser.AccessAllButAccounts
 
                     frmEdit.ShowDialog()
+                    frmEdit.Dispose()
                     Call LoadUserList()
                     Exit For
                 End If
