@@ -57,18 +57,17 @@ Public Class budgetCategoryEditor
 
     Private Sub okBut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles okBut.Click
         Try
-            ' When editing, EditingID is reset to the selected category's ID before validation, so
-            ' the duplicate check compares against that ID.
-            If Editing Then EditingID = CInt(DBManager.GetTransactionCategory(CType(categoryBox.SelectedItem, GFControls.ComboItem).Text).ID)
-
             If ValidateCategory() Then
+                ' When editing, EditingID is set to the selected category's ID once validation
+                ' has passed, so the duplicate check compares against the original ID.
+                If Editing Then EditingID = CInt(DBManager.GetTransactionCategory(CType(categoryBox.SelectedItem, GFControls.ComboItem).Text).ID)
 
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
