@@ -17,10 +17,10 @@ Public Class ComboBoxTree
     End Property
 
     Private Sub ComboBoxTree_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles MyBase.DrawItem
+        Dim StrFmt As New StringFormat
+        Dim AltStrFmt As New StringFormat
         Try
             Dim ItemLevel As Integer = 0
-            Dim StrFmt As New StringFormat
-            Dim AltStrFmt As New StringFormat
             Dim TextRect As Rectangle
             Dim BackColor As Color
             Dim ForeColor As Color
@@ -56,7 +56,9 @@ Public Class ComboBoxTree
             End If
 
             ' Fill in the background of the item 
-            e.Graphics.FillRectangle(New SolidBrush(BackColor), e.Bounds)
+            Using BackBrush As New SolidBrush(BackColor)
+                e.Graphics.FillRectangle(BackBrush, e.Bounds)
+            End Using
 
             If Not String.IsNullOrEmpty(curItem.AlternativeText) Then
                 ' Width of the main text plus its indent and 10 pixels of padding. For example,
@@ -72,26 +74,34 @@ Public Class ComboBoxTree
 
                 Dim AltRect As New Rectangle(e.Bounds.X + RectWidth, e.Bounds.Y, e.Bounds.Width - RectWidth, e.Bounds.Height)
 
-                e.Graphics.DrawString(curItem.AlternativeText, curItem.Font, New SolidBrush(ForeColor), _
-                                    New Rectangle(AltRect.X, AltRect.Y, AltRect.Width, AltRect.Height), AltStrFmt)
+                Using AltBrush As New SolidBrush(ForeColor)
+                    e.Graphics.DrawString(curItem.AlternativeText, curItem.Font, AltBrush, _
+                                        New Rectangle(AltRect.X, AltRect.Y, AltRect.Width, AltRect.Height), AltStrFmt)
+                End Using
             Else
                 TextRect = e.Bounds
             End If
 
             ' draw the indentation/text 
-            e.Graphics.DrawString(curItem.Text, curItem.Font, New SolidBrush(ForeColor), _
-                                New Rectangle(TextRect.X + (ItemLevel * IndentWidth), TextRect.Y, _
-                                TextRect.Width - (ItemLevel * IndentWidth), TextRect.Height), StrFmt)
+            Using TextBrush As New SolidBrush(ForeColor)
+                e.Graphics.DrawString(curItem.Text, curItem.Font, TextBrush, _
+                                    New Rectangle(TextRect.X + (ItemLevel * IndentWidth), TextRect.Y, _
+                                    TextRect.Width - (ItemLevel * IndentWidth), TextRect.Height), StrFmt)
+            End Using
 
             ' The group line is drawn only in the list, along the last pixel row of the item,
             ' inset 2 pixels at each end.
             If curItem.BeginGroup And Not e.State.ToString.Contains(DrawItemState.ComboBoxEdit.ToString) Then
-                Dim p As New Pen(ForeColor)
-                p.DashStyle = Drawing2D.DashStyle.Dot
-                e.Graphics.DrawLine(p, e.Bounds.X + 2, e.Bounds.Y + e.Bounds.Height - 1, e.Bounds.X + e.Bounds.Width - 2, e.Bounds.Y + e.Bounds.Height - 1)
+                Using p As New Pen(ForeColor)
+                    p.DashStyle = Drawing2D.DashStyle.Dot
+                    e.Graphics.DrawLine(p, e.Bounds.X + 2, e.Bounds.Y + e.Bounds.Height - 1, e.Bounds.X + e.Bounds.Width - 2, e.Bounds.Y + e.Bounds.Height - 1)
+                End Using
             End If
         Catch ex As Exception
             Console.WriteLine(ex.ToString())
+        Finally
+            StrFmt.Dispose()
+            AltStrFmt.Dispose()
         End Try
     End Sub
 
