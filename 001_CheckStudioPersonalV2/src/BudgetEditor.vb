@@ -274,6 +274,7 @@ Public Class BudgetEditor
          Dim categoryEditor As New budgetCategoryEditor
          categoryEditor.Text = "Add Category to Budget"
          categoryEditor.Editing = False
+         categoryEditor.Categories = Categories
          If categoryEditor.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim tempPortion As New CategoryPortion
 
@@ -300,6 +301,7 @@ Public Class BudgetEditor
             Dim editor As New budgetCategoryEditor
             editor.Text = "Edit Budget Category"
             editor.Editing = True
+            editor.Categories = Categories
             editor.EditingID = CInt(categoryList.SelectedItems(0).Tag)
             ' EditingID can be changed by the dialog if another category is chosen. The original
             ' ID finds the portion to update in place.
