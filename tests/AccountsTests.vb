@@ -125,6 +125,12 @@ Public Class AccountsTests
         DBManager.UpdateAccount(travel)
         Using editor As New AccountEditor With {.Editing = True, .EditingAccountID = travel.ID}
             editor.Show()
+            ' Yes to saving an edit that fails to save keeps the editor and the edit open.
+            editor.accountNameBox.Text = ""
+            Using New DialogAnswers("Save Account?", "Yes", "No Account Name Entered", "OK")
+                editor.Close()
+            End Using
+            Assert.True(editor.Visible)
             editor.accountNameBox.Text = "Holiday"
             editor.ToolStripButton2.PerformClick()
         End Using
@@ -152,6 +158,17 @@ Public Class AccountsTests
         TestStore.Reload()
 
         Assert.Equal("Second Bank", DBManager.GetBank(DBManager.GetAccount("Household").BankID).Name)
+        ' Saving the bank from its editor, unchanged, keeps its address as it was.
+        bank.Address.Add("1 Main St")
+        bank.Address.Add("Springfield")
+        DBManager.UpdateBank(bank)
+        For i As Integer = 1 To 2
+            Using editor As New BankForm With {.Editing = True, .EditingBank = bank.ID}
+                editor.Show()
+                editor.saveBut.PerformClick()
+            End Using
+        Next
+        Assert.Equal({"1 Main St", "Springfield"}, DBManager.GetBank(bank.ID).Address.Cast(Of String))
         Assert.Equal(90D, DBManager.GetAccount("Household").AccountBalance)
         Assert.Equal(0, DBManager.DeleteAccount(DBManager.GetAccount("Household")))
         Assert.Equal(0, DBManager.DeleteBank(bank))

@@ -50,6 +50,34 @@ Public Class MainWindowTests
         Assert.Empty(DBManager.Users)
     End Sub
 
+    ''' <summary>
+    ''' The editor shows a user's password and SSN, so a user without the right to manage users
+    ''' cannot open another user in it, from the card or from the pane's link.
+    ''' </summary>
+    <Fact>
+    Public Sub AUserWithoutUserRightsCannotOpenAnotherUser()
+        TestStore.Fresh()
+        Dim ann As User = AddUser("ann", "secret1")
+        Dim kim As User = AddUser("kim", "secret2")
+        kim.SecurityRights.Users = False
+        DBManager.UpdateUser(kim)
+        DBManager.CurrentUser = kim.ID
+        Dim header As New TD.Eyefinder.HeaderControl
+        Dim users As New UserPaneHandler(header)
+        users.LoadUserPane()
+        DirectCast(header.Controls(0), CardViewer).CardTable.Controls.OfType(Of UserDisplayCard).Single(Function(c) c.UserID = ann.ID).Selected = True
+
+        Dim opened As Boolean
+        Dim open As New Action(Of Form)(Sub(f)
+                                            opened = True
+                                            f.Close()
+                                        End Sub)
+        Using New DialogAnswers("User Editor", open, "Save User Changes?", "No")
+            users.OpenSelectedForEditing()
+        End Using
+        Assert.False(opened)
+    End Sub
+
     <Fact>
     Public Sub BackupThenRestoreBringsBackTheSavedData()
         TestStore.Fresh()

@@ -79,34 +79,44 @@ Public Class RemindersTests
         Assert.True(DBManager.GetScheduledPayment(checking, "Rent").ShownInitialAlert)
     End Sub
 
+    ''' <summary>
+    ''' A repeat interval of 0 alerts once a pass, not over and over within it.
+    ''' </summary>
     <Theory>
-    <InlineData(10, False, False, 0, False)>
-    <InlineData(1, True, True, 5, False)>
-    <InlineData(1, True, False, 2, True)>
-    <InlineData(1, True, False, 0, False)>
-    Public Sub ReminderAlertsOnlyInsideItsWindowAndRepeatInterval(ByVal daysAhead As Integer, ByVal shown As Boolean, ByVal doNotAlertTwice As Boolean, ByVal hoursSinceAlert As Integer, ByVal alerts As Boolean)
+    <InlineData(10, False, False, 0, 1, False)>
+    <InlineData(1, True, True, 5, 1, False)>
+    <InlineData(1, True, False, 2, 1, True)>
+    <InlineData(1, True, False, 0, 1, False)>
+    <InlineData(1, True, False, 0, 0, True)>
+    Public Sub ReminderAlertsOnlyInsideItsWindowAndRepeatInterval(ByVal daysAhead As Integer, ByVal shown As Boolean, ByVal doNotAlertTwice As Boolean, ByVal hoursSinceAlert As Integer, ByVal repeatEvery As Integer, ByVal alerts As Boolean)
         TestStore.Fresh()
         Dim id As Integer = NewAccount("Checking")
         Dim pm As ScheduledPayment = NewReminder("Rent", Today.AddDays(daysAhead))
         pm.ShownInitialAlert = shown
         pm.DoNotAlertTwice = doNotAlertTwice
+        pm.SecondaryAlertCount = repeatEvery
         pm.LastAlerted = Now.AddHours(-hoursSinceAlert).AddMinutes(-1)
         DBManager.AddScheduledPayment(id, pm, True, -1)
 
         Assert.Equal(alerts, RunAlerts(alerts).Count = 1)
     End Sub
 
-    <Fact>
-    Public Sub BudgetRollsIntoThePeriodHoldingTodayAndAlerts()
+    ''' <summary>
+    ''' A weekly budget rolls on the seventh day of its period, when the next one starts.
+    ''' </summary>
+    <Theory>
+    <InlineData(20, 6)>
+    <InlineData(7, 0)>
+    Public Sub BudgetRollsIntoThePeriodHoldingTodayAndAlerts(ByVal startedDaysAgo As Integer, ByVal periodStartedDaysAgo As Integer)
         TestStore.Fresh()
-        Dim start As Date = Today.AddDays(-20)
+        Dim start As Date = Today.AddDays(-startedDaysAgo)
         DBManager.AddBudget(New Budget With {.Name = "Food", .Frequency = Budget.FrequencyTypes.Weekly, .StartDate = start, .LastStartDate = start, .NoEndDate = True}, True, -1)
 
         Dim alert As CSAlert = Assert.Single(RunAlerts(True))
 
         TestStore.Reload()
         Dim food As Budget = DBManager.GetBudget("Food")
-        Assert.Equal(Today.AddDays(-6), food.LastStartDate)
+        Assert.Equal(Today.AddDays(-periodStartedDaysAgo), food.LastStartDate)
         Assert.Equal(food.ID, alert.AlertID)
         Assert.Equal(-1, alert.AccountID)
     End Sub
@@ -129,10 +139,19 @@ Public Class RemindersTests
                 dialog.amountBox.Text = amount
                 dialog.okBut.PerformClick()
             End Sub)
+        ' A category already in the budget is refused, and the dialog stays open.
+        Dim refused As Boolean
+        Dim addAgain As New Action(Of Form)(
+            Sub(f)
+                addCategory("Groceries", "50")(f)
+                refused = f.Visible
+                f.Close()
+            End Sub)
         Dim fillIn As New Action(Of Form)(
             Sub(f)
                 Dim editor As BudgetEditor = DirectCast(f, BudgetEditor)
                 editor.budgetName.Text = "Household"
+                editor.addCategory.PerformClick()
                 editor.addCategory.PerformClick()
                 editor.addCategory.PerformClick()
                 editor.saveAndCloseButton.PerformClick()
@@ -141,6 +160,7 @@ Public Class RemindersTests
         Using dialogs As New DialogAnswers("Budget Editor", fillIn,
                                            "Add Category to Budget", addCategory("Groceries", "300"),
                                            "Add Category to Budget", addCategory("Salary", "2000"),
+                                           "Add Category to Budget", addAgain,
                                            "Save Budget?", "No")
             Dim budgets As New BudgetPaneHandler(New TD.Eyefinder.HeaderControl)
             budgets.CreateNewBudget()
@@ -153,6 +173,7 @@ Public Class RemindersTests
         Assert.Equal(300D, household.GetBudgetTotal(Transaction.TransactionTypes.Expense))
         Assert.Equal(2000D, household.GetBudgetTotal(Transaction.TransactionTypes.Income))
         Assert.Equal(id, Assert.Single(household.Accounts))
+        Assert.True(refused)
     End Sub
 
     <Fact>
@@ -176,6 +197,11 @@ Public Class RemindersTests
         Assert.Equal(2000D, b.GetBudgetTotal(Transaction.TransactionTypes.Income))
         Assert.Equal(100D, b.GetActualBudgetTotal(Transaction.TransactionTypes.Expense))
         Assert.Equal(1500D, b.GetActualBudgetTotal(Transaction.TransactionTypes.Income))
+        ' A budget that has ended counts nothing spent after its end.
+        b.NoEndDate = False
+        b.EndDate = Now.AddDays(-1.5)
+        Assert.Equal(120D, b.GetActualBudgetTotal(Transaction.TransactionTypes.Expense))
+        Assert.Equal(0D, b.GetActualBudgetTotal(Transaction.TransactionTypes.Income))
     End Sub
 
     Private Shared Sub Spend(ByVal accountID As Integer, ByVal type As Transaction.TransactionTypes, ByVal amount As Double, ByVal categoryID As Integer, ByVal createdOn As Date)
