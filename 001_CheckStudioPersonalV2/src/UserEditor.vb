@@ -58,6 +58,7 @@ Public Class UserEditor
             End If
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
+            DBManager.AllowDBSave()
         End Try
     End Function
     Private Function ValidateUser() As Boolean
