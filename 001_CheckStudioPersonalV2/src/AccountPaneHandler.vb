@@ -985,21 +985,21 @@ Public Class AccountPaneHandler
                     Dim _balanceAfter As Decimal = 0
                     With actReg.transactionList
                         If _trans IsNot Nothing Then
-                            ' When outside is True the transaction is added to the table. It stays
+                            ' When inRange is True the transaction is added to the table. It stays
                             ' False when the date test rejects the transaction.
-                            Dim outside As Boolean = False
+                            Dim inRange As Boolean = False
                             If actReg.dateSel.SelectedIndex <> 6 Then
                                 If DateDiff(DateInterval.Day, CDate(fromDate.ToShortDateString + " 12:00:00AM"), CDate(toDate.ToShortDateString + " 11:59:59PM")) <= -1 Then
-                                    outside = True
+                                    inRange = True
                                 ElseIf (DateDiff(DateInterval.Day, CDate(fromDate.ToShortDateString + " 12:00:00AM"), CDate(_trans.CreatedOn.ToShortDateString + " 12:00:00AM")) >= 0) And (DateDiff(DateInterval.Day, CDate(toDate.ToShortDateString + " 12:00:00AM"), CDate(_trans.CreatedOn.ToShortDateString + " 11:59:59PM")) <= 0) Then
-                                    outside = True
+                                    inRange = True
                                 End If
                             Else
-                                outside = True
+                                inRange = True
                             End If
 
 
-                            If outside Then
+                            If inRange Then
                                 Dim _date As Date = _trans.CreatedOn
                                 'number
                                 Select Case _trans.TransactionNumberType

@@ -98,19 +98,19 @@ Public Class CategoriesEditor
 
             Dim cats As Collections.ObjectModel.Collection(Of TreeListViewItem) = TreeListView1.TreeItems
             Dim i As TreeListViewItem
-            Dim l As Boolean = False
+            Dim allPlaced As Boolean = False
             ' Totals cover the current user's accounts; with no user (-1) a new user's default
             ' rights apply, which allow every account.
             Dim _user As User = DBManager.GetUser(DBManager.CurrentUser)
             If _user Is Nothing Then _user = New User
 
             ' Repeats full passes over the categories until one pass ends with no category left
-            ' waiting. A child whose parent item is not in the tree yet sets l back to False, so
-            ' another pass runs. This way a child is placed even when it comes before its parent
+            ' waiting. A child whose parent item is not in the tree yet sets allPlaced back to False,
+            ' so another pass runs. This way a child is placed even when it comes before its parent
             ' in DBManager.TransactionCategories. Example: the order Gas, Automotive needs two
             ' passes, because Gas waits in pass one and is placed in pass two.
-            While l = False
-                l = True
+            While allPlaced = False
+                allPlaced = True
                 For Each c As TransactionCategory In DBManager.TransactionCategories
                     If c.Type = Transaction.TransactionTypes.Expense Then
                         ' A category listed as its own parent is never shown.
@@ -143,7 +143,7 @@ Public Class CategoriesEditor
 
                                         i = Nothing
                                     Else
-                                        l = False
+                                        allPlaced = False
                                     End If
                                 End If
                             End If
@@ -151,11 +151,11 @@ Public Class CategoriesEditor
                     End If
                 Next
             End While
-            l = False
+            allPlaced = False
             ' Same multi-pass placement as the expense loop. It starts only after every expense
             ' category is placed, so expense roots come before income roots in TreeItems.
-            While l = False
-                l = True
+            While allPlaced = False
+                allPlaced = True
                 For Each c As TransactionCategory In DBManager.TransactionCategories
                     If c.Type = Transaction.TransactionTypes.Income Then
                         If c.Parent <> c.ID Then
@@ -176,7 +176,7 @@ Public Class CategoriesEditor
 
                                         i = Nothing
                                     Else
-                                        l = False
+                                        allPlaced = False
                                     End If
                                 End If
                             End If
@@ -214,23 +214,23 @@ Public Class CategoriesEditor
     Private Sub SetupNewCategory()
         Try
             Dim newCat As New CategoryEditBox
-            Dim categoty As New TransactionCategory
+            Dim category As New TransactionCategory
             newCat.Text = "New Category"
             ' Marks this form as not editing, with EditingID -1, while a new category is being
             ' created.
             Editing = False
             EditingID = -1
             If newCat.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                categoty.Name = newCat.nameBox.Text.Trim
+                category.Name = newCat.nameBox.Text.Trim
                 If newCat.expenseCategory.Checked Then
-                    categoty.Type = Transaction.TransactionTypes.Expense
+                    category.Type = Transaction.TransactionTypes.Expense
                 Else
-                    categoty.Type = Transaction.TransactionTypes.Income
+                    category.Type = Transaction.TransactionTypes.Income
                 End If
                 ' The parent is taken from the dialog as given, without the existence check that
                 ' SetupEditCategory applies.
-                categoty.Parent = newCat.ParentID
-                DBManager.AddTransactionCategory(categoty, True, -1)
+                category.Parent = newCat.ParentID
+                DBManager.AddTransactionCategory(category, True, -1)
 
             End If
             ' Refreshes the tree whether the dialog returned OK or not.

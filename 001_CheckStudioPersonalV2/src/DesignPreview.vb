@@ -154,15 +154,15 @@ Public Class DesignPreview
             rend.ColorScheme = TD.Eyefinder.Rendering.Office2003ColorScheme.Black
             Dim bitm As New Bitmap(Img)
             ' A 576 by 264 pixel bitmap at a Scale of 0.5 becomes 288 by 132.
-            Dim nto As New Bitmap(CInt(bitm.Width() * Scale), _
+            Dim resized As New Bitmap(CInt(bitm.Width() * Scale), _
                                   CInt(bitm.Height * Scale))
 
-            Dim g As Graphics = Graphics.FromImage(nto)
-            g.DrawImage(bitm, 0, 0, nto.Width + 1, nto.Height + 1)
+            Dim g As Graphics = Graphics.FromImage(resized)
+            g.DrawImage(bitm, 0, 0, resized.Width + 1, resized.Height + 1)
             ' The one pixel border uses Width - 1 and Height - 1 so its right and bottom edges
             ' stay inside the bitmap.
-            g.DrawRectangle(New Pen(rend.BorderColor), 0, 0, nto.Width - 1, nto.Height - 1)
-            Return nto
+            g.DrawRectangle(New Pen(rend.BorderColor), 0, 0, resized.Width - 1, resized.Height - 1)
+            Return resized
         Catch ex As Exception
             System.Console.WriteLine(ex.ToString)
             Return Nothing

@@ -122,7 +122,7 @@ Public Class DesignerDisplayCard
         For Each Ctrl As Control In C
             AddHandler Ctrl.MouseDown, AddressOf SetSelected
             AddHandler Ctrl.MouseMove, AddressOf SetMouseOver
-            AddHandler Ctrl.DoubleClick, AddressOf EditPayment
+            AddHandler Ctrl.DoubleClick, AddressOf EditDesign
             If Ctrl.Controls.Count > 0 Then
                 CreateHandlers(Ctrl.Controls)
             End If
@@ -152,7 +152,7 @@ Public Class DesignerDisplayCard
     ''' <summary>
     ''' Passes on the child control that was double-clicked as sender, not the card.
     ''' </summary>
-    Private Sub EditPayment(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EditDesign(ByVal sender As Object, ByVal e As System.EventArgs)
         RaiseEvent DoubleClicked(sender, e)
     End Sub
 

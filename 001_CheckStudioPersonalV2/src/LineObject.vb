@@ -14,11 +14,11 @@ Partial Public Class LineObject
 
 
             If TypeOf obj Is LineObject Then
-                Dim qCheck As LineObject = CType(obj, LineObject)
+                Dim other As LineObject = CType(obj, LineObject)
 
-                If Not qCheck.BoundingRectangle.Equals(BoundingRectangle) Then Return False
-                If Not qCheck.LinePoint1.Equals(LinePoint1) Then Return False
-                If Not qCheck.LinePoint2.Equals(LinePoint2) Then Return False
+                If Not other.BoundingRectangle.Equals(BoundingRectangle) Then Return False
+                If Not other.LinePoint1.Equals(LinePoint1) Then Return False
+                If Not other.LinePoint2.Equals(LinePoint2) Then Return False
 
                 Return True
             Else

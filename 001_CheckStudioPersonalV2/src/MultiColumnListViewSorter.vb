@@ -19,13 +19,13 @@ Public Class MultiColumnListViewSorter
     ''' Expected values are "Numeric" and "DateTime". Anything else, including Nothing, sorts as
     ''' text.
     ''' </summary>
-    Private _cDateType As String
+    Private _columnDataType As String
     Public Property ColumnDataType() As String
         Get
-            Return _cDateType
+            Return _columnDataType
         End Get
         Set(ByVal Value As String)
-            _cDateType = Value
+            _columnDataType = Value
         End Set
     End Property
 

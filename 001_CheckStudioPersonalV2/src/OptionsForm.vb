@@ -8,7 +8,7 @@ Public Class OptionsForm
     ''' Drops the last folder of UserAppDataPath and appends Backups, so "A\B\C" becomes
     ''' "A\B\Backups". Returns an empty string if anything fails.
     ''' </summary>
-    Private Function SQLSDF() As String
+    Private Function DefaultBackupFolder() As String
         Try
             Dim path As String = Application.UserAppDataPath
             Dim array As String() = Split(path, "\")
@@ -114,7 +114,7 @@ Public Class OptionsForm
             If Not String.IsNullOrEmpty(My.Settings.DefaultBackupLocation) Then
                 backupFolder.Text = My.Settings.DefaultBackupLocation
             Else
-                backupFolder.Text = SQLSDF()
+                backupFolder.Text = DefaultBackupFolder()
             End If
             backupFolder.SelectionStart = backupFolder.Text.Length - 1
             If Not String.IsNullOrEmpty(My.Settings.DefaultCheckPrinter) AndAlso Me.defaultCheckPrinters.Items.Contains(My.Settings.DefaultCheckPrinter) Then

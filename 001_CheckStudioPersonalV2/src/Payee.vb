@@ -76,32 +76,32 @@ Public Class Payee
     Public Overloads Overrides Function Equals(ByVal obj As Object) As Boolean
         Try
             ' Passing Nothing or a non-Payee throws here or below, and the Catch returns False.
-            Dim qPayee As Payee = CType(obj, Payee)
+            Dim other As Payee = CType(obj, Payee)
 
             ' Both addresses Nothing counts as a match. Only one being Nothing does not.
             If Address Is Nothing Then
-                If qPayee.address Is Nothing Then
+                If other.address Is Nothing Then
                 Else
                     Return False
                 End If
             Else
-                If qPayee.address Is Nothing Then Return False
+                If other.address Is Nothing Then Return False
 
-                If Not qPayee.address.Count = Address.Count Then Return False
+                If Not other.address.Count = Address.Count Then Return False
                 ' Lines must match in order, ignoring case and surrounding spaces.
-                For i = 0 To qPayee.Address.Count - 1
-                    If Not qPayee.Address(i).ToUpper.Trim = Address(i).ToUpper.Trim Then Return False
+                For i = 0 To other.Address.Count - 1
+                    If Not other.Address(i).ToUpper.Trim = Address(i).ToUpper.Trim Then Return False
                 Next
             End If
 
             ' E-mail and phone must match exactly, case included.
-            If Not qPayee.EmailAddress = EmailAddress Then Return False
+            If Not other.EmailAddress = EmailAddress Then Return False
 
-            If Not qPayee.PhoneNumber = PhoneNumber Then Return False
+            If Not other.PhoneNumber = PhoneNumber Then Return False
 
             ' The name must match exactly, with case and spaces included.
-            If Not qPayee.Name = Name Then Return False
-            If Not qPayee.Name.ToUpper.Trim = Name.ToUpper.Trim Then Return False
+            If Not other.Name = Name Then Return False
+            If Not other.Name.ToUpper.Trim = Name.ToUpper.Trim Then Return False
             Return True
         Catch ex As Exception
             Return False

@@ -210,14 +210,14 @@ Public Class PrintBlankChecksForm
     ''' Returns that many "0" characters; zero or a negative count gives an empty string.
     ''' </summary>
     Private Function GetLeadingZeros(ByVal LeadingZeroCount As Integer)
-        Dim test As String
+        Dim zeros As String
 
-        test = ""
+        zeros = ""
         For w As Integer = 0 To LeadingZeroCount - 1
-            test = test & "0"
+            zeros = zeros & "0"
         Next
 
-        Return test
+        Return zeros
 
     End Function
     ''' <summary>

@@ -27,10 +27,10 @@ Partial Public Class RectangleObject
 
 
             If TypeOf obj Is RectangleObject Then
-                Dim qCheck As RectangleObject = CType(obj, RectangleObject)
+                Dim other As RectangleObject = CType(obj, RectangleObject)
 
-                If Not qCheck.BoundingRectangle.Equals(BoundingRectangle) Then Return False
-                If Not qCheck.LineThickness = LineThickness Then Return False
+                If Not other.BoundingRectangle.Equals(BoundingRectangle) Then Return False
+                If Not other.LineThickness = LineThickness Then Return False
 
                 Return True
             Else

@@ -774,8 +774,8 @@ Public Class ReportingPaneHandler
                                 ' Rows are matched by account name and category name. Two
                                 ' categories sharing a name within one account are therefore
                                 ' summed into one row.
-                                For Each irrrow As TransactionReportRecord In reportRows
-                                    If irrrow.AccountName = currentAccount.Name And irrrow.CategoryName = DBManager.GetTransactionCategory(trxCat.CategoryID).Name Then
+                                For Each existingRow As TransactionReportRecord In reportRows
+                                    If existingRow.AccountName = currentAccount.Name And existingRow.CategoryName = DBManager.GetTransactionCategory(trxCat.CategoryID).Name Then
                                         ' if the account name and category name already exist, the transaction is not new and should not be added AGAIN
                                         newDetail = False
 
@@ -785,11 +785,11 @@ Public Class ReportingPaneHandler
                                         ' makes 40.00, a further 15.00 expense makes 55.00, and a
                                         ' 5.00 income back to it makes 50.00.
                                         If trx.TransactionType = DBManager.GetTransactionCategory(trxCat.CategoryID).Type Then
-                                            irrrow.CategoryAmount += trxCat.Amount
+                                            existingRow.CategoryAmount += trxCat.Amount
 
                                         Else
                                             ' this is the reverse approach, in case there's a weird transaction type-category type that occurs
-                                            irrrow.CategoryAmount -= trxCat.Amount
+                                            existingRow.CategoryAmount -= trxCat.Amount
                                         End If
 
                                         ' Stops at the first match. A pair never has more than one
@@ -1161,8 +1161,8 @@ Public Class ReportingPaneHandler
                         ' Looked up before the date and payee checks. It only decides whether this
                         ' transaction starts a new row or adds to an existing one.
                         Dim newDetail As Boolean = True
-                        For Each irrrow As TransactionReportRecord In reportRows
-                            If irrrow.AccountName = currentAccount.Name And irrrow.PayeeName = trx.PayeeName Then
+                        For Each existingRow As TransactionReportRecord In reportRows
+                            If existingRow.AccountName = currentAccount.Name And existingRow.PayeeName = trx.PayeeName Then
                                 ' if the account name and payee name already exist, the transaction is not new and should not be added AGAIN
                                 newDetail = False
 
@@ -1197,12 +1197,12 @@ Public Class ReportingPaneHandler
 
                                     If Not newDetail Then
                                         ' if we're editing an existing record...
-                                        For Each irrrow As TransactionReportRecord In reportRows
-                                            If irrrow.AccountName = currentAccount.Name And irrrow.PayeeName = trx.PayeeName Then
+                                        For Each existingRow As TransactionReportRecord In reportRows
+                                            If existingRow.AccountName = currentAccount.Name And existingRow.PayeeName = trx.PayeeName Then
                                                 If trx.TransactionType = DBManager.GetTransactionCategory(trxCat.CategoryID).Type Then
-                                                    irrrow.CategoryAmount += trxCat.Amount
+                                                    existingRow.CategoryAmount += trxCat.Amount
                                                 Else
-                                                    irrrow.CategoryAmount -= trxCat.Amount
+                                                    existingRow.CategoryAmount -= trxCat.Amount
                                                 End If
                                             End If
                                         Next
@@ -1492,18 +1492,18 @@ Public Class ReportingPaneHandler
                                 If DBManager.GetTransactionCategory(trxCat.CategoryID) Is Nothing OrElse DBManager.GetTransactionCategory(trxCat.CategoryID).Type <> Transaction.TransactionTypes.Income Then Continue For
 
                                 Dim newDetail As Boolean = True
-                                For Each irrrow As TransactionReportRecord In reportRows
+                                For Each existingRow As TransactionReportRecord In reportRows
                                     ' Matched by account name and category name, so categories
                                     ' sharing a name within one account share a row.
-                                    If irrrow.AccountName = currentAccount.Name And irrrow.CategoryName = DBManager.GetTransactionCategory(trxCat.CategoryID).Name Then
+                                    If existingRow.AccountName = currentAccount.Name And existingRow.CategoryName = DBManager.GetTransactionCategory(trxCat.CategoryID).Name Then
                                         ' if the account name and category name already exist, the transaction is not new and should not be added AGAIN
                                         newDetail = False
                                         If trx.TransactionType = DBManager.GetTransactionCategory(trxCat.CategoryID).Type Then
-                                            irrrow.CategoryAmount += trxCat.Amount
+                                            existingRow.CategoryAmount += trxCat.Amount
 
                                         Else
                                             ' this is the reverse approach, in case there's a weird transaction type-category type that occurs
-                                            irrrow.CategoryAmount -= trxCat.Amount
+                                            existingRow.CategoryAmount -= trxCat.Amount
                                         End If
 
                                         Exit For
@@ -1866,8 +1866,8 @@ Public Class ReportingPaneHandler
 
                         If DBManager.GetPayee(trx.PayeeID) IsNot Nothing Then trx.PayeeName = DBManager.GetPayee(trx.PayeeID).Name
                         Dim newDetail As Boolean = True
-                        For Each irrrow As TransactionReportRecord In reportRows
-                            If irrrow.AccountName = currentAccount.Name And irrrow.PayeeName = trx.PayeeName Then
+                        For Each existingRow As TransactionReportRecord In reportRows
+                            If existingRow.AccountName = currentAccount.Name And existingRow.PayeeName = trx.PayeeName Then
                                 ' if the account name and payee name already exist, the transaction is not new and should not be added AGAIN
                                 newDetail = False
 
@@ -1900,12 +1900,12 @@ Public Class ReportingPaneHandler
 
                                     If Not newDetail Then
                                         ' if we're editing an existing record...
-                                        For Each irrrow As TransactionReportRecord In reportRows
-                                            If irrrow.AccountName = currentAccount.Name And irrrow.PayeeName = trx.PayeeName Then
+                                        For Each existingRow As TransactionReportRecord In reportRows
+                                            If existingRow.AccountName = currentAccount.Name And existingRow.PayeeName = trx.PayeeName Then
                                                 If trx.TransactionType = DBManager.GetTransactionCategory(trxCat.CategoryID).Type Then
-                                                    irrrow.CategoryAmount += trxCat.Amount
+                                                    existingRow.CategoryAmount += trxCat.Amount
                                                 Else
-                                                    irrrow.CategoryAmount -= trxCat.Amount
+                                                    existingRow.CategoryAmount -= trxCat.Amount
                                                 End If
                                             End If
                                         Next

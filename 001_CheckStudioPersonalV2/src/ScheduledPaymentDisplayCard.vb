@@ -173,23 +173,23 @@ Public Class ScheduledPaymentDisplayCard
             Dim G As Graphics = e.Graphics
             ' Selected takes precedence over mouse-over when both are set.
             If Selected = True Then
-                Dim GreenPen As New Pen(BorderSelectColor, 1)
-                GreenPen.DashStyle = Drawing2D.DashStyle.Solid
+                Dim selectedPen As New Pen(BorderSelectColor, 1)
+                selectedPen.DashStyle = Drawing2D.DashStyle.Solid
                 ' Width and height are reduced by one because DrawRectangle with a 1-pixel pen
                 ' also paints the pixel at x+width. On a 246x155 card the border spans pixels
                 ' 0..245 and 0..154, so it stays inside the client area.
-                G.DrawRectangle(GreenPen, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
-                GreenPen.Dispose()
+                G.DrawRectangle(selectedPen, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                selectedPen.Dispose()
             ElseIf MouseOver = True Then
-                Dim RedPen As New Pen(BorderMouseOverColor, 1)
-                RedPen.DashStyle = Drawing2D.DashStyle.Dot
-                G.DrawRectangle(RedPen, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
-                RedPen.Dispose()
+                Dim mouseOverPen As New Pen(BorderMouseOverColor, 1)
+                mouseOverPen.DashStyle = Drawing2D.DashStyle.Dot
+                G.DrawRectangle(mouseOverPen, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                mouseOverPen.Dispose()
             Else
-                Dim GrayPen As New Pen(BorderUnselectColor, 1)
-                GrayPen.DashStyle = Drawing2D.DashStyle.Dot
-                G.DrawRectangle(GrayPen, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
-                GrayPen.Dispose()
+                Dim unselectedPen As New Pen(BorderUnselectColor, 1)
+                unselectedPen.DashStyle = Drawing2D.DashStyle.Dot
+                G.DrawRectangle(unselectedPen, New Rectangle(New Point(0, 0), New Size(Me.Size.Width - 1, Me.Size.Height - 1)))
+                unselectedPen.Dispose()
             End If
             G = Nothing
         Catch ex As Exception

@@ -176,18 +176,18 @@ Public Class ScheduledPaymentEditor
     ''' </summary>
     Public Sub LoadCategories()
         Try
-            Dim ignored As New Collections.Specialized.NameValueCollection
+            Dim categoryList As New Collections.Specialized.NameValueCollection
             Dim count As Integer
             categoryBox.Items.Clear()
-            TransactionCategory.CreateCategoryList(-1, Transaction.TransactionTypes.Expense, -1, ignored)
+            TransactionCategory.CreateCategoryList(-1, Transaction.TransactionTypes.Expense, -1, categoryList)
             If DBManager.TransactionCategories IsNot Nothing Then
-                For count = 0 To ignored.Keys.Count - 1
-                    If DBManager.GetTransactionCategory(Convert.ToInt32(ignored.Keys(count))).Type = Transaction.TransactionTypes.Expense Then
-                        Dim copy As TransactionCategory = CType(SerializationManager.clone(DBManager.GetTransactionCategory(Convert.ToInt32(ignored.Keys(count)))), TransactionCategory)
+                For count = 0 To categoryList.Keys.Count - 1
+                    If DBManager.GetTransactionCategory(Convert.ToInt32(categoryList.Keys(count))).Type = Transaction.TransactionTypes.Expense Then
+                        Dim copy As TransactionCategory = CType(SerializationManager.clone(DBManager.GetTransactionCategory(Convert.ToInt32(categoryList.Keys(count)))), TransactionCategory)
                         Dim item As GFControls.ComboItem
                         ' For example, a depth-1 entry directly after a depth-0 entry becomes that
                         ' entry's child.
-                        If Convert.ToInt32(ignored.Item(count)) > 0 Then
+                        If Convert.ToInt32(categoryList.Item(count)) > 0 Then
                             item = New GFControls.ComboItem(CType(categoryBox.Items.Item(categoryBox.Items.Count - 1), GFControls.ComboItem))
                         Else
                             item = New GFControls.ComboItem(Nothing)
@@ -202,13 +202,13 @@ Public Class ScheduledPaymentEditor
                     End If
                 Next
             End If
-            TransactionCategory.CreateCategoryList(-1, Transaction.TransactionTypes.Income, -1, ignored)
+            TransactionCategory.CreateCategoryList(-1, Transaction.TransactionTypes.Income, -1, categoryList)
             If DBManager.TransactionCategories IsNot Nothing Then
-                For count = 0 To ignored.Keys.Count - 1
-                    If DBManager.GetTransactionCategory(Convert.ToInt32(ignored.Keys(count))).Type = Transaction.TransactionTypes.Income Then
-                        Dim copy As TransactionCategory = CType(SerializationManager.clone(DBManager.GetTransactionCategory(Convert.ToInt32(ignored.Keys(count)))), TransactionCategory)
+                For count = 0 To categoryList.Keys.Count - 1
+                    If DBManager.GetTransactionCategory(Convert.ToInt32(categoryList.Keys(count))).Type = Transaction.TransactionTypes.Income Then
+                        Dim copy As TransactionCategory = CType(SerializationManager.clone(DBManager.GetTransactionCategory(Convert.ToInt32(categoryList.Keys(count)))), TransactionCategory)
                         Dim item As GFControls.ComboItem
-                        If Convert.ToInt32(ignored.Item(count)) > 0 Then
+                        If Convert.ToInt32(categoryList.Item(count)) > 0 Then
                             item = New GFControls.ComboItem(CType(categoryBox.Items.Item(categoryBox.Items.Count - 1), GFControls.ComboItem))
                         Else
                             item = New GFControls.ComboItem(Nothing)

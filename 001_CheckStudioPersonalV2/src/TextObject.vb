@@ -72,15 +72,15 @@ Public Class TextObject
     Public Overloads Overrides Function Equals(ByVal obj As Object) As Boolean
         Try
             If TypeOf obj Is TextObject Then
-                Dim qCheck As TextObject = CType(obj, TextObject)
+                Dim other As TextObject = CType(obj, TextObject)
 
-                If Not qCheck.BoundingRectangle.Equals(BoundingRectangle) Then Return False
+                If Not other.BoundingRectangle.Equals(BoundingRectangle) Then Return False
                 ' Color equality also compares names, so a named color and the same ARGB value
                 ' from FromArgb are not equal.
-                If Not qCheck.Color = Color Then Return False
-                If Not qCheck.Text = Text Then Return False
-                If Not qCheck.Font.Equals(Font) Then Return False
-                If Not qCheck.TextAlign = TextAlign Then Return False
+                If Not other.Color = Color Then Return False
+                If Not other.Text = Text Then Return False
+                If Not other.Font.Equals(Font) Then Return False
+                If Not other.TextAlign = TextAlign Then Return False
 
                 Return True
             Else

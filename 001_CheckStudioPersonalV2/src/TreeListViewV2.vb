@@ -51,19 +51,19 @@ Public Class TreeListView
             ' the error is logged below and the cell keeps only its background.
             Dim item As TreeListViewItem = CType(Me.Items(e.ItemIndex), TreeListViewItem)
             ' The collapse glyph's width is the indent step for both glyphs.
-            Dim middle As Integer = My.Resources.CollapseImage.Width
+            Dim indentWidth As Integer = My.Resources.CollapseImage.Width
             Dim fm As New StringFormat
 
             If item.Children.Count > 0 And e.ColumnIndex = 0 Then
                 If item.Expanded Then
                     ' Centred vertically: for a 20 px row and a 9 px glyph the offset is 10-4 = 6.
                     e.Graphics.DrawImage(My.Resources.CollapseImage, _
-                                         e.Bounds.X + (item.GetDepth * middle), _
+                                         e.Bounds.X + (item.GetDepth * indentWidth), _
                                          e.Bounds.Y + (e.Bounds.Height \ 2 - My.Resources.CollapseImage.Height \ 2), _
                                          My.Resources.CollapseImage.Width, My.Resources.CollapseImage.Height)
                 Else
                     e.Graphics.DrawImage(My.Resources.ExpandImage, _
-                                         e.Bounds.X + (item.GetDepth * middle), _
+                                         e.Bounds.X + (item.GetDepth * indentWidth), _
                                          e.Bounds.Y + (e.Bounds.Height \ 2 - My.Resources.ExpandImage.Height \ 2), _
                                          My.Resources.ExpandImage.Width, My.Resources.ExpandImage.Height)
                 End If
@@ -74,9 +74,9 @@ Public Class TreeListView
             ' TextAlign.
             If e.ColumnIndex = 0 Then
                 itemrect = New RectangleF( _
-                    e.Bounds.X + Me.Padding.Left + (middle * item.GetDepth) + middle, _
+                    e.Bounds.X + Me.Padding.Left + (indentWidth * item.GetDepth) + indentWidth, _
                     e.Bounds.Y + Me.Padding.Top, _
-                    e.Bounds.Width - Me.Padding.Left - (middle * item.GetDepth) - middle, _
+                    e.Bounds.Width - Me.Padding.Left - (indentWidth * item.GetDepth) - indentWidth, _
                     e.Bounds.Height - Me.Padding.Top)
             Else
                 Select Case Me.Columns(e.ColumnIndex).TextAlign

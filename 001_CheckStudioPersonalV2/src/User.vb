@@ -301,14 +301,14 @@ Public Class User
                     ' ignored.
                     If Me.AccessAllButAccounts Then
                         allowed = True
-                        For Each radiant As Integer In Me.AccountsAccess
-                            If radiant = A.ID Then
+                        For Each accessID As Integer In Me.AccountsAccess
+                            If accessID = A.ID Then
                                 allowed = False
                             End If
                         Next
                     ElseIf Me.AccessOnlyAccounts Then
-                        For Each radiant As Integer In Me.AccountsAccess
-                            If radiant = A.ID Then
+                        For Each accessID As Integer In Me.AccountsAccess
+                            If accessID = A.ID Then
                                 allowed = True
                             End If
                         Next

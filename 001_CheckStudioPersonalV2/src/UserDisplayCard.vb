@@ -151,7 +151,7 @@ Public Class UserDisplayCard
         For Each Ctrl In C
             AddHandler Ctrl.MouseDown, AddressOf SetSelected
             AddHandler Ctrl.MouseMove, AddressOf SetMouseOver
-            AddHandler Ctrl.DoubleClick, AddressOf EditPayment
+            AddHandler Ctrl.DoubleClick, AddressOf EditUser
 
             ' Recurses into containers so the labels nested in HeaderContainer, contentPanel and
             ' the SplitContainer panels are reached.
@@ -171,14 +171,14 @@ Public Class UserDisplayCard
         If Me.MouseOver = False Then Me.MouseOver = True
     End Sub
 
-    Private Sub EditPayment(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub EditUser(ByVal sender As Object, ByVal e As EventArgs)
         RaiseEvent DoubleClicked(sender, e)
     End Sub
 
 #End Region
 
 #Region "Event Handlers"
-    Private Sub DesignerDisplayCard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub UserDisplayCard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim renderer As New TD.Eyefinder.Rendering.Office2003Renderer(TD.Eyefinder.Rendering.Office2003ColorScheme.Blue)
         HeaderContainer.SetActiveRenderer(renderer)
         ' Wired here rather than in the constructor so the designer-built children exist; controls
@@ -186,7 +186,7 @@ Public Class UserDisplayCard
         CreateHandlers(Me.Controls)
     End Sub
 
-    Private Sub DesignerDisplayCard_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub UserDisplayCard_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Try
             With e.Graphics
                 ' Selected wins over MouseOver when both are set.

@@ -166,14 +166,14 @@ Public Class UserPaneHandler
             If MessageBox.Show("Are you sure you want to delete the selected user?", "Delete User", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 For Each Card As UserDisplayCard In _cards
                     If Card.Selected Then
-                        Dim test As Boolean = False
+                        Dim otherUserCanManageUsers As Boolean = False
                         Dim name As String = ""
                         For Each User As User In Users
                             If User.ID = Card.UserID Then name = User.FullName
-                            If Not User.ID = Card.UserID And User.SecurityRights.Users Then test = True : GoTo ExitTest
+                            If Not User.ID = Card.UserID And User.SecurityRights.Users Then otherUserCanManageUsers = True : GoTo ExitTest
                         Next
 ExitTest:
-                        If test = False Then
+                        If otherUserCanManageUsers = False Then
                             MessageBox.Show(name & " is the only user with user management rights." & vbCrLf & _
                             "Please ensure that at least one other user has the right to manage users before deleting " & name & "." _
                             , "Cannot Delete User", MessageBoxButtons.OK, MessageBoxIcon.Information)
