@@ -406,8 +406,7 @@ Public Class AccountPaneHandler
                     End If
                 End If
             Next
-            Dim tempCard As New AccountDisplayCard
-            tempCard = Cards(selInt)
+            Dim tempCard As AccountDisplayCard = Cards(selInt)
             Cards(selInt) = Cards(i)
             Cards(i) = tempCard
         Next
@@ -707,7 +706,7 @@ Public Class AccountPaneHandler
         Try
             If actReg.transactionList.SelectedRows.Count = 1 Then
                 For i As Integer = 0 To actReg.transactionList.SelectedRows.Count - 1
-                    Dim row As DataGridViewRow = CType(actReg.transactionList.SelectedRows(i), DataGridViewRow)
+                    Dim row As DataGridViewRow = actReg.transactionList.SelectedRows(i)
                     If row.IsGroupRow Then
                         Exit Sub
                     End If
@@ -799,8 +798,7 @@ Public Class AccountPaneHandler
                             Exit For
                         End If
                     Next
-                    Dim _t As New Transaction
-                    _t = DBManager.GetTransaction(transactionEntry.AccountID, transactionEntry.TransactionID)
+                    Dim _t As Transaction = DBManager.GetTransaction(transactionEntry.AccountID, transactionEntry.TransactionID)
                     transactionEntry.DateTimePicker1.Value = _t.CreatedOn
                     ' typeBox and numberBox are filled by index, so their items must follow the
                     ' order of TransactionTypes and TransactionNumberTypes. A CheckNumber of zero
@@ -842,7 +840,7 @@ Public Class AccountPaneHandler
             ' A double-click with RowClicked below zero does nothing.
             If actReg.transactionList.SelectedRows.Count = 1 AndAlso actReg.RowClicked >= 0 Then
                 For i As Integer = 0 To actReg.transactionList.SelectedRows.Count - 1
-                    Dim row As DataGridViewRow = CType(actReg.transactionList.SelectedRows(i), DataGridViewRow)
+                    Dim row As DataGridViewRow = actReg.transactionList.SelectedRows(i)
                     If row.IsGroupRow Then
                         Exit Sub
                     End If
@@ -1198,8 +1196,7 @@ Public Class AccountPaneHandler
     ''' </summary>
     Public Sub StartPaymentTransaction(ByVal paymentID As Integer)
         Try
-            Dim _pay As New ScheduledPayment
-            _pay = DBManager.GetScheduledPayment(DBManager.GetAccount(actReg.actCmb.Text).ID, paymentID)
+            Dim _pay As ScheduledPayment = DBManager.GetScheduledPayment(DBManager.GetAccount(actReg.actCmb.Text).ID, paymentID)
             With transactionEntry
                 .typeBox.SelectedIndex = CInt(_pay.Transaction.TransactionType)
                 Select Case _pay.Transaction.TransactionNumberType

@@ -311,7 +311,7 @@ Partial Public Class AlertService
         Try
             ' The activated alert is passed on as a CSAlert, so every alert given to the container
             ' has to be a CSAlert.
-            RaiseEvent LoadScheduler(CType(CObj(e.Alert), CSAlert))
+            RaiseEvent LoadScheduler(CType(e.Alert, CSAlert))
         Catch ex As Exception
             Console.WriteLine(ex.ToString)
         End Try

@@ -280,7 +280,7 @@ Public Class BudgetEditor
 
             ' The category is found by the name selected in the dialog. The amount is parsed from
             ' its text with CDec.
-            tempPortion.CategoryID = DBManager.GetTransactionCategory(CType(categoryEditor.categoryBox, ComboBox).SelectedItem.ToString).ID
+            tempPortion.CategoryID = DBManager.GetTransactionCategory(categoryEditor.categoryBox.SelectedItem.ToString).ID
             tempPortion.Amount = CDec(categoryEditor.amountBox.Text)
 
             ' Categories can be replaced through its property, so it is recreated if it was set to
@@ -382,7 +382,6 @@ Public Class BudgetEditor
          endDate.Value = bud.EndDate
          noEndDate.Checked = bud.NoEndDate
 
-         Dim got As Boolean = False
          For Each accountID As Integer In bud.Accounts
             Dim selDex As Integer = -1
             For i As Integer = 0 To includedAccounts.Items.Count - 1

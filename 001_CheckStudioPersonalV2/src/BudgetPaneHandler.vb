@@ -27,7 +27,7 @@ Public Class BudgetPaneHandler
         Try
             ' Once the count reaches 5 the method returns without touching the pane.
             If retryAttempt < 5 Then
-                Dim bdc As New BudgetDisplayCard
+                Dim bdc As BudgetDisplayCard
                 _containerControl.Controls.Clear()
                 _containerControl.Text = "Accounts List"
                 _containerControl.Controls.Add(_viewer)

@@ -113,7 +113,6 @@ Public Class CategoryEditBox
             ' The "None" entry is added first, so index 0 always means no parent. The
             ' SelectedIndexChanged handler relies on this.
             Dim none As New GFControls.ComboItem(Nothing)
-            Dim values As New NameValueCollection
 
             none.Font = New Font(none.Font.FontFamily, _
                                  none.Font.Size, _

@@ -82,7 +82,7 @@ Public Class ColorFunctions
                         Dim temp3 As Double = 0.0
                         ' The hue is scaled to 0 to 1. The red and blue channels are offset from
                         ' it by +1/3 and -1/3 (120 degrees).
-                        Dim temp_h As Double = CDbl(Hue) / 360.0
+                        Dim temp_h As Double = Hue / 360.0
                         Dim temp_r As Double = 0.0
                         Dim temp_g As Double = 0.0
                         Dim temp_b As Double = 0.0

@@ -1204,8 +1204,7 @@ Public Class DBManager
                 Trans.ID = NextScheduledPaymentID(AccountID)
             End If
 
-            Dim myAccount As New Account
-            myAccount = DirectCast(SerializationManager.clone(GetAccount(AccountID)), Account)
+            Dim myAccount As Account = DirectCast(SerializationManager.clone(GetAccount(AccountID)), Account)
 
             If myAccount.ScheduledPayments Is Nothing Then
                 If DB Is Nothing Then DB = New ProgramDB
@@ -1643,8 +1642,7 @@ Public Class DBManager
 
     Friend Shared Sub ExecuteRestore(ByVal FName As String)
         Try
-            Dim myDB As New ProgramDB
-            myDB = SHelper.DeserializeDBObject(FName)
+            Dim myDB As ProgramDB = SHelper.DeserializeDBObject(FName)
             If myDB Is Nothing Then
                 MessageBox.Show("The file you are attempting to restore from is not a valid Check Studio database file.", "Restore Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub

@@ -157,9 +157,8 @@ Public Class DesignerPaneHandler
             ' Only the first selected card is opened.
             For Each oCard As DesignerDisplayCard In _cards
                 If oCard.Selected Then
-                    Dim cd As New CheckDesign
                     ' A copy, so paper changes closed without saving stay off the stored design.
-                    cd = SerializationManager.clone(DBManager.GetCheckDesign(oCard.DesignID))
+                    Dim cd As CheckDesign = SerializationManager.clone(DBManager.GetCheckDesign(oCard.DesignID))
                     dForm = New Designer
                     dForm.EditMode = True
                     dForm.DesignerPanel1.Design = cd
@@ -229,8 +228,7 @@ Public Class DesignerPaneHandler
                     Z = Y
                 End If
             Next Y
-            Dim tempCard As New DesignerDisplayCard
-            tempCard = Cards(Z)
+            Dim tempCard As DesignerDisplayCard = Cards(Z)
             Cards(Z) = Cards(X)
             Cards(X) = tempCard
         Next X

@@ -1004,7 +1004,7 @@ Public Class DesignerPanel
         editorColor = txt.Color
         editorBox.Text = txt.Text
         editorBox.ReadOnly = txt.IsData
-        editorAlign.SelectedIndex = CInt(AlignmentIndex(txt.TextAlign))
+        editorAlign.SelectedIndex = AlignmentIndex(txt.TextAlign)
         Dim x As Integer = CInt(Math.Max(0, Math.Min(txt.Location.X, Width - editorPanel.Width)))
         Dim y As Integer = CInt(txt.Location.Y + txt.Size.Height + 4)
         If y + editorPanel.Height > Height Then y = CInt(Math.Max(0, txt.Location.Y - editorPanel.Height - 4))

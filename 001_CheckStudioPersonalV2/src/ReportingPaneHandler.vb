@@ -184,7 +184,7 @@ Public Class ReportingPaneHandler
                         ' 12:00:00 AM to the last day of month 2 at 11:59:59 PM, whatever that
                         ' month's length.
                         FromDate = CDate((Now.Month - 1) & "/1/" & Now.Year & " 12:00:00AM")
-                        ToDate = CDate(DateAdd(DateInterval.Day, -1, CDate(Now.Month & "/1/" & Now.Year & " 11:59:59PM")))
+                        ToDate = DateAdd(DateInterval.Day, -1, CDate(Now.Month & "/1/" & Now.Year & " 11:59:59PM"))
                     Else
                         ' In January the previous month is December of last year. ToDate still
                         ' lands on 12/31 of last year at 11:59:59 PM, because one day before

@@ -163,8 +163,7 @@ Public Class ScheduledPaymentDisplayCard
     End Sub
 
     Private Sub ScheduledPaymentDisplayCard_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim Renderer As Object = New TD.Eyefinder.Rendering.Office2003Renderer(TD.Eyefinder.Rendering.Office2003ColorScheme.Automatic)
-        HeaderContainer.SetActiveRenderer(CType(Renderer, TD.Eyefinder.Rendering.IEyefinderRenderer))
+        HeaderContainer.SetActiveRenderer(New TD.Eyefinder.Rendering.Office2003Renderer(TD.Eyefinder.Rendering.Office2003ColorScheme.Automatic))
         CreateHandlers(Controls)
     End Sub
 

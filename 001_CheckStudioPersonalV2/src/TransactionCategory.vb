@@ -67,7 +67,6 @@ Public Class TransactionCategory
         Try
             If list Is Nothing Then list = New Collections.Specialized.NameValueCollection
             level += 1
-            Dim Yes As Boolean
             ' The walk is depth-first and pre-order, so each parent is added before its children.
             ' FillCategoryComboBox relies on this order to find a child's parent item. Only
             ' categories of the given type are followed, so a child whose type differs from its
@@ -76,7 +75,6 @@ Public Class TransactionCategory
                 ' The c.ID <> Parent test keeps a category whose parent is itself from recursing
                 ' into itself.
                 If c.Type = type AndAlso c.Parent = Parent And c.ID <> Parent Then
-                    Yes = True
                     ' The key is the category ID and the value is its depth. Called with level -1,
                     ' roots get depth 0. Example: root 1 with child 2 gives "1"->"0" and "2"->"1".
                     list.Add(c.ID.ToString, level.ToString)

@@ -198,8 +198,7 @@ Public Class TransactionEntryBox
 
             'If from a scheduled payment, update the scheduled payment next pay date
             If PaymentID >= 0 Then
-                Dim sp As New ScheduledPayment
-                sp = DBManager.GetScheduledPayment(AccountID, PaymentID)
+                Dim sp As ScheduledPayment = DBManager.GetScheduledPayment(AccountID, PaymentID)
                 ' The date advances by RecurrenceCount units, so Weekly with a count of 2 adds 14
                 ' days. DateAdd by month clamps to the month's end, so Jan 31 plus one month gives
                 ' the last day of February. Any other recurrence type leaves NextPayDate

@@ -108,7 +108,7 @@ Public Class UserDisplayCard
             _selected = value
             ' Setting False raises no event but still repaints to drop the border.
             If value = True Then
-                RaiseEvent CardSelected(CType(Me, UserDisplayCard))
+                RaiseEvent CardSelected(Me)
             End If
             Me.Invalidate()
         End Set
@@ -123,7 +123,7 @@ Public Class UserDisplayCard
         Set(ByVal value As Boolean)
             _mouseOver = value
             If value = True Then
-                RaiseEvent CardMouseOver(CType(Me, UserDisplayCard))
+                RaiseEvent CardMouseOver(Me)
             End If
             Me.Invalidate()
         End Set

@@ -41,8 +41,7 @@ Public Class UserEditor
     Private Function SaveUser() As Boolean
         Try
             If ValidateUser() Then
-                Dim NewUser As New User
-                NewUser = CreateUser()
+                Dim NewUser As User = CreateUser()
                 DBManager.DontAllowDBSave()
                 If EditMode = False Then
                     DBManager.AddUser(NewUser, True, -1)
