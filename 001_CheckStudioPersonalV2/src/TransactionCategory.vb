@@ -194,12 +194,7 @@ Public Class TransactionCategory
                         ' A depth above 0 means a child. Its parent item is found by its ID, so
                         ' the parent item must already be in the box.
                         If Convert.ToInt32(categoryList(i)) > 0 Then
-                            For j As Integer = 0 To categoryBox.Items.Count - 1
-                                If categoryBox.Items(j) Is itemsByID(c.Parent) Then
-                                    ci = New GFControls.ComboItem(categoryBox.Items(j))
-                                    Exit For
-                                End If
-                            Next
+                            ci = New GFControls.ComboItem(itemsByID(c.Parent))
                         Else
                             ci = New GFControls.ComboItem(Nothing)
                         End If
@@ -224,12 +219,7 @@ Public Class TransactionCategory
                         Dim c As TransactionCategory = SerializationManager.clone(DBManager.GetTransactionCategory(Convert.ToInt32(categoryList.Keys(i))))
                         Dim ci As GFControls.ComboItem
                         If Convert.ToInt32(categoryList(i)) > 0 Then
-                            For j As Integer = 0 To categoryBox.Items.Count - 1
-                                If categoryBox.Items(j) Is itemsByID(c.Parent) Then
-                                    ci = New GFControls.ComboItem(categoryBox.Items(j))
-                                    Exit For
-                                End If
-                            Next
+                            ci = New GFControls.ComboItem(itemsByID(c.Parent))
                         Else
                             ci = New GFControls.ComboItem(Nothing)
                         End If
