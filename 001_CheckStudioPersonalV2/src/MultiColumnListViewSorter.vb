@@ -66,24 +66,12 @@ Public Class MultiColumnListViewSorter
                     Dim numX As Decimal, numY As Decimal
                     Dim okX As Boolean = Decimal.TryParse(CellText(listViewX), numX)
                     Dim okY As Boolean = Decimal.TryParse(CellText(listViewY), numY)
-                    If okX AndAlso okY Then
-                        result = Decimal.Compare(numX, numY)
-                    ElseIf okX = okY Then
-                        result = System.String.Compare(CellText(listViewX), CellText(listViewY))
-                    Else
-                        result = okX.CompareTo(okY)
-                    End If
+                    result = CompareParsed(okX, okY, Decimal.Compare(numX, numY), listViewX, listViewY)
                 Case "DateTime"
                     Dim date1 As DateTime, date2 As DateTime
                     Dim okX As Boolean = DateTime.TryParse(CellText(listViewX), date1)
                     Dim okY As Boolean = DateTime.TryParse(CellText(listViewY), date2)
-                    If okX AndAlso okY Then
-                        result = DateTime.Compare(date1, date2)
-                    ElseIf okX = okY Then
-                        result = System.String.Compare(CellText(listViewX), CellText(listViewY))
-                    Else
-                        result = okX.CompareTo(okY)
-                    End If
+                    result = CompareParsed(okX, okY, DateTime.Compare(date1, date2), listViewX, listViewY)
                 Case Else
                     Dim xVal As String = CellText(listViewX)
                     Dim yVal As String = CellText(listViewY)
@@ -99,6 +87,16 @@ Public Class MultiColumnListViewSorter
         Catch ex As Exception
             Return 0
         End Try
+    End Function
+
+    ''' <summary>
+    ''' Two parsed cells compare by their parsed values, two unparsed ones as text, and an
+    ''' unparsed cell sorts before a parsed one.
+    ''' </summary>
+    Private Function CompareParsed(ByVal okX As Boolean, ByVal okY As Boolean, ByVal parsedResult As Integer, ByVal x As ListViewItem, ByVal y As ListViewItem) As Integer
+        If okX AndAlso okY Then Return parsedResult
+        If okX = okY Then Return System.String.Compare(CellText(x), CellText(y))
+        Return okX.CompareTo(okY)
     End Function
 
     Private Function CellText(ByVal item As ListViewItem) As String
