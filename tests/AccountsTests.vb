@@ -138,6 +138,20 @@ Public Class AccountsTests
         Assert.True(holiday.EverReconciled)
         Assert.Equal(#11/30/2026#, holiday.LastReconciledDate)
         Assert.Null(DBManager.GetAccount("Travel"))
+
+        ' A new logo in an edit closed without saving leaves the stored logo as it was.
+        holiday.LogoImage = Guid.NewGuid
+        DBManager.UpdateAccount(holiday)
+        DBManager.SaveImage(New Bitmap(4, 4), SavedImage.ImageTypes.Logo, holiday.LogoImage)
+        Using editor As New AccountEditor With {.Editing = True, .EditingAccountID = holiday.ID}
+            editor.Show()
+            editor.logoImageBox.Image = New Bitmap(8, 8)
+            editor.accountNameBox.Text = "Trips"
+            Using New DialogAnswers("Save Account?", "No")
+                editor.Close()
+            End Using
+        End Using
+        Assert.Equal(4, DBManager.LoadImage(holiday.LogoImage).Width)
     End Sub
 
     <Fact>
@@ -151,6 +165,17 @@ Public Class AccountsTests
 
         Assert.False(DBManager.AddAccount(New Account With {.Name = "CHECKING"}))
         Dim checking As Account = DBManager.GetAccount("Checking")
+        ' An account or bank renamed to a later one's name replaces only itself.
+        checking.Name = "Savings"
+        Assert.True(DBManager.UpdateAccount(checking))
+        Assert.Equal(2, DBManager.Accounts.Select(Function(a) a.ID).Distinct.Count)
+        DBManager.AddBank(New Bank With {.Name = "Third Bank"}, True)
+        bank.Name = "Third Bank"
+        DBManager.UpdateBank(bank)
+        Assert.Equal(2, DBManager.Banks.Select(Function(b) b.ID).Distinct.Count)
+        DBManager.DeleteBank(DBManager.Banks(1))
+        bank.Name = "Second Bank"
+        DBManager.UpdateBank(bank)
         checking.Name = "Household"
         checking.BankID = bank.ID
         Assert.True(DBManager.UpdateAccount(checking))
@@ -485,8 +510,11 @@ Public Class AccountsTests
     <Fact>
     Public Sub CategoriesAreAddedRenamedNestedAndDeleted()
         Setup()
+        ' A stored split category stays at the end of the list when a category is added.
+        DBManager.TransactionCategories.Add(New TransactionCategory With {.ID = 99, .Name = "Split or Multiple Categories"})
         Dim cleaning As New TransactionCategory With {.Name = "Cleaning", .Type = Transaction.TransactionTypes.Expense}
         Assert.True(DBManager.AddTransactionCategory(cleaning, True))
+        Assert.Equal({"Food", "Home", "Cleaning", "Split or Multiple Categories"}, DBManager.TransactionCategories.Select(Function(c) c.Name))
         Assert.False(DBManager.AddTransactionCategory(New TransactionCategory With {.Name = " food"}, True))
         cleaning = DBManager.GetTransactionCategory("Cleaning")
         cleaning.Name = "Cleaning Supplies"
@@ -499,7 +527,28 @@ Public Class AccountsTests
         Assert.Null(DBManager.GetTransactionCategory("Cleaning"))
         Assert.True(DBManager.DeleteTransactionCategory(nested) >= 0)
         TestStore.Reload()
-        Assert.Equal({"Food", "Home"}, DBManager.TransactionCategories.Select(Function(c) c.Name))
+        Assert.Equal({"Food", "Home", "Split or Multiple Categories"}, DBManager.TransactionCategories.Select(Function(c) c.Name))
+    End Sub
+
+    ''' <summary>
+    ''' With no account in the store, a category that only a budget uses is still in use and is not
+    ''' deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub ACategoryThatOnlyABudgetUsesIsNotDeleted()
+        TestStore.Fresh()
+        DBManager.AddTransactionCategory(New TransactionCategory With {.Name = "Food", .Type = Transaction.TransactionTypes.Expense}, True)
+        Dim food As New CategoryPortion With {.CategoryID = CInt(DBManager.GetTransactionCategory("Food").ID), .Amount = 200}
+        Dim b As New Budget With {.Name = "Household"}
+        b.Categories.Add(food)
+        DBManager.AddBudget(b, True, -1)
+        Using editor As New CategoriesEditor, dialogs As New DialogAnswers("Delete Category(s)?", "Yes", "Cannot Delete Category", "OK")
+            editor.Show()
+            editor.TreeListView1.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Food").Selected = True
+            editor.deleteCategory.PerformClick()
+            Assert.True(dialogs.AllAnswered)
+        End Using
+        Assert.NotNull(DBManager.GetTransactionCategory("Food"))
     End Sub
 
     <Fact>

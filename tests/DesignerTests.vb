@@ -232,6 +232,28 @@ Public Class DesignerTests
     End Sub
 
     <Fact>
+    Public Sub ThePreviewDrawsADesignInTheSamePlaceEachTime()
+        Dim design As New CheckDesign
+        design.CheckSize = New SizeF(6, 2.5)
+        design.ShowMicrLine = False
+        design.DesignObjects.Add(NewRectangle(100, 60, 120, 40))
+        design.DesignObjects.Add(NewLine(40, 150, 300, 150))
+        Using host As New Form
+            host.Show()
+            Dim preview As New DesignPreview
+            preview.SetDesign(design, host)
+            Dim first As New Bitmap(preview.RenderDesign(1))
+            Dim second As New Bitmap(preview.RenderDesign(1))
+            Assert.True(IsDark(first, 80, 60))
+            For x As Integer = 0 To first.Width - 1
+                For y As Integer = 0 To first.Height - 1
+                    Assert.Equal(first.GetPixel(x, y), second.GetPixel(x, y))
+                Next
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SavedDesignReloadsWithItsObjectsAndEditsStayOffIt()
         TestStore.Fresh()
         Dim design As New CheckDesign

@@ -48,6 +48,13 @@ Public Class MainWindowTests
 
         Assert.Equal(0, DBManager.DeleteUser(ann))
         Assert.Empty(DBManager.Users)
+
+        ' A user renamed to a later user's full name replaces only itself.
+        ann = AddUser("ann", "secret1")
+        AddUser("bob", "secret2")
+        ann.FullName = "bob Tester"
+        DBManager.UpdateUser(ann)
+        Assert.Equal(2, DBManager.Users.Select(Function(u) u.ID).Distinct.Count)
     End Sub
 
     ''' <summary>

@@ -211,8 +211,13 @@ Public Class PrintingTests
         For i As Integer = 0 To 1
             DBManager.AddTransaction(act.ID, New Transaction With {.TransactionNumberType = Transaction.TransactionNumberTypes.NextCheck, .TransactionType = Transaction.TransactionTypes.Expense, .CheckNumber = -1, .Amount = 5, .PayeeID = 20, .CreatedOn = New Date(2026, 4, 1)}, True)
         Next
+        ' A check whose payee no longer exists is listed with no payee, and the checks after it too.
+        Dim first As Transaction = DBManager.GetAccount(act.ID).Transactions(0)
+        first.PayeeID = 99
+        DBManager.UpdateTransaction(act.ID, first)
         Using f As New PrintChecksForm
             f.Show()
+            Assert.Equal({"", "Bob Baker", "Cy Cole", "Ann Able", "Ann Able"}, f.checkList.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(3).Text))
             f.checkList.Items(3).Selected = True
             f.checkList.Items(4).Selected = True
             Dim preview As New CapturePreview

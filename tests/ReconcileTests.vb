@@ -106,6 +106,34 @@ Public Class ReconcileTests
         Assert.Equal(901.5D, DBManager.GetAccount(id).AccountClearedBalance)
     End Sub
 
+    ''' <summary>
+    ''' 0.10 + 0.20 - 0.30 leaves a rounding residue in the cleared balance, which must not count as
+    ''' a difference.
+    ''' </summary>
+    <Fact>
+    Public Sub ClearedCentsThatMatchTheStatementLeaveNoDifference()
+        TestStore.Fresh()
+        DBManager.AddAccount(New Account With {.Name = "Checking"})
+        Dim id As Integer = DBManager.GetAccount("Checking").ID
+        AddTransaction(id, Transaction.TransactionTypes.Income, 0.1, Transaction.TransactionStatuses.Cleared)
+        AddTransaction(id, Transaction.TransactionTypes.Income, 0.2, Transaction.TransactionStatuses.Cleared)
+        AddTransaction(id, Transaction.TransactionTypes.Expense, 0.3, Transaction.TransactionStatuses.Cleared)
+        Using host As New Form, dialogs As New DialogAnswers("Account Reconciled", "OK")
+            Dim wizard As New ReconcileWizard
+            host.Controls.Add(wizard)
+            host.Show()
+            wizard.accountList.SelectedItem = "Checking"
+            wizard.nextBut1.PerformClick()
+            wizard.endingBalance.Text = "0.00"
+            wizard.nextBut.PerformClick()
+            Assert.Equal(0.0, CDbl(wizard.DifferenceBalance))
+            wizard.doneBut.PerformClick()
+            Assert.True(dialogs.AllAnswered)
+        End Using
+        TestStore.Reload()
+        Assert.All(DBManager.GetAccount(id).Transactions, Sub(t) Assert.Equal(Transaction.TransactionStatuses.Reconciled, t.TransactionStatus))
+    End Sub
+
     <Fact>
     Public Sub CancellingAtTheDifferenceLeavesTheAccountAsItWas()
         Dim id As Integer = NewAccount()

@@ -176,6 +176,38 @@ Public Class RemindersTests
         Assert.True(refused)
     End Sub
 
+    ''' <summary>
+    ''' A new budget named as a stored one fails to save from the closing prompt: the error is
+    ''' shown and the editor stays open. Renaming a budget to a later budget's name replaces only
+    ''' itself.
+    ''' </summary>
+    <Fact>
+    Public Sub ABudgetThatFailsToSaveOnCloseKeepsTheEditorOpen()
+        TestStore.Fresh()
+        DBManager.AddBudget(New Budget With {.Name = "Household", .Frequency = Budget.FrequencyTypes.Weekly}, True, -1)
+        Dim stayed As Boolean
+        Dim closeAsStored As New Action(Of Form)(
+            Sub(f)
+                DirectCast(f, BudgetEditor).budgetName.Text = "Household"
+                f.Close()
+                stayed = f.Visible
+                f.Close()
+            End Sub)
+        Using dialogs As New DialogAnswers("Budget Editor", closeAsStored, "Save Budget?", "Yes", "Budget Maintenance Error", "OK", "Save Budget?", "No")
+            Dim budgets As New BudgetPaneHandler(New TD.Eyefinder.HeaderControl)
+            budgets.CreateNewBudget()
+            Assert.True(dialogs.AllAnswered)
+        End Using
+        Assert.True(stayed)
+        Assert.Equal(Budget.FrequencyTypes.Weekly, Assert.Single(DBManager.Budgets).Frequency)
+
+        DBManager.AddBudget(New Budget With {.Name = "Holiday"}, True, -1)
+        Dim household As Budget = DBManager.GetBudget("Household")
+        household.Name = "Holiday"
+        DBManager.UpdateBudget(household)
+        Assert.Equal(2, DBManager.Budgets.Select(Function(b) b.ID).Distinct.Count)
+    End Sub
+
     <Fact>
     Public Sub BudgetTotalsSumPlannedAndActualPerCategoryType()
         TestStore.Fresh()
@@ -344,6 +376,53 @@ Public Class RemindersTests
         Dim edited As ScheduledPayment = DBManager.GetScheduledPayment(id, "Card")
         Assert.Equal(stored, edited)
         Assert.Equal(Transaction.TransactionNumberTypes.CreditCard, edited.Transaction.TransactionNumberType)
+    End Sub
+
+    ''' <summary>
+    ''' A reminder whose account is changed in the editor moves only when the change is saved, and a
+    ''' save that cannot build the reminder (a category with no amount) leaves it where it was.
+    ''' </summary>
+    <Theory>
+    <InlineData("No", "", "Checking")>
+    <InlineData("Yes", "", "Savings")>
+    <InlineData("No", "Housing", "Checking")>
+    Public Sub AReminderMovedToAnotherAccountMovesOnlyWhenSaved(ByVal answer As String, ByVal category As String, ByVal expected As String)
+        TestStore.Fresh()
+        Dim checking As Integer = NewAccount("Checking")
+        NewAccount("Savings")
+        LogInNewUser()
+        DBManager.AddPayee(New Payee With {.Name = "Landlord"}, True, -1)
+        DBManager.AddTransactionCategory(New TransactionCategory With {.Name = "Housing", .Type = Transaction.TransactionTypes.Expense}, True, -1)
+        Dim pm As ScheduledPayment = NewReminder("Rent", Today.AddDays(10))
+        pm.Transaction.PayeeID = DBManager.GetPayee("Landlord").ID
+        DBManager.AddScheduledPayment(checking, pm, True, -1)
+
+        Dim pane As New TD.Eyefinder.HeaderControl
+        Dim handler As New ScheduledPaymentPaneHandler(pane)
+        handler.LoadPaymentPane()
+        Cards(pane).Single.Selected = True
+        Dim move As New Action(Of Form)(
+            Sub(f)
+                Dim editor As ScheduledPaymentEditor = DirectCast(f, ScheduledPaymentEditor)
+                editor.accountBox.Text = "Savings"
+                If category <> "" Then
+                    editor.categoryBox.SelectedItem = editor.categoryBox.Items.Cast(Of Object).First(Function(i) i.ToString = category)
+                    editor.amountBox.Text = ""
+                    editor.SaveToolStripButton.PerformClick()
+                End If
+                f.Close()
+            End Sub)
+        Dim answers As New List(Of Object) From {"Transaction Reminder Editor", move}
+        If category <> "" Then answers.AddRange({"Invalid Amount Entered", "OK"})
+        answers.AddRange({"Save Recurring Payment", answer})
+        Using dialogs As New DialogAnswers(answers.ToArray)
+            handler.OpenSelectedForEditing()
+            Assert.True(dialogs.AllAnswered)
+        End Using
+
+        TestStore.Reload()
+        Assert.Equal("Rent", Assert.Single(DBManager.GetAccount(expected).ScheduledPayments).Name)
+        Assert.Equal(1, DBManager.Accounts.Sum(Function(a) a.ScheduledPayments.Count))
     End Sub
 
     Private Shared Function Cards(ByVal parent As Control) As List(Of ScheduledPaymentDisplayCard)

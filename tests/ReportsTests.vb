@@ -117,6 +117,8 @@ Public Class ReportsTests
     <Fact>
     Public Sub SpendingByPayeeGivesOneRowPerAccountAndPayee()
         Setup()
+        ' A split whose category has since been deleted is left out.
+        Add("Checking", _thisMonth, Transaction.TransactionTypes.Expense, DBManager.GetPayee("Market").ID, 999, 10)
         _handler.CreateSpendingByPayeeReport()
         Choose("All Accounts", "All Dates")
         Assert.Equal({"Checking|Market|75.00", "Savings|Market|30.00"}, Totals(True))
@@ -128,6 +130,7 @@ Public Class ReportsTests
     <Fact>
     Public Sub IncomeByPayeeGivesOneRowPerAccountAndPayee()
         Setup()
+        Add("Checking", _thisMonth, Transaction.TransactionTypes.Income, DBManager.GetPayee("Acme").ID, 999, 10)
         _handler.CreateIncomeByPayeeReport()
         Choose("All Accounts", "All Dates")
         Assert.Equal({"Checking|Acme|2000.00", "Savings|Bank|6.00"}, Totals(True))

@@ -108,8 +108,8 @@ Public Class AccountEditor
 
     Private Sub AccountEditor_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Only an existing account is compared with its stored copy. A new account closes without
-        ' a prompt. CreateAccount also passes any shown logo or signature to DBManager.SaveImage.
-        If Editing = True AndAlso Not DBManager.GetAccount(EditingAccountID).Equals(CreateAccount()) Then
+        ' a prompt. The images are not saved for this comparison, only by SaveTheAccount.
+        If Editing = True AndAlso Not DBManager.GetAccount(EditingAccountID).Equals(CreateAccount(False)) Then
             Dim result As DialogResult = MessageBox.Show("Do you want to save the account before closing?", "Save Account?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
             If result = Windows.Forms.DialogResult.Yes Then
@@ -436,7 +436,7 @@ Public Class AccountEditor
         End Try
     End Function
 
-    Private Function CreateAccount() As Account
+    Private Function CreateAccount(Optional ByVal saveImages As Boolean = True) As Account
         Dim NewAccount As New Account
 
         Try
@@ -459,14 +459,14 @@ Public Class AccountEditor
                         NewAccount.LogoImage = Guid.NewGuid()
                     End If
 
-                    DBManager.SaveImage(logoImageBox.Image, SavedImage.ImageTypes.Logo, NewAccount.LogoImage)
+                    If saveImages Then DBManager.SaveImage(logoImageBox.Image, SavedImage.ImageTypes.Logo, NewAccount.LogoImage)
                 End If
                 If signatureImageBox.Image IsNot Nothing Then
                     If NewAccount.SignatureImage = Guid.Empty Then
                         NewAccount.SignatureImage = Guid.NewGuid()
                     End If
 
-                    DBManager.SaveImage(signatureImageBox.Image, SavedImage.ImageTypes.Signature, NewAccount.SignatureImage)
+                    If saveImages Then DBManager.SaveImage(signatureImageBox.Image, SavedImage.ImageTypes.Signature, NewAccount.SignatureImage)
                 End If
             Else
                 ' A new account always gets fresh image GUIDs. Without an image, the field keeps

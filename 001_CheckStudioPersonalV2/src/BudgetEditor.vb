@@ -42,9 +42,9 @@ Public Class BudgetEditor
                Dim changeSelection As DialogResult = MessageBox.Show("Do you want to save the changes you made to this budget?", "Save Budget?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                If changeSelection = Windows.Forms.DialogResult.Yes Then
                   ' Save updates the snapshot, so the nested Close finds no changes and closes.
-                  ' Choosing No closes without saving, and Cancel keeps the form open.
-                  Save()
-                  Me.Close()
+                  ' Choosing No closes without saving, and Cancel or a failed save keeps the form
+                  ' open.
+                  If Save() Then Me.Close() Else e.Cancel = True
                ElseIf changeSelection = Windows.Forms.DialogResult.Cancel Then
                   e.Cancel = True
                End If
@@ -54,8 +54,7 @@ Public Class BudgetEditor
             If Not tempbud.Equals(CreateBudget) Then
                Dim changeSelection As DialogResult = MessageBox.Show("Do you want to save the changes you made to this budget?", "Save Budget?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                If changeSelection = Windows.Forms.DialogResult.Yes Then
-                  Save()
-                  Me.Close()
+                  If Save() Then Me.Close() Else e.Cancel = True
                ElseIf changeSelection = Windows.Forms.DialogResult.Cancel Then
                   e.Cancel = True
                End If
@@ -417,12 +416,12 @@ Public Class BudgetEditor
       End Try
    End Sub
 
-   Private Sub Save()
+   Private Function Save() As Boolean
       Try
          If Editing Then
-            DBManager.UpdateBudget(CreateBudget())
+            If Not DBManager.UpdateBudget(CreateBudget()) Then Throw New Exception(DBManager.ErrorDescription)
          Else
-            DBManager.AddBudget(CreateBudget, True, -1)
+            If Not DBManager.AddBudget(CreateBudget, True, -1) Then Throw New Exception(DBManager.ErrorDescription)
             ' The form now edits the stored budget, found by its name, so closing compares with it.
             Editing = True
             EditingID = DBManager.GetBudget(budgetName.Text.Trim).ID
@@ -430,10 +429,13 @@ Public Class BudgetEditor
          ' Refreshing the snapshot here stops the closing prompt from appearing for changes
          ' already saved.
          tempEditBud = CreateBudget()
+         Return True
       Catch ex As Exception
          Console.WriteLine(ex.ToString)
+         MessageBox.Show(ex.Message, "Budget Maintenance Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+         Return False
       End Try
-   End Sub
+   End Function
 
    ''' <summary>
    ''' Builds a Budget from the current control values. Closing compares it with a snapshot to
@@ -525,8 +527,7 @@ Public Class BudgetEditor
 
    Private Sub saveAndCloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles saveAndCloseButton.Click
       Try
-         If ValidateBudget() Then
-            Save()
+         If ValidateBudget() AndAlso Save() Then
             Me.Close()
          End If
       Catch ex As Exception

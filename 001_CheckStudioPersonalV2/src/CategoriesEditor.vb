@@ -338,8 +338,8 @@ Public Class CategoriesEditor
 
                         ' A category counts as in use if any category portion of a transaction or
                         ' a scheduled payment in any account, or of any budget, refers to its ID.
-                        ' The first match ends all three scans through the cascaded Exit For
-                        ' checks.
+                        ' The first match in an account ends the account scans through the
+                        ' cascaded Exit For checks.
                         For Each acct As Account In DBManager.Accounts
                             For Each trans As Transaction In acct.Transactions
                                 For Each cp As CategoryPortion In trans.Categories
@@ -372,18 +372,14 @@ Public Class CategoriesEditor
                             If isInUse = True Then
                                 Exit For
                             End If
+                        Next
 
-                            ' The budget scan sits inside the account loop, so it runs once for
-                            ' each account that is scanned.
-                            For Each b As Budget In DBManager.Budgets
-                                For Each cp As CategoryPortion In b.Categories
-                                    If cp.CategoryID = categoryID Then
-                                        isInUse = True
-                                        willBeSafe = False
-                                        Exit For
-                                    End If
-                                Next
-                                If isInUse = True Then
+                        ' Budgets are scanned once, whether or not any account exists.
+                        For Each b As Budget In DBManager.Budgets
+                            For Each cp As CategoryPortion In b.Categories
+                                If cp.CategoryID = categoryID Then
+                                    isInUse = True
+                                    willBeSafe = False
                                     Exit For
                                 End If
                             Next

@@ -218,6 +218,7 @@ Public Class DBManager
                 For Each MyAct As Account In Accounts
                     If MyAct.ID = Act.ID Then
                         Index = Accounts.IndexOf(MyAct)
+                        Exit For
                     ElseIf UCase(Trim(MyAct.Name)) = UCase(Trim(Act.Name)) Then
                         Index = Accounts.IndexOf(MyAct)
                     End If
@@ -398,6 +399,7 @@ Public Class DBManager
                 For Each MyAct As Budget In Budgets
                     If MyAct.ID = bud.ID Then
                         Index = Budgets.IndexOf(MyAct)
+                        Exit For
                     ElseIf UCase(Trim(MyAct.Name)) = UCase(Trim(bud.Name)) Then
                         Index = Budgets.IndexOf(MyAct)
                     End If
@@ -554,6 +556,7 @@ Public Class DBManager
                 For Each MyAct As Bank In Banks
                     If MyAct.ID = Act.ID Then
                         Index = Banks.IndexOf(MyAct)
+                        Exit For
                     ElseIf UCase(Trim(MyAct.Name)) = UCase(Trim(Act.Name)) Then
                         Index = Banks.IndexOf(MyAct)
                     End If
@@ -877,11 +880,16 @@ Public Class DBManager
                 Else
                     TransactionCategories.Add(Bnk)
                 End If
+                If InsertSplit IsNot Nothing Then TransactionCategories.Add(InsertSplit)
                 ClearError()
                 SaveDB()
 
                 Return True
             Else
+                If InsertSplit IsNot Nothing Then
+                    TransactionCategories.Add(InsertSplit)
+                    SaveDB()
+                End If
                 _errorDescription = "A Transaction Category with this name already exists"
                 Return False
             End If
@@ -1561,6 +1569,7 @@ Public Class DBManager
                 For Each MyAct As User In Users
                     If MyAct.ID = Act.ID Then
                         Index = Users.IndexOf(MyAct)
+                        Exit For
                     ElseIf UCase(Trim(MyAct.FullName)) = UCase(Trim(Act.FullName)) Then
                         Index = Users.IndexOf(MyAct)
                     End If

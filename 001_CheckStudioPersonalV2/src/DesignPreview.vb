@@ -21,8 +21,8 @@ Public Class DesignPreview
     ''' </summary>
     Friend Sub SetDesign(ByVal Design As CheckDesign, ByVal Container As Control)
         Try
-            ' RenderDesign moves every object of _des by 20 pixels and clears Selected and
-            ' MouseOver on each call, so whatever instance is stored here is changed by rendering.
+            ' RenderDesign moves the objects of a copy of _des by 20 pixels and clears Selected and
+            ' MouseOver, so the instance stored here is not changed by rendering.
             _des = CType(SerializationManager.clone(Design), CheckDesign)
             parent = Container
         Catch ex As Exception
@@ -53,10 +53,11 @@ Public Class DesignPreview
 
             'Loop through all items adjusting for a 20 pixel translation in the drawing
             Dim o As DesignObject
+            Dim objects As Collections.ObjectModel.Collection(Of DesignObject) = CType(SerializationManager.clone(_des), CheckDesign).DesignObjects
             ' Image objects are drawn in a first pass so that text and line fields drawn in the
             ' second pass appear on top of them.
-            If Not _des.DesignObjects Is Nothing Then
-                For Each o In _des.DesignObjects
+            If Not objects Is Nothing Then
+                For Each o In objects
                     If TypeOf (o) Is ImageObject Then
                         o.DisplayDestination = DesignObject.DisplayDestinations.Screen
                         o.Location = New Point(o.Location.X - 20, o.Location.Y - 20)
@@ -68,7 +69,7 @@ Public Class DesignPreview
                 Next
 
 
-                For Each o In _des.DesignObjects
+                For Each o In objects
                     If Not TypeOf (o) Is ImageObject Then
                         o.DisplayDestination = DesignObject.DisplayDestinations.Screen
                         If TypeOf (o) Is LineObject Then

@@ -91,7 +91,10 @@ Public Class PrintChecksForm
                                 checkList.Items(checkList.Items.Count - 1).SubItems.Add(trans.PrintedOn.ToShortDateString())
                             Else : checkList.Items(checkList.Items.Count - 1).SubItems.Add("Never")
                             End If
-                            checkList.Items(checkList.Items.Count - 1).SubItems.Add(DBManager.GetPayee(trans.PayeeID).Name)
+                            If DBManager.GetPayee(trans.PayeeID) IsNot Nothing Then
+                                checkList.Items(checkList.Items.Count - 1).SubItems.Add(DBManager.GetPayee(trans.PayeeID).Name)
+                            Else : checkList.Items(checkList.Items.Count - 1).SubItems.Add("")
+                            End If
                             ' Two decimals with digit grouping, so 1234.5 shows as "$1,234.50". A
                             ' negative amount gets a minus sign, not parentheses.
                             checkList.Items(checkList.Items.Count - 1).SubItems.Add("$" & FormatNumber(trans.Amount, 2, TriState.True, TriState.False, TriState.True))

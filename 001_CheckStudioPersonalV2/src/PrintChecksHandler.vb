@@ -28,6 +28,7 @@ Partial Public Class PrintChecksHandler
                 pForm = New PrintDialog()
             End If
 
+            RemoveHandler pDoc.PrintPage, AddressOf PrintHandler
             AddHandler pDoc.PrintPage, AddressOf PrintHandler
             ' Preselects the saved check printer. If that name is rejected, the error is shown and
             ' the dialog still opens.

@@ -28,12 +28,12 @@ Public Class ReconcileWizard
     End Property
 
     ''' <summary>
-    ''' Statement balance minus cleared balance. For example, 1,250.00 - 1,200.00 = 50.00. Zero
-    ''' means the account is reconciled.
+    ''' Statement balance minus cleared balance, to the cent. For example, 1,250.00 - 1,200.00 =
+    ''' 50.00. Zero means the account is reconciled.
     ''' </summary>
     Public ReadOnly Property DifferenceBalance()
         Get
-            Return _statementBalance - ClearedBalance
+            Return Math.Round(_statementBalance - ClearedBalance, 2)
         End Get
     End Property
 

@@ -1193,7 +1193,7 @@ Public Class ReportingPaneHandler
                             For Each trxCat In trx.Categories
                                 ' Only splits in expense categories count toward a payee's
                                 ' spending.
-                                If DBManager.GetTransactionCategory(trxCat.CategoryID).Type = Transaction.TransactionTypes.Expense Then
+                                If DBManager.GetTransactionCategory(trxCat.CategoryID) IsNot Nothing AndAlso DBManager.GetTransactionCategory(trxCat.CategoryID).Type = Transaction.TransactionTypes.Expense Then
 
                                     If Not newDetail Then
                                         ' if we're editing an existing record...
@@ -1896,7 +1896,7 @@ Public Class ReportingPaneHandler
 
                             For Each trxCat In trx.Categories
                                 ' Only splits in income categories count toward a payee's income.
-                                If DBManager.GetTransactionCategory(trxCat.CategoryID).Type = Transaction.TransactionTypes.Income Then
+                                If DBManager.GetTransactionCategory(trxCat.CategoryID) IsNot Nothing AndAlso DBManager.GetTransactionCategory(trxCat.CategoryID).Type = Transaction.TransactionTypes.Income Then
 
                                     If Not newDetail Then
                                         ' if we're editing an existing record...

@@ -84,15 +84,16 @@ Public Class ScheduledPaymentEditor
 #Region "Form Events"
     ''' <summary>
     ''' Unsaved changes are found by comparing a payment freshly built from the form with the stored
-    ''' one in edit mode, or with a default ScheduledPayment in add mode. Cancel, or a failed save,
-    ''' keeps the form open. An exception anywhere here lets the form close without asking.
+    ''' one in edit mode, or with a default ScheduledPayment in add mode. A change of account counts
+    ''' as a change. Cancel, or a failed save, keeps the form open. An exception anywhere here lets
+    ''' the form close without asking.
     ''' </summary>
     Private Sub ScheduledPaymentEditor_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
             If EditMode Then
                 Dim payment As ScheduledPayment
-                payment = DBManager.GetScheduledPayment(AccountID, EditingPaymentID)
-                If Not payment.Equals(CreateScheduledPayment) Then
+                payment = DBManager.GetScheduledPayment(OldAccountID, EditingPaymentID)
+                If Not payment.Equals(CreateScheduledPayment) OrElse OldAccountID <> AccountID Then
                     Dim result As DialogResult = MessageBox.Show("Do you want to save the changes you made to this scheduled payment?", "Save Recurring Payment", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                     If result = DialogResult.Yes Then
                         If Not SaveScheduledPayment() Then e.Cancel = True
@@ -229,24 +230,15 @@ Public Class ScheduledPaymentEditor
     End Sub
 
     ''' <summary>
-    ''' Building the payment is not read-only: it adds the payee and category to the database and
-    ''' may delete the stored payment. Every caller, including the unsaved-changes check on close,
-    ''' triggers those writes. Any exception makes it return Nothing.
+    ''' Building the payment is not read-only: it adds the payee and category to the database.
+    ''' Every caller, including the unsaved-changes check on close, triggers those writes. Any
+    ''' exception makes it return Nothing.
     ''' </summary>
     Private Function CreateScheduledPayment() As ScheduledPayment
         Dim ret As New ScheduledPayment
         Try
             If EditMode Then
                 ret.ID = EditingPaymentID
-                ' Moving a payment to another account deletes the stored copy from the old account
-                ' while the object is being built, before anything is saved. The payment then
-                ' continues as a new one with ID -1 and EditMode False.
-                If OldAccountID <> AccountID Then
-                    Debug.Print("creating a new payment to move into a new account")
-                    DBManager.DeleteScheduledPayment(OldAccountID, ret)
-                    EditMode = False
-                    ret.ID = -1
-                End If
             End If
 
             ret.Name = paymentNamebox.Text
@@ -395,11 +387,20 @@ Public Class ScheduledPaymentEditor
             If Not String.IsNullOrEmpty(paymentNamebox.Text) Then
                 Dim acct As Account = DBManager.GetAccount(accountBox.Text)
                 If acct IsNot Nothing Then
-                    ' CreateScheduledPayment may switch EditMode to False when the account
-                    ' changed, so the EditMode test below must come after this call. That is what
-                    ' sends a moved payment to AddScheduledPayment instead of
-                    ' UpdateScheduledPayment.
                     Dim payment As ScheduledPayment = CreateScheduledPayment()
+                    If payment Is Nothing Then
+                        MessageBox.Show("You must enter a valid amount for this payment.", "Invalid Amount Entered", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Return False
+                    End If
+                    ' Moving a payment to another account deletes the stored copy from the old
+                    ' account once the payment is built. It then continues as a new one with EditMode
+                    ' False, which sends it to AddScheduledPayment instead of UpdateScheduledPayment.
+                    If EditMode AndAlso OldAccountID <> AccountID Then
+                        Debug.Print("creating a new payment to move into a new account")
+                        DBManager.DeleteScheduledPayment(OldAccountID, payment)
+                        EditMode = False
+                        payment.ID = -1
+                    End If
                     If EditMode Then
                         If Not DBManager.UpdateScheduledPayment(AccountID, payment) Then
                             MessageBox.Show(DBManager.ErrorDescription, "Error Saving Payment", MessageBoxButtons.OK, MessageBoxIcon.Error)
