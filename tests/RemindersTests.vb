@@ -379,14 +379,16 @@ Public Class RemindersTests
     End Sub
 
     ''' <summary>
-    ''' A reminder whose account is changed in the editor moves only when the change is saved, and a
-    ''' save that cannot build the reminder (a category with no amount) leaves it where it was.
+    ''' A reminder whose account is changed in the editor, to another account or to a name that is
+    ''' none, is asked about on close and moves only when the change is saved. A save that cannot
+    ''' build the reminder (a category with no amount) leaves it where it was.
     ''' </summary>
     <Theory>
-    <InlineData("No", "", "Checking")>
-    <InlineData("Yes", "", "Savings")>
-    <InlineData("No", "Housing", "Checking")>
-    Public Sub AReminderMovedToAnotherAccountMovesOnlyWhenSaved(ByVal answer As String, ByVal category As String, ByVal expected As String)
+    <InlineData("Savings", "No", "", "Checking")>
+    <InlineData("Savings", "Yes", "", "Savings")>
+    <InlineData("Savings", "No", "Housing", "Checking")>
+    <InlineData("Elsewhere", "No", "", "Checking")>
+    Public Sub AReminderMovedToAnotherAccountMovesOnlyWhenSaved(ByVal account As String, ByVal answer As String, ByVal category As String, ByVal expected As String)
         TestStore.Fresh()
         Dim checking As Integer = NewAccount("Checking")
         NewAccount("Savings")
@@ -404,7 +406,7 @@ Public Class RemindersTests
         Dim move As New Action(Of Form)(
             Sub(f)
                 Dim editor As ScheduledPaymentEditor = DirectCast(f, ScheduledPaymentEditor)
-                editor.accountBox.Text = "Savings"
+                editor.accountBox.Text = account
                 If category <> "" Then
                     editor.categoryBox.SelectedItem = editor.categoryBox.Items.Cast(Of Object).First(Function(i) i.ToString = category)
                     editor.amountBox.Text = ""

@@ -93,7 +93,7 @@ Public Class ScheduledPaymentEditor
             If EditMode Then
                 Dim payment As ScheduledPayment
                 payment = DBManager.GetScheduledPayment(OldAccountID, EditingPaymentID)
-                If Not payment.Equals(CreateScheduledPayment) OrElse OldAccountID <> AccountID Then
+                If Not payment.Equals(CreateScheduledPayment) OrElse DBManager.GetAccount(OldAccountID).Name.Trim <> accountBox.Text.Trim Then
                     Dim result As DialogResult = MessageBox.Show("Do you want to save the changes you made to this scheduled payment?", "Save Recurring Payment", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                     If result = DialogResult.Yes Then
                         If Not SaveScheduledPayment() Then e.Cancel = True
