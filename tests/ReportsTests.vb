@@ -145,8 +145,19 @@ Public Class ReportsTests
         ' Bought on the evening before this month began.
         Add("Checking", _thisMonth.AddHours(-6), Transaction.TransactionTypes.Expense, DBManager.GetPayee("Market").ID, DBManager.GetTransactionCategory("Groceries").ID, 10)
         _handler.CreateSpendingByCategoryReport()
-        Choose("All Accounts", "This Month")
-        Assert.Equal({"Checking|Groceries|40.00"}, Totals(False))
+        ' A day-first culture gives the same months.
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            For Each name In {culture.Name, "en-GB"}
+                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(name)
+                Choose("All Accounts", "This Month")
+                Assert.Equal({"Checking|Groceries|40.00"}, Totals(False))
+                Choose("All Accounts", "Last Month")
+                Assert.Equal({"Checking|Dining|15.00", "Checking|Groceries|35.00"}, Totals(False))
+            Next
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
 
         Choose("All Accounts", "Custom")
         _display.fromDateBox.Value = _thisMonth.AddMonths(-3).AddHours(18)

@@ -166,13 +166,12 @@ Public Class ReportingPaneHandler
             ' builder also tests index 6 directly as All dates, so inserting or moving an entry
             ' shifts both places.
             Select Case _viewer.dateSel.SelectedIndex
-                ' Builds the first day of the current month at midnight from month/day/year text,
-                ' so CDate must read that order under the current culture. ToDate is the present
+                ' The first day of the current month at midnight. ToDate is the present
                 ' moment, not the end of today.
                 Case 0
                     ' this month
 
-                    FromDate = CDate(Now.Month & "/1/" & Now.Year & " 12:00:00AM")
+                    FromDate = New Date(Now.Year, Now.Month, 1)
                     ToDate = Now
 
                 Case 1
@@ -183,15 +182,15 @@ Public Class ReportingPaneHandler
                         ' the first of this month at 11:59:59 PM. In month 3 this gives 2/1 at
                         ' 12:00:00 AM to the last day of month 2 at 11:59:59 PM, whatever that
                         ' month's length.
-                        FromDate = CDate((Now.Month - 1) & "/1/" & Now.Year & " 12:00:00AM")
-                        ToDate = DateAdd(DateInterval.Day, -1, CDate(Now.Month & "/1/" & Now.Year & " 11:59:59PM"))
+                        FromDate = New Date(Now.Year, Now.Month - 1, 1)
+                        ToDate = DateAdd(DateInterval.Day, -1, New Date(Now.Year, Now.Month, 1, 23, 59, 59))
                     Else
                         ' In January the previous month is December of last year. ToDate still
                         ' lands on 12/31 of last year at 11:59:59 PM, because one day before
-                        ' January 1 rolls the year back. The FromDate text carries no time, so it
-                        ' is midnight.
-                        FromDate = CDate(12 & "/1/" & (Now.Year - 1))
-                        ToDate = DateAdd(DateInterval.Day, -1, CDate(Now.Month & "/1/" & Now.Year & " 11:59:59PM"))
+                        ' January 1 rolls the year back. FromDate carries no time, so it is
+                        ' midnight.
+                        FromDate = New Date(Now.Year - 1, 12, 1)
+                        ToDate = DateAdd(DateInterval.Day, -1, New Date(Now.Year, Now.Month, 1, 23, 59, 59))
 
                     End If
 
